@@ -1,0 +1,5 @@
+Partial Class clsMDIClass
+
+    Private components As System.ComponentModel.IContainer
+
+End Class

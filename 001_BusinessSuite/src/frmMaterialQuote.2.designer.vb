@@ -1,0 +1,4 @@
+Partial Public Class frmMaterialQuote
+    Inherits System.Windows.Forms.Form
+
+End Class

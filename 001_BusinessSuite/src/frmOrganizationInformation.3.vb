@@ -1,0 +1,4 @@
+Partial Public Class frmOrganizationInformation
+    Inherits System.Windows.Forms.Form
+
+End Class

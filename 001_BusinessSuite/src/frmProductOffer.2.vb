@@ -1,0 +1,10 @@
+#Region " Imports "
+
+Imports System.Data.SqlClient
+
+#End Region
+
+Partial Public Class frmProductOffer
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class frmRemittance
+    Inherits System.Windows.Forms.Form
+
+End Class
