@@ -137,9 +137,9 @@ Partial Class frmCategory
         Me.grdCategory.Location = New System.Drawing.Point(8, 8)
         Me.grdCategory.Name = "grdCategory"
         Me.grdCategory.ReadOnly = True
-        Me.grdCategory.ShowColumn = EagleControlLibrary.CategoryGrid.eGridStyle.OnlyActive
+        Me.grdCategory.ShowColumn = EagleControlLibrary.CategoryGrid.eGridStyle.FullList_Auto
         Me.grdCategory.Size = New System.Drawing.Size(512, 360)
-        Me.grdCategory.SortBy = EagleControlLibrary.CategoryGrid.eSortOrder.Name
+        Me.grdCategory.SortBy = EagleControlLibrary.CategoryGrid.eSortOrder.CategoryName
         Me.grdCategory.TabIndex = 0
         Me.grdCategory.TabStop = False
         '

@@ -60,7 +60,7 @@ Public Class frmCategory
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = CategoryGrid.eGridStyle.OnlyActive
+            .ShowColumn = CategoryGrid.eGridStyle.FullList_Auto
         End With
 
     End Sub
@@ -150,7 +150,7 @@ Public Class frmCategory
         With grdCategory
             ' Resizing can alter the grid columns, so the active-only style is applied again once
             ' loading is done.
-            If bNotInitialize = True Then .ShowColumn = CategoryGrid.eGridStyle.OnlyActive
+            If bNotInitialize = True Then .ShowColumn = CategoryGrid.eGridStyle.FullList_Auto
         End With
     End Sub
 
@@ -199,7 +199,7 @@ Public Class frmCategory
             clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             ' A reverse change re-applies the grid columns and translates the whole form again.
             If .rbReverse = True Then
-                grdCategory.ShowColumn = CategoryGrid.eGridStyle.OnlyActive
+                grdCategory.ShowColumn = CategoryGrid.eGridStyle.FullList_Auto
                 clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
             End If
         End With

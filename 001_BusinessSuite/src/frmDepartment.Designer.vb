@@ -136,9 +136,9 @@ Partial Class frmDepartment
         Me.grdDepartment.Location = New System.Drawing.Point(8, 8)
         Me.grdDepartment.Name = "grdDepartment"
         Me.grdDepartment.ReadOnly = True
-        Me.grdDepartment.ShowColumn = EagleControlLibrary.DepartmentGrid.eGridStyle.SANS_ID
+        Me.grdDepartment.ShowColumn = EagleControlLibrary.DepartmentGrid.eGridStyle.FullList_Auto
         Me.grdDepartment.Size = New System.Drawing.Size(512, 360)
-        Me.grdDepartment.SortBy = EagleControlLibrary.DepartmentGrid.eSortOrder.ASC
+        Me.grdDepartment.SortBy = EagleControlLibrary.DepartmentGrid.eSortOrder.DepartmentName
         Me.grdDepartment.TabIndex = 0
         Me.grdDepartment.TabStop = False
         '

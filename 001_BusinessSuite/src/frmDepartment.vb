@@ -71,7 +71,7 @@ Public Class frmDepartment
             .Database = mdiBusinessSuite.DATABASE
             .UserId = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = EagleControlLibrary.DepartmentGrid.eGridStyle.SANS_ID
+            .ShowColumn = EagleControlLibrary.DepartmentGrid.eGridStyle.FullList_Auto
         End With
     End Sub
 
@@ -170,7 +170,7 @@ Public Class frmDepartment
     ''' </summary>
     Private Sub grdDepartment_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDepartment.SizeChanged
         With grdDepartment
-            If bNotInitialize Then .ShowColumn = EagleControlLibrary.DepartmentGrid.eGridStyle.SANS_ID
+            If bNotInitialize Then .ShowColumn = EagleControlLibrary.DepartmentGrid.eGridStyle.FullList_Auto
         End With
     End Sub
 
@@ -351,7 +351,7 @@ Public Class frmDepartment
                 clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
                 If .rbReverse Then
-                    grdDepartment.ShowColumn = EagleControlLibrary.DepartmentGrid.eGridStyle.SANS_ID
+                    grdDepartment.ShowColumn = EagleControlLibrary.DepartmentGrid.eGridStyle.FullList_Auto
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If

@@ -60,9 +60,9 @@
         Me.grdField.Location = New System.Drawing.Point(8, 8)
         Me.grdField.Name = "grdField"
         Me.grdField.ReadOnly = True
-        Me.grdField.ShowColumn = EagleControlLibrary.FieldGrid.eGridStyle.FULL
+        Me.grdField.ShowColumn = EagleControlLibrary.FieldGrid.eGridStyle.FullList_Auto
         Me.grdField.Size = New System.Drawing.Size(512, 360)
-        Me.grdField.SortBy = EagleControlLibrary.FieldGrid.eSortOrder.ID
+        Me.grdField.SortBy = EagleControlLibrary.FieldGrid.eSortOrder.FieldID
         Me.grdField.TabIndex = 0
         Me.grdField.TabStop = False
         '

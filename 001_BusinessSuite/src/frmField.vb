@@ -62,7 +62,7 @@ Public Class frmField
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = EagleControlLibrary.FieldGrid.eGridStyle.FULL
+            .ShowColumn = EagleControlLibrary.FieldGrid.eGridStyle.FullList_Auto
         End With
     End Sub
 
@@ -157,7 +157,7 @@ Public Class frmField
     Private Sub grdField_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdField.SizeChanged
         With grdField
             If bNotInitialize = True Then
-                .ShowColumn = EagleControlLibrary.FieldGrid.eGridStyle.FULL
+                .ShowColumn = EagleControlLibrary.FieldGrid.eGridStyle.FullList_Auto
             End If
         End With
     End Sub
@@ -196,7 +196,7 @@ Public Class frmField
                 ' Reassigned so later translated messages read the current TRANSLATE_DATASET.
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
                 If .rbReverse = True Then
-                    grdField.ShowColumn = EagleControlLibrary.FieldGrid.eGridStyle.FULL
+                    grdField.ShowColumn = EagleControlLibrary.FieldGrid.eGridStyle.FullList_Auto
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If

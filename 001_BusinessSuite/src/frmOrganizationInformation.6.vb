@@ -319,7 +319,7 @@ Partial Public Class frmOrganizationInformation
         With clsNebula
             ' Before Windows 2000 no system fields are added. The link then carries only ProductID
             ' and Version.
-            If clsNebula.查作業系統大或等於(eOS.Win2000) Then
+            If clsNebula.查作業系統大或等於(eOS.WIN2K) Then
                 htSI = clsNebula.讀系統資料(True)
                 StatusForm.Show("Reading System Information...", "Status", 0)
                 If htSI("SystemRead") Then

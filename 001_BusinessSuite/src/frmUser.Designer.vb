@@ -307,9 +307,9 @@ Partial Class frmUser
         Me.grdUser.Location = New System.Drawing.Point(8, 8)
         Me.grdUser.Name = "grdUser"
         Me.grdUser.ReadOnly = True
-        Me.grdUser.ShowColumn = EagleControlLibrary.UserGrid.eGridStyle.SearchFieldOnly
+        Me.grdUser.ShowColumn = EagleControlLibrary.UserGrid.eGridStyle.User_Auto
         Me.grdUser.Size = New System.Drawing.Size(656, 584)
-        Me.grdUser.SortBy = EagleControlLibrary.UserGrid.eSortOrder.Ascending
+        Me.grdUser.SortBy = EagleControlLibrary.UserGrid.eSortOrder.FullName
         Me.grdUser.TabIndex = 180
         '
         'ualPurchasing

@@ -175,13 +175,13 @@ Public Class frmUser
 
         With grdUser
             .ServerName = SERVER_NAME : .Database = DATABASE : .UserID = sSA : .Password = SA_PASSWORD
-            .ShowColumn = .eGridStyle.SearchFieldOnly
+            .ShowColumn = .eGridStyle.User_Auto
             .FindByMasterORGANIZATION_IDs = ORGANIZATION_ID
             .FindByMasterCompanyID = 0
-            .FindByDisconPerson = .eBoolean.False
+            .FindByDisconPerson = .eBoolean.No
 
             .濾CompanyGroup = .eCompanyGroup.All
-            .ShowColumn = .eGridStyle.SearchFieldOnly
+            .ShowColumn = .eGridStyle.User_Auto
         End With
     End Sub
 
@@ -278,7 +278,7 @@ Public Class frmUser
 
     Private Sub grdUser_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdUser.SizeChanged
         With grdUser
-            If bNotInitialize = True Then .ShowColumn = .eGridStyle.SearchFieldOnly
+            If bNotInitialize = True Then .ShowColumn = .eGridStyle.User_Auto
         End With
     End Sub
 
@@ -414,9 +414,9 @@ Public Class frmUser
             ' Checked lists only discontinued persons. Unchecked uses All rather than the False
             ' filter set in sbrApplyConfig.
             If chkSearchResignedUser.Checked = True Then
-                .FindByDisconPerson = .eBoolean.True
+                .FindByDisconPerson = .eBoolean.Yes
             Else
-                .FindByDisconPerson = .eBoolean.All
+                .FindByDisconPerson = .eBoolean.None
             End If
             .LoadUser()
             sbrToText_UserGrid()
@@ -484,7 +484,7 @@ Public Class frmUser
                 ' A reverse change re-translates the whole form, and the grid style is reapplied
                 ' first.
                 If .rbReverse = True Then
-                    grdUser.ShowColumn = grdUser.eGridStyle.SearchFieldOnly
+                    grdUser.ShowColumn = grdUser.eGridStyle.User_Auto
                     clsMDI.翻譯表格所有物件(Me, TRANSLATE_DATASET)
                 End If
             End If
@@ -568,7 +568,7 @@ Public Class frmUser
 
     Private Sub batReload_grdPerson()
         With grdUser
-            .ShowColumn = .eGridStyle.SearchFieldOnly
+            .ShowColumn = .eGridStyle.User_Auto
             If chkAllOrganization.Checked = True Or sGroup = "radUnspecified" Then
                 .FindByMasterORGANIZATION_IDs = -2
             Else
@@ -581,19 +581,19 @@ Public Class frmUser
             .FindByTitleID = CShort(fcbTitleName.SelectedValue)
             Select Case sGroup
                 Case "radOrganizationNameBranch"
-                    .濾CompanyGroup = .eCompanyGroup.OrganizationNameBranch
+                    .濾CompanyGroup = .eCompanyGroup.Organization
                 Case "radBankNameBranch"
-                    .濾CompanyGroup = .eCompanyGroup.BankNameBranch
+                    .濾CompanyGroup = .eCompanyGroup.Bank
                 Case "radSupplierNameBranch"
-                    .濾CompanyGroup = .eCompanyGroup.SupplierNameBranch
+                    .濾CompanyGroup = .eCompanyGroup.Supplier
                 Case "radCustomerNameBranch"
-                    .濾CompanyGroup = .eCompanyGroup.CustomerNameBranch
+                    .濾CompanyGroup = .eCompanyGroup.Customer
                 Case "radUnspecified"
                     .濾CompanyGroup = .eCompanyGroup.Unspecified
                 Case Else
                     .濾CompanyGroup = .eCompanyGroup.All
             End Select
-            .ShowColumn = .eGridStyle.SearchFieldOnly
+            .ShowColumn = .eGridStyle.User_Auto
             .LoadUser()
         End With
         sbrDataGuard()

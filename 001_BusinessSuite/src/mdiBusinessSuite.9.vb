@@ -5,64 +5,7 @@ Imports System.Management
 Partial Public Class mdiBusinessSuite
     Inherits System.Windows.Forms.Form
 
-#Region "Declare Variable"
-    'Class
-    Private clsEagle As EagleClass
-    Private clsNebula As NebulaClassLibrary.NebulaClass
-    Private clsMDI As clsMDIClass
 
-    'Version
-    Private sVersion As String
-
-    'Flag
-    Private bUseXML As Boolean
-    ''' <summary>
-    ''' Read from CONFIG_HASHTABLE in batInitialize. This is the configured SQL machine, not
-    ''' necessarily the local one.
-    ''' </summary>
-    Private sComputerName As String
-    Private sOrganizationName As String
-    Private bLoggedOn As Boolean            'Whether is logged on?
-    Private bProgramReady As Boolean
-    Private bExclusive As Boolean           'Whether is single user?
-    Private bDatabaseReady As Boolean
-
-    'Hash Table
-    Private htModule As Hashtable
-
-    'Message Box
-    Private mbrOkCancel As MsgBoxResult
-
-    ''' <summary>
-    ''' Public Shared, so one value is shared by every instance and readable from other forms;
-    ''' batInitialize overwrites SERVER_NAME, INSTANCE_NAME and DATABASE from CONFIG_HASHTABLE each
-    ''' time it runs.
-    ''' </summary>
-    Public Shared SERVER_NAME As String
-    Public Shared DATABASE As String
-    Public Shared DATA_PERIOD As String
-    Public Shared INSTANCE_NAME As String
-    Public Shared CONFIG_PATH As String
-    Public Shared PRODUCT_VERSION As Integer
-    Public Shared PRODUCT_ID As Integer
-    Public Shared SA_PASSWORD As String
-    Public Shared DOMAIN As String
-    Public Shared CONFIG_HASHTABLE As Hashtable
-    ''' <summary>
-    ''' Holds the Name of every form opened through the menus. Initialize, Option, Database
-    ''' Management, Program Upgrade, Database Setup and the database update all refuse to run unless
-    ''' it is empty.
-    ''' </summary>
-    Public Shared FORM_OPEN_ARRAYLIST As ArrayList
-
-    Friend WithEvents pnlUserName As System.Windows.Forms.StatusBarPanel
-    Friend WithEvents pnlNetwork As System.Windows.Forms.StatusBarPanel
-    Friend WithEvents pnlDomainName As System.Windows.Forms.StatusBarPanel
-    Friend WithEvents pnlOrganizationName As System.Windows.Forms.StatusBarPanel
-    Friend WithEvents pnlSQLServer As System.Windows.Forms.StatusBarPanel
-    Friend WithEvents pnlDatabase As System.Windows.Forms.StatusBarPanel
-
-#End Region
 
 #Region "Menu"
 
