@@ -43,9 +43,9 @@
         Me.grdWarehouse.Location = New System.Drawing.Point(8, 8)
         Me.grdWarehouse.Name = "grdWarehouse"
         Me.grdWarehouse.ReadOnly = True
-        Me.grdWarehouse.ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.eName
+        Me.grdWarehouse.ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.InOutRecord_Auto
         Me.grdWarehouse.Size = New System.Drawing.Size(512, 352)
-        Me.grdWarehouse.SortBy = EagleControlLibrary.WarehouseGrid.eSortOrder.eWarehouseDateAsc
+        Me.grdWarehouse.SortBy = EagleControlLibrary.WarehouseGrid.eSortOrder.WarehouseDate
         Me.grdWarehouse.TabIndex = 0
         Me.grdWarehouse.TabStop = False
         '

@@ -29,13 +29,13 @@ Public Class frmCallWarehouseInOutQuery
             .Database = sDatabase
             .UserID = sUserID
             .Password = sPassword
-            .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.eNoView
+            .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.InOutRecord_Auto
             .FindByORGANIZATION_ID = ORGANIZATION_ID
             .FindByMaterialID = iMaterialID
             .FindFromWarehouseDate = yFromDate
             .FindTillWarehouseDate = yTillDate
             .MaterialQuantityFormat = sMaterialQuantityFormat
-            .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.eName
+            .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.InOutRecord_Auto
             .LoadWarehouse()
             .TransferToVariable()
         End With
@@ -55,7 +55,7 @@ Public Class frmCallWarehouseInOutQuery
     ''' </summary>
     Private Sub grdWarehouse_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdWarehouse.SizeChanged
         With grdWarehouse
-            .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.eName
+            .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.InOutRecord_Auto
         End With
     End Sub
 

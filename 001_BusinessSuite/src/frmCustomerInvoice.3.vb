@@ -173,17 +173,17 @@ Partial Class frmCustomerInvoice
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.CustomerInvoiceWithNewQty
+            .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.CustomerInvoice_Auto
             .ProductQuantityFormat = sProductQuantityFormat
             .CurrencyFormat = sCurrencyFormat
             .FindByORGANIZATION_ID = mdiBusinessSuite.ORGANIZATION_ID
-            .FindByDeliveryClear = EagleControlLibrary.DeliveryOrderGrid.eBoolean.True
-            .FindByReadyToInvoice = EagleControlLibrary.DeliveryOrderGrid.eBoolean.True
-            .FindByInvoiceDone = EagleControlLibrary.DeliveryOrderGrid.eBoolean.False
+            .FindByDeliveryClear = EagleControlLibrary.DeliveryOrderGrid.eBoolean.Yes
+            .FindByReadyToInvoice = EagleControlLibrary.DeliveryOrderGrid.eBoolean.Yes
+            .FindByInvoiceDone = EagleControlLibrary.DeliveryOrderGrid.eBoolean.No
             .FindFromDeliveryDate = clsNebula.取時期之開始日(mdiBusinessSuite.DATA_PERIOD)
             .FindTillDeliveryDate = clsNebula.取時期之結束日(mdiBusinessSuite.DATA_PERIOD)
             .FindByPaymentID = -2 '-2:see NebulaClass.DeliveryOrderClass, TABLE: customer_invoice_instruction(*)
-            .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.CustomerInvoiceWithNewQty
+            .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.CustomerInvoice_Auto
         End With
 
         With grdCustomerInvoice
@@ -356,7 +356,7 @@ Partial Class frmCustomerInvoice
             If bNotInitialize Then
                 ' Once loading is done the column style is reapplied on each resize. During Load
                 ' it is skipped because sbrApplyConfig already set it.
-                .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.CustomerInvoiceWithNewQty
+                .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.CustomerInvoice_Auto
             End If
         End With
     End Sub

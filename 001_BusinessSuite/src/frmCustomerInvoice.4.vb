@@ -224,7 +224,7 @@ Partial Public Class frmCustomerInvoice
                 ' For a reverse change, the grid column styles are reset before the whole form is
                 ' translated again.
                 If .rbReverse Then
-                    grdDeliveryOrder.ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.eg10English_Chinese
+                    grdDeliveryOrder.ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.CustomerInvoice_Auto
                     grdCustomerInvoice.ShowColumn = EagleControlLibrary.CustomerInvoiceGrid.eGridStyle.ALL_0_English
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If

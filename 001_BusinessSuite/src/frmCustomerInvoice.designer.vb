@@ -558,7 +558,7 @@ Partial Class frmCustomerInvoice
         Me.grdDeliveryOrder.Location = New System.Drawing.Point(8, 8)
         Me.grdDeliveryOrder.Name = "grdDeliveryOrder"
         Me.grdDeliveryOrder.ReadOnly = True
-        Me.grdDeliveryOrder.ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.Available_To_Invoice
+        Me.grdDeliveryOrder.ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.CustomerInvoice_Auto
         Me.grdDeliveryOrder.Size = New System.Drawing.Size(656, 296)
         Me.grdDeliveryOrder.SortBy = EagleControlLibrary.DeliveryOrderGrid.eSortOrder.OrderID
         Me.grdDeliveryOrder.TabIndex = 3

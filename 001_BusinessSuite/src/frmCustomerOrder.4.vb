@@ -1091,9 +1091,9 @@ Partial Public Class frmCustomerOrder
         Me.grdCustomerOrder.Location = New System.Drawing.Point(8, 320)
         Me.grdCustomerOrder.Name = "grdCustomerOrder"
         Me.grdCustomerOrder.ReadOnly = True
-        Me.grdCustomerOrder.ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.Full
+        Me.grdCustomerOrder.ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.CustomerOrder_Auto
         Me.grdCustomerOrder.Size = New System.Drawing.Size(656, 280)
-        Me.grdCustomerOrder.SortBy = EagleControlLibrary.CustomerOrderGrid.eSortOrder.OrderNo
+        Me.grdCustomerOrder.SortBy = EagleControlLibrary.CustomerOrderGrid.eSortOrder.OrderID
         Me.grdCustomerOrder.TabIndex = 0
         Me.grdCustomerOrder.TabStop = False
         '

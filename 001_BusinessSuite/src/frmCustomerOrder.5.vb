@@ -240,7 +240,7 @@ Partial Public Class frmCustomerOrder
             .Database = DATABASE
             .UserID = USER_ID
             .Password = PASSWORD
-            .ShowColumn = grdCustomerOrder.eGridStyle.GeneralColumn
+            .ShowColumn = grdCustomerOrder.eGridStyle.CustomerOrder_Auto
             .CurrencyFormat = sCurrencyFormat
             .UnitPriceFormat = sUnitPriceFormat
             .ProductQuantityFormat = sProductQuantityFormat
@@ -251,7 +251,7 @@ Partial Public Class frmCustomerOrder
             .FindTillOrderDate = clsNebula.取時期之結束日(DATA_PERIOD)
             .FindByPaymentID = -2
             .FindByShipID = -2
-            .ShowColumn = grdCustomerOrder.eGridStyle.GeneralColumn
+            .ShowColumn = grdCustomerOrder.eGridStyle.CustomerOrder_Auto
         End With
     End Sub
 
@@ -408,7 +408,7 @@ Partial Public Class frmCustomerOrder
     End Sub
     Private Sub grdCustomerOrder_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCustomerOrder.SizeChanged
         With grdCustomerOrder
-            If bNotInitialize Then .ShowColumn = .eGridStyle.GeneralColumn
+            If bNotInitialize Then .ShowColumn = .eGridStyle.CustomerOrder_Auto
         End With
     End Sub
 

@@ -567,7 +567,7 @@ Partial Public Class frmCustomerOrder
                 ' again.
                 If .rbReverse = True Then
                     grdProductPrice.ShowColumn = EagleControlLibrary.ProductPriceGrid.eGridStyle.隱藏語言
-                    grdCustomerOrder.ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.隱藏語言
+                    grdCustomerOrder.ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.CustomerOrder_Auto
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If

@@ -303,9 +303,9 @@ Partial Class frmCustomerOrderQuery
         Me.grdCustomerOrder.Location = New System.Drawing.Point(8, 8)
         Me.grdCustomerOrder.Name = "grdCustomerOrder"
         Me.grdCustomerOrder.ReadOnly = True
-        Me.grdCustomerOrder.ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.FromOrderToMemo
+        Me.grdCustomerOrder.ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.CustomerOrderQuery_Auto
         Me.grdCustomerOrder.Size = New System.Drawing.Size(992, 376)
-        Me.grdCustomerOrder.SortBy = EagleControlLibrary.CustomerOrderGrid.eSortOrder.OrderByDate
+        Me.grdCustomerOrder.SortBy = EagleControlLibrary.CustomerOrderGrid.eSortOrder.ETA
         Me.grdCustomerOrder.TabIndex = 138
         Me.grdCustomerOrder.TabStop = False
         '
@@ -319,9 +319,9 @@ Partial Class frmCustomerOrderQuery
         Me.grdDeliveryOrder.Location = New System.Drawing.Point(8, 392)
         Me.grdDeliveryOrder.Name = "grdDeliveryOrder"
         Me.grdDeliveryOrder.ReadOnly = True
-        Me.grdDeliveryOrder.ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.FromDeliveryNoteToMemo
+        Me.grdDeliveryOrder.ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.DeliveryOrderQuery_Auto
         Me.grdDeliveryOrder.Size = New System.Drawing.Size(496, 200)
-        Me.grdDeliveryOrder.SortBy = EagleControlLibrary.DeliveryOrderGrid.eSortOrder.NoSpecify
+        Me.grdDeliveryOrder.SortBy = EagleControlLibrary.DeliveryOrderGrid.eSortOrder.DeliveryID
         Me.grdDeliveryOrder.TabIndex = 139
         Me.grdDeliveryOrder.TabStop = False
         '

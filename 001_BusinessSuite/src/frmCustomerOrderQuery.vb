@@ -155,7 +155,7 @@ Public Class frmCustomerOrderQuery
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = CustomerOrderGrid.eGridStyle.FromOrderToMemo
+            .ShowColumn = CustomerOrderGrid.eGridStyle.CustomerOrderQuery_Auto
             .ProductQuantityFormat = sProductQuantityFormat
             .DateFormat = sDateFormat
             .FindByORGANIZATION_ID = mdiBusinessSuite.ORGANIZATION_ID
@@ -167,19 +167,19 @@ Public Class frmCustomerOrderQuery
             .FindByPaymentID = -2
             .FindByShipID = -2
             .CaptionText = clsEagle.譯句子("Customer Order: ")
-            .ShowColumn = CustomerOrderGrid.eGridStyle.FromOrderToMemo
+            .ShowColumn = CustomerOrderGrid.eGridStyle.CustomerOrderQuery_Auto
         End With
         With grdDeliveryOrder
             .ServerName = mdiBusinessSuite.SERVER_NAME
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = DeliveryOrderGrid.eGridStyle.FromDeliveryNoteToMemo
+            .ShowColumn = DeliveryOrderGrid.eGridStyle.DeliveryOrderQuery_Auto
             .ProductQuantityFormat = sProductQuantityFormat
             .DateFormat = sDateFormat
             .FindByORGANIZATION_ID = mdiBusinessSuite.ORGANIZATION_ID
             .CaptionText = clsEagle.譯句子("Delivery Order: ")
-            .ShowColumn = DeliveryOrderGrid.eGridStyle.FromDeliveryNoteToMemo
+            .ShowColumn = DeliveryOrderGrid.eGridStyle.DeliveryOrderQuery_Auto
         End With
     End Sub
     Private Sub sbrControlSetting()
@@ -259,14 +259,14 @@ Public Class frmCustomerOrderQuery
     Private Sub grdCustomerOrder_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCustomerOrder.SizeChanged
         With grdCustomerOrder
             If bNotInitialize Then
-                .ShowColumn = CustomerOrderGrid.eGridStyle.FromOrderToMemo
+                .ShowColumn = CustomerOrderGrid.eGridStyle.CustomerOrderQuery_Auto
             End If
         End With
     End Sub
     Private Sub grdDeliveryOrder_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDeliveryOrder.SizeChanged
         With grdDeliveryOrder
             If bNotInitialize Then
-                .ShowColumn = DeliveryOrderGrid.eGridStyle.FromDeliveryNoteToMemo
+                .ShowColumn = DeliveryOrderGrid.eGridStyle.DeliveryOrderQuery_Auto
             End If
         End With
     End Sub
@@ -420,8 +420,8 @@ Public Class frmCustomerOrderQuery
                 ' When reversing, the grid column styles are reapplied and the whole form is
                 ' translated again.
                 If .rbReverse Then
-                    grdCustomerOrder.ShowColumn = CustomerOrderGrid.eGridStyle.FromOrderToMemo
-                    grdDeliveryOrder.ShowColumn = DeliveryOrderGrid.eGridStyle.FromDeliveryNoteToMemo
+                    grdCustomerOrder.ShowColumn = CustomerOrderGrid.eGridStyle.CustomerOrderQuery_Auto
+                    grdDeliveryOrder.ShowColumn = DeliveryOrderGrid.eGridStyle.DeliveryOrderQuery_Auto
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If

@@ -87,7 +87,7 @@ Partial Class frmDeliveryClearance
         Me.grdDeliveryOrder.Location = New System.Drawing.Point(8, 8)
         Me.grdDeliveryOrder.Name = "grdDeliveryOrder"
         Me.grdDeliveryOrder.ReadOnly = True
-        Me.grdDeliveryOrder.ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.Diver
+        Me.grdDeliveryOrder.ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.DeliveryClearance_Auto
         Me.grdDeliveryOrder.Size = New System.Drawing.Size(992, 520)
         Me.grdDeliveryOrder.SortBy = EagleControlLibrary.DeliveryOrderGrid.eSortOrder.DeliveryID
         Me.grdDeliveryOrder.TabIndex = 123

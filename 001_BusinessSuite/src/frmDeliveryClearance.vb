@@ -111,15 +111,15 @@ Public Class frmDeliveryClearance
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.Diver
+            .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.DeliveryClearance_Auto
             .ProductQuantityFormat = sProductQuantityFormat
             .FindByORGANIZATION_ID = mdiBusinessSuite.ORGANIZATION_ID
             .FindByDeliveryInstPrint = EagleControlLibrary.DeliveryOrderGrid.eBoolean.Yes
-            .FindByInvoiceDone = EagleControlLibrary.DeliveryOrderGrid.eBoolean.Both
+            .FindByInvoiceDone = EagleControlLibrary.DeliveryOrderGrid.eBoolean.None
             .FindFromDeliveryDate = clsNebula.取時期之開始日(mdiBusinessSuite.DATA_PERIOD)
             .FindTillDeliveryDate = clsNebula.取時期之結束日(mdiBusinessSuite.DATA_PERIOD)
             .FindByPaymentID = -2
-            .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.Diver
+            .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.DeliveryClearance_Auto
             ' The designer makes the grid read-only. It is opened here so edits become Modified
             ' rows for Update All.
             .ReadOnly = False
@@ -212,7 +212,7 @@ Public Class frmDeliveryClearance
     ''' </summary>
     Private Sub grdDeliveryOrder_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDeliveryOrder.SizeChanged
         With grdDeliveryOrder
-            If bNotInitialize = True Then .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.Diver
+            If bNotInitialize = True Then .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.DeliveryClearance_Auto
         End With
     End Sub
 
@@ -293,7 +293,7 @@ Public Class frmDeliveryClearance
                 Call clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
                 If .rbReverse = True Then
-                    grdDeliveryOrder.ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.Diver
+                    grdDeliveryOrder.ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.DeliveryClearance_Auto
                     Call clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If

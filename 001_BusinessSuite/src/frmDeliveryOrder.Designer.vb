@@ -151,9 +151,9 @@ Partial Class frmDeliveryOrder
         Me.grdCustomerOrder.Location = New System.Drawing.Point(8, 8)
         Me.grdCustomerOrder.Name = "grdCustomerOrder"
         Me.grdCustomerOrder.ReadOnly = True
-        Me.grdCustomerOrder.ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.Delivery
+        Me.grdCustomerOrder.ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.DeliveryOrder_Auto
         Me.grdCustomerOrder.Size = New System.Drawing.Size(656, 296)
-        Me.grdCustomerOrder.SortBy = EagleControlLibrary.CustomerOrderGrid.eSortOrder.None
+        Me.grdCustomerOrder.SortBy = EagleControlLibrary.CustomerOrderGrid.eSortOrder.OrderID
         Me.grdCustomerOrder.TabIndex = 3
         Me.grdCustomerOrder.TabStop = False
         '
@@ -283,9 +283,9 @@ Partial Class frmDeliveryOrder
         Me.grdDeliveryOrder.Location = New System.Drawing.Point(8, 304)
         Me.grdDeliveryOrder.Name = "grdDeliveryOrder"
         Me.grdDeliveryOrder.ReadOnly = True
-        Me.grdDeliveryOrder.ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.Normal
+        Me.grdDeliveryOrder.ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.DeliveryOrder_Auto
         Me.grdDeliveryOrder.Size = New System.Drawing.Size(656, 296)
-        Me.grdDeliveryOrder.SortBy = EagleControlLibrary.DeliveryOrderGrid.eSortOrder.None
+        Me.grdDeliveryOrder.SortBy = EagleControlLibrary.DeliveryOrderGrid.eSortOrder.DeliveryID
         Me.grdDeliveryOrder.TabIndex = 4
         Me.grdDeliveryOrder.TabStop = False
         '

@@ -223,31 +223,31 @@ Public Class frmDeliveryOrder
             .Database = MDI.DATABASE
             .UserID = MDI.USER_ID
             .Password = MDI.PASSWORD
-            .ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.Delivery
+            .ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.DeliveryOrder_Auto
             .ProductQuantityFormat = sProductQuantityFormat
             .UnitPriceFormat = sUnitPriceFormat
             .DateFormat = sDateFormat
             .FindByORGANIZATION_ID = MDI.ORGANIZATION_ID
-            .FindByOrderClear = EagleControlLibrary.CustomerOrderGrid.eBoolean.False
+            .FindByOrderClear = EagleControlLibrary.CustomerOrderGrid.eBoolean.No
             .FindFromOrderDate = clsNebula.取時期之開始日(MDI.DATA_PERIOD)
             .FindTillOrderDate = clsNebula.取時期之結束日(MDI.DATA_PERIOD)
             .FindByPaymentID = -2
             .FindByShipID = -2
-            .ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.Delivery
+            .ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.DeliveryOrder_Auto
         End With
         With grdDeliveryOrder
             .ServerName = MDI.SERVER_NAME
             .Database = MDI.DATABASE
             .UserID = MDI.USER_ID
             .Password = MDI.PASSWORD
-            .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.Normal
+            .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.DeliveryOrder_Auto
             .ProductQuantityFormat = sProductQuantityFormat
             .UnitPriceFormat = sUnitPriceFormat
             .FindByORGANIZATION_ID = MDI.ORGANIZATION_ID
             .FindFromDeliveryDate = clsNebula.取時期之開始日(MDI.DATA_PERIOD)
             .FindTillDeliveryDate = clsNebula.取時期之結束日(MDI.DATA_PERIOD)
             .FindByPaymentID = -2
-            .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.Normal
+            .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.DeliveryOrder_Auto
         End With
     End Sub
 
@@ -378,7 +378,7 @@ Public Class frmDeliveryOrder
 
     Private Sub grdCustomerOrder_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCustomerOrder.SizeChanged
         With grdCustomerOrder
-            If bNotInitialize Then .ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.Delivery
+            If bNotInitialize Then .ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.DeliveryOrder_Auto
         End With
     End Sub
 
@@ -406,7 +406,7 @@ Public Class frmDeliveryOrder
 
     Private Sub grdDeliveryOrder_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDeliveryOrder.SizeChanged
         With grdDeliveryOrder
-            If bNotInitialize Then .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.Normal
+            If bNotInitialize Then .ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.DeliveryOrder_Auto
         End With
     End Sub
 
@@ -703,8 +703,8 @@ Public Class frmDeliveryOrder
                 clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
                 clsEagle.Translate = MDI.TRANSLATE_DATASET
                 If .rbReverse Then
-                    grdCustomerOrder.ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.Delivery
-                    grdDeliveryOrder.ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.Normal
+                    grdCustomerOrder.ShowColumn = EagleControlLibrary.CustomerOrderGrid.eGridStyle.DeliveryOrder_Auto
+                    grdDeliveryOrder.ShowColumn = EagleControlLibrary.DeliveryOrderGrid.eGridStyle.DeliveryOrder_Auto
                     clsMDI.翻譯表格所有物件(Me, MDI.TRANSLATE_DATASET)
                 End If
             End If

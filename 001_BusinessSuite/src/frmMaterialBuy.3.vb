@@ -241,18 +241,18 @@ Partial Public Class frmMaterialBuy
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.Buy
+            .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.MaterialCost_Auto
 
             .UnitCostFormat = sUnitCostFormat
             .MaterialQuantityFormat = sMaterialQuantityFormat
             .FindByORGANIZATION_ID = mdiBusinessSuite.ORGANIZATION_ID
-            .FindByDisconMaterial = EagleControlLibrary.MaterialCostGrid.eBoolean.eValue
+            .FindByDisconMaterial = EagleControlLibrary.MaterialCostGrid.eBoolean.No
             ' -2 keeps the grid from loading while it is being set up. The first load is the
             ' LoadMaterialCost call in Load.
             .FindByQuoteID = -2 '不是美同時loaddataset
             .FindByCostAsAt = dteBuyDate.Value
 
-            .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.Buy
+            .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.MaterialCost_Auto
         End With
 
 
@@ -445,7 +445,7 @@ Partial Public Class frmMaterialBuy
         With grdMaterialCost
             If bNotInitialize = True Then
                 ' A resize re-applies the Buy column layout once Load is finished.
-                .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.Buy
+                .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.MaterialCost_Auto
             End If
         End With
     End Sub

@@ -442,7 +442,7 @@ Partial Public Class frmMaterialBuy
 				' A reversed label change resets both grid styles and retranslates every control
 				' on the form.
 				If .rbReverse Then
-					grdMaterialCost.ShowColumn = MaterialCostGrid.eGridStyle.Full
+					grdMaterialCost.ShowColumn = MaterialCostGrid.eGridStyle.MaterialCost_Auto
 					grdMaterialBuy.ShowColumn = MaterialBuyGrid.eGridStyle.Translated
 					clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
 				End If

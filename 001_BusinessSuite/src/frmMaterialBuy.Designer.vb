@@ -1260,9 +1260,9 @@ Partial Class frmMaterialBuy
 		Me.grdMaterialCost.Location = New System.Drawing.Point(8, 40)
 		Me.grdMaterialCost.Name = "grdMaterialCost"
 		Me.grdMaterialCost.ReadOnly = True
-		Me.grdMaterialCost.ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.cost
+		Me.grdMaterialCost.ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.MaterialCost_Auto
 		Me.grdMaterialCost.Size = New System.Drawing.Size(496, 320)
-		Me.grdMaterialCost.SortBy = EagleControlLibrary.MaterialCostGrid.eSortOrder.none
+		Me.grdMaterialCost.SortBy = EagleControlLibrary.MaterialCostGrid.eSortOrder.CostID
 		Me.grdMaterialCost.TabIndex = 115
 		Me.grdMaterialCost.TabStop = False
 		'

@@ -70,9 +70,9 @@ Partial Class frmMaterialCostQuery
         Me.grdMaterialCost.Location = New System.Drawing.Point(8, 8)
         Me.grdMaterialCost.Name = "grdMaterialCost"
         Me.grdMaterialCost.ReadOnly = True
-        Me.grdMaterialCost.ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.QuoteSupplier
+        Me.grdMaterialCost.ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.CostQuery_Auto
         Me.grdMaterialCost.Size = New System.Drawing.Size(992, 376)
-        Me.grdMaterialCost.SortBy = EagleControlLibrary.MaterialCostGrid.eSortOrder.MaterialNameNoDescending
+        Me.grdMaterialCost.SortBy = EagleControlLibrary.MaterialCostGrid.eSortOrder.MaterialNameNo_Desc
         Me.grdMaterialCost.TabIndex = 0
         Me.grdMaterialCost.TabStop = False
         '
@@ -264,9 +264,9 @@ Partial Class frmMaterialCostQuery
         Me.grdCostHistory.Location = New System.Drawing.Point(8, 392)
         Me.grdCostHistory.Name = "grdCostHistory"
         Me.grdCostHistory.ReadOnly = True
-        Me.grdCostHistory.ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.History
+        Me.grdCostHistory.ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.CostHistory_Auto
         Me.grdCostHistory.Size = New System.Drawing.Size(496, 208)
-        Me.grdCostHistory.SortBy = EagleControlLibrary.MaterialCostGrid.eSortOrder.DescendingQuoteDate
+        Me.grdCostHistory.SortBy = EagleControlLibrary.MaterialCostGrid.eSortOrder.CostWEFrom_DESC
         Me.grdCostHistory.TabIndex = 156
         Me.grdCostHistory.TabStop = False
         '

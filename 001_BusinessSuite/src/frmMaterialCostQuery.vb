@@ -171,7 +171,7 @@ Public Class frmMaterialCostQuery
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = MaterialCostGrid.eGridStyle.QuoteSupplier
+            .ShowColumn = MaterialCostGrid.eGridStyle.CostQuery_Auto
             .MaterialQuantityFormat = sMaterialQuantityFormat
             .UnitCostFormat = sUnitCostFormat
             .CurrencyFormat = sCurrencyFormat
@@ -182,7 +182,7 @@ Public Class frmMaterialCostQuery
             .FindFromQuoteDate = clsNebula.取時期之開始日(mdiBusinessSuite.DATA_PERIOD)
             .FindTillQuoteDate = clsNebula.取時期之結束日(mdiBusinessSuite.DATA_PERIOD)
             .CaptionText = clsEagle.譯句子("Material Cost: ")
-            .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.QuoteSupplier
+            .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.CostQuery_Auto
         End With
 
         With grdCostHistory
@@ -191,8 +191,8 @@ Public Class frmMaterialCostQuery
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = MaterialCostGrid.eGridStyle.History
-            .SortBy = MaterialCostGrid.eSortOrder.DescendingQuoteDate
+            .ShowColumn = MaterialCostGrid.eGridStyle.CostHistory_Auto
+            .SortBy = MaterialCostGrid.eSortOrder.CostWEFrom_DESC
             .AllowSorting = False
             .MaterialQuantityFormat = sMaterialQuantityFormat
             .UnitCostFormat = sUnitCostFormat
@@ -204,7 +204,7 @@ Public Class frmMaterialCostQuery
             .FindTillQuoteDate = clsNebula.取時期之結束日(mdiBusinessSuite.DATA_PERIOD)
             .FindOrLastCost = True
             .CaptionText = clsEagle.譯句子("Cost History: ")
-            .ShowColumn = MaterialCostGrid.eGridStyle.History
+            .ShowColumn = MaterialCostGrid.eGridStyle.CostHistory_Auto
 
         End With
 
@@ -304,7 +304,7 @@ Public Class frmMaterialCostQuery
     ''' </summary>
     Private Sub grdMaterialCost_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMaterialCost.SizeChanged
         With grdMaterialCost
-            If bNotInitialize Then .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.QuoteSupplier
+            If bNotInitialize Then .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.CostQuery_Auto
         End With
     End Sub
 
@@ -318,7 +318,7 @@ Public Class frmMaterialCostQuery
 
     Private Sub grdCostHistory_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCostHistory.SizeChanged
         With grdCostHistory
-            If bNotInitialize Then .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.History
+            If bNotInitialize Then .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.CostHistory_Auto
         End With
     End Sub
 
@@ -523,8 +523,8 @@ Public Class frmMaterialCostQuery
                 ' With rbReverse set, both grids get their column styles again and the whole form
                 ' is translated again.
                 If .rbReverse Then
-                    grdMaterialCost.ShowColumn = MaterialCostGrid.eGridStyle.QuoteSupplier
-                    grdCostHistory.ShowColumn = MaterialCostGrid.eGridStyle.History
+                    grdMaterialCost.ShowColumn = MaterialCostGrid.eGridStyle.CostQuery_Auto
+                    grdCostHistory.ShowColumn = MaterialCostGrid.eGridStyle.CostHistory_Auto
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
 

@@ -175,13 +175,13 @@ Partial Public Class frmMaterialQuote
 			.Database = mdiBusinessSuite.DATABASE
 			.UserID = mdiBusinessSuite.USER_ID
 			.Password = mdiBusinessSuite.PASSWORD
-			.ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.DEFAULT_STANDARD
+			.ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.Quotation_Auto
 			.FindByORGANIZATION_ID = mdiBusinessSuite.ORGANIZATION_ID
 			.MaterialQuantityFormat = sMaterialQuantityFormat
 			.UnitCostFormat = sUnitCostFormat
 			.CurrencyFormat = sCurrencyFormat
 			.PercentFormat = sPercentFormat
-			.ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.DEFAULT_STANDARD
+			.ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.Quotation_Auto
 		End With
 	End Sub
 	
@@ -327,7 +327,7 @@ Partial Public Class frmMaterialQuote
     Private Sub grdMaterialCost_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMaterialCost.SizeChanged
         With grdMaterialCost
             If bNotInitialize Then
-                .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.DEFAULT_STANDARD
+                .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.Quotation_Auto
             End If
         End With
     End Sub

@@ -212,7 +212,7 @@ Partial Public Class frmMaterialQuote
                 ' show the reversed labels.
                 If .rbReverse Then
                     grdMaterial.ShowColumn = MaterialGrid.eGridStyle.ItemSupplierName_US
-                    grdMaterialCost.ShowColumn = MaterialCostGrid.eGridStyle.MaterialName_NO_US
+                    grdMaterialCost.ShowColumn = MaterialCostGrid.eGridStyle.Quotation_Auto
                     Call clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
 
                 End If

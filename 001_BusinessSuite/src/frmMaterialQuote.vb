@@ -190,9 +190,9 @@ Partial Public Class frmMaterialQuote
         Me.grdMaterialCost.Location = New System.Drawing.Point(8, 304)
         Me.grdMaterialCost.Name = "grdMaterialCost"
         Me.grdMaterialCost.ReadOnly = True
-        Me.grdMaterialCost.ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.Modifiable
+        Me.grdMaterialCost.ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.Quotation_Auto
         Me.grdMaterialCost.Size = New System.Drawing.Size(656, 288)
-        Me.grdMaterialCost.SortBy = EagleControlLibrary.MaterialCostGrid.eSortOrder.Name_ASC_Split_Quantity_ASC
+        Me.grdMaterialCost.SortBy = EagleControlLibrary.MaterialCostGrid.eSortOrder.MaterialNameNo
         Me.grdMaterialCost.TabIndex = 2
         Me.grdMaterialCost.TabStop = False
         '

@@ -309,9 +309,9 @@ Partial Class frmMaterialReceive
 		Me.grdPurchaseOrder.Location = New System.Drawing.Point(8, 8)
 		Me.grdPurchaseOrder.Name = "grdPurchaseOrder"
 		Me.grdPurchaseOrder.ReadOnly = True
-		Me.grdPurchaseOrder.ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.materialreceive
+		Me.grdPurchaseOrder.ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.MaterialReceive_Auto
 		Me.grdPurchaseOrder.Size = New System.Drawing.Size(656, 296)
-		Me.grdPurchaseOrder.SortBy = EagleControlLibrary.PurchaseOrderGrid.eSortOrder.None
+		Me.grdPurchaseOrder.SortBy = EagleControlLibrary.PurchaseOrderGrid.eSortOrder.PurchaseID
 		Me.grdPurchaseOrder.TabIndex = 1
 		Me.grdPurchaseOrder.TabStop = False
 		'
@@ -494,9 +494,9 @@ Partial Class frmMaterialReceive
 		Me.grdMaterialReceive.Location = New System.Drawing.Point(8, 304)
 		Me.grdMaterialReceive.Name = "grdMaterialReceive"
 		Me.grdMaterialReceive.ReadOnly = True
-		Me.grdMaterialReceive.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.materialreceive
+		Me.grdMaterialReceive.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.MaterialReceive_Auto
 		Me.grdMaterialReceive.Size = New System.Drawing.Size(656, 296)
-		Me.grdMaterialReceive.SortBy = EagleControlLibrary.MaterialReceiveGrid.eSortOrder.None
+		Me.grdMaterialReceive.SortBy = EagleControlLibrary.MaterialReceiveGrid.eSortOrder.ReceiveID
 		Me.grdMaterialReceive.TabIndex = 153
 		Me.grdMaterialReceive.TabStop = False
 		'

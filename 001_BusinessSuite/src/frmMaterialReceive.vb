@@ -157,16 +157,16 @@ Public Class frmMaterialReceive
 			.Database = mdiBusinessSuite.DATABASE
 			.UserID = mdiBusinessSuite.USER_ID
 			.Password = mdiBusinessSuite.PASSWORD
-			.ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.materialreceive
+			.ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.MaterialReceive_Auto
 			.FindByShipOrgID = mdiBusinessSuite.ORGANIZATION_ID
 			.FindByWarehouseOrgID = mdiBusinessSuite.ORGANIZATION_ID
 			.MaterialQuantityFormat = sMaterialQuantityFormat
 			.DateFormat = sDateFormat
-			.FindByPurchaseInstPrint = EagleControlLibrary.PurchaseOrderGrid.eBoolean.是
-			.FindByPurchaseClear = EagleControlLibrary.PurchaseOrderGrid.eBoolean.否
+			.FindByPurchaseInstPrint = EagleControlLibrary.PurchaseOrderGrid.eBoolean.Yes
+			.FindByPurchaseClear = EagleControlLibrary.PurchaseOrderGrid.eBoolean.No
 			.FindFromPurchaseDate = clsNebula.取時期之開始日(mdiBusinessSuite.DATA_PERIOD)
 			.FindTillPurchaseDate = clsNebula.取時期之結束日(mdiBusinessSuite.DATA_PERIOD)
-			.ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.materialreceive '顯示寬度
+			.ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.MaterialReceive_Auto '顯示寬度
 		End With
 
 		With grdMaterialReceive
@@ -174,13 +174,13 @@ Public Class frmMaterialReceive
 			.Database = mdiBusinessSuite.DATABASE
 			.UserID = mdiBusinessSuite.USER_ID
 			.Password = mdiBusinessSuite.PASSWORD
-			.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.materialreceive
+			.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.MaterialReceive_Auto
 			.MaterialQuantityFormat = sMaterialQuantityFormat
 			.FindByORGANIZATION_ID = mdiBusinessSuite.ORGANIZATION_ID
 			.FindByDiscrepancyInstID = -2
 			.FindFromReceiveDate = clsNebula.取時期之開始日(mdiBusinessSuite.DATA_PERIOD)
 			.FindTillReceiveDate = clsNebula.取時期之結束日(mdiBusinessSuite.DATA_PERIOD)
-			.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.materialreceive
+			.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.MaterialReceive_Auto
 		End With
 	End Sub
 
@@ -287,7 +287,7 @@ Public Class frmMaterialReceive
 
 	Private Sub grdPurchaseOrder_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPurchaseOrder.SizeChanged
 		With grdPurchaseOrder
-			If bNotInitialize Then .ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.materialreceive
+			If bNotInitialize Then .ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.MaterialReceive_Auto
 		End With
 	End Sub
 
@@ -311,7 +311,7 @@ Public Class frmMaterialReceive
 
 	Private Sub grdMaterialReceive_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMaterialReceive.SizeChanged
 		With grdMaterialReceive
-			If bNotInitialize Then .ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.materialreceive
+			If bNotInitialize Then .ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.MaterialReceive_Auto
 		End With
 	End Sub
 
@@ -500,8 +500,8 @@ Public Class frmMaterialReceive
 				clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
 				clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
 				If .rbReverse Then
-					grdPurchaseOrder.ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.materialreceive
-					grdMaterialReceive.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.materialreceive
+					grdPurchaseOrder.ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.MaterialReceive_Auto
+					grdMaterialReceive.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.MaterialReceive_Auto
 					clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
 				End If
 			End If

@@ -332,9 +332,9 @@ Partial Class frmMaterialReceiveQuery
         Me.grdMaterialReceive.Location = New System.Drawing.Point(8, 8)
         Me.grdMaterialReceive.Name = "grdMaterialReceive"
         Me.grdMaterialReceive.ReadOnly = True
-        Me.grdMaterialReceive.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.AllRecord
+        Me.grdMaterialReceive.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.MaterialReceiveQuery_Auto
         Me.grdMaterialReceive.Size = New System.Drawing.Size(992, 464)
-        Me.grdMaterialReceive.SortBy = EagleControlLibrary.MaterialReceiveGrid.eSortOrder.Days
+        Me.grdMaterialReceive.SortBy = EagleControlLibrary.MaterialReceiveGrid.eSortOrder.ReceiveDate
         Me.grdMaterialReceive.TabIndex = 144
         Me.grdMaterialReceive.TabStop = False
         '

@@ -132,7 +132,7 @@ Public Class frmMaterialReceiveQuery
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.AllRecord
+            .ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.MaterialReceiveQuery_Auto
             .MaterialQuantityFormat = sMaterialQuantityFormat
             .DateFormat = sDateFormat
             .FindByORGANIZATION_ID = mdiBusinessSuite.ORGANIZATION_ID
@@ -141,7 +141,7 @@ Public Class frmMaterialReceiveQuery
             .FindFromReceiveDate = clsNebula.取時期之開始日(mdiBusinessSuite.DATA_PERIOD)
             .FindTillReceiveDate = clsNebula.取時期之結束日(mdiBusinessSuite.DATA_PERIOD)
             .CaptionText = clsEagle.譯句子("Material Receive: ")
-            .ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.AllRecord
+            .ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.MaterialReceiveQuery_Auto
         End With
     End Sub
 
@@ -217,7 +217,7 @@ Public Class frmMaterialReceiveQuery
     Private Sub grdMaterialReceive_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMaterialReceive.SizeChanged
         With grdMaterialReceive
             ' ShowColumn is reapplied on resize only after Load has finished.
-            If bNotInitialize Then .ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.AllRecord
+            If bNotInitialize Then .ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.MaterialReceiveQuery_Auto
         End With
     End Sub
 
@@ -386,7 +386,7 @@ Public Class frmMaterialReceiveQuery
                 clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
                 If .rbReverse Then
-                    grdMaterialReceive.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.AllRecord
+                    grdMaterialReceive.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.MaterialReceiveQuery_Auto
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If

@@ -151,9 +151,9 @@ Partial Class frmMaterialWarehouse
         Me.grdWarehouse.Location = New System.Drawing.Point(8, 8)
         Me.grdWarehouse.Name = "grdWarehouse"
         Me.grdWarehouse.ReadOnly = True
-        Me.grdWarehouse.ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.NoColumn
+        Me.grdWarehouse.ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.InOutRecord_Auto
         Me.grdWarehouse.Size = New System.Drawing.Size(656, 584)
-        Me.grdWarehouse.SortBy = EagleControlLibrary.WarehouseGrid.eSortOrder.Unsort
+        Me.grdWarehouse.SortBy = EagleControlLibrary.WarehouseGrid.eSortOrder.WarehouseID
         Me.grdWarehouse.TabIndex = 72
         Me.grdWarehouse.TabStop = False
         '

@@ -105,7 +105,7 @@ Public Class frmMaterialWarehouse
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.NoColumn
+            .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.InOutRecord_Auto
 
             .FindByORGANIZATION_ID = mdiBusinessSuite.ORGANIZATION_ID
             .MaterialQuantityFormat = sMaterialQuantityFormat
@@ -114,7 +114,7 @@ Public Class frmMaterialWarehouse
             .FindFromWarehouseDate = clsNebula.取時期之開始日(mdiBusinessSuite.DATA_PERIOD)
             .FindTillWarehouseDate = clsNebula.取時期之結束日(mdiBusinessSuite.DATA_PERIOD)
             .FindOrLastRecord = True
-            .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.NoColumn
+            .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.InOutRecord_Auto
         End With
     End Sub
 
@@ -240,7 +240,7 @@ Public Class frmMaterialWarehouse
     Private Sub grdWarehouse_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdWarehouse.SizeChanged
         With grdWarehouse
             If bNotInitialize = True Then
-                .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.NoColumn
+                .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.InOutRecord_Auto
             End If
         End With
     End Sub
@@ -345,7 +345,7 @@ Public Class frmMaterialWarehouse
                 clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
                 If .rbReverse = True Then
-                    Me.grdWarehouse.ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.NoColumn
+                    Me.grdWarehouse.ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.InOutRecord_Auto
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If

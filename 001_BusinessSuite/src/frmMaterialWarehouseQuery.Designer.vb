@@ -186,9 +186,9 @@ Partial Class frmMaterialWarehouseQuery
         Me.grdWarehouseStock.Location = New System.Drawing.Point(8, 8)
         Me.grdWarehouseStock.Name = "grdWarehouseStock"
         Me.grdWarehouseStock.ReadOnly = True
-        Me.grdWarehouseStock.ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.Stock
+        Me.grdWarehouseStock.ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.MaterialStock_Auto
         Me.grdWarehouseStock.Size = New System.Drawing.Size(656, 304)
-        Me.grdWarehouseStock.SortBy = EagleControlLibrary.WarehouseGrid.eSortOrder.Nil
+        Me.grdWarehouseStock.SortBy = EagleControlLibrary.WarehouseGrid.eSortOrder.WarehouseID
         Me.grdWarehouseStock.TabIndex = 162
         Me.grdWarehouseStock.TabStop = False
         '
@@ -202,9 +202,9 @@ Partial Class frmMaterialWarehouseQuery
         Me.grdWarehouseInOut.Location = New System.Drawing.Point(8, 312)
         Me.grdWarehouseInOut.Name = "grdWarehouseInOut"
         Me.grdWarehouseInOut.ReadOnly = True
-        Me.grdWarehouseInOut.ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.NoInOut
+        Me.grdWarehouseInOut.ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.InOutRecord_Auto
         Me.grdWarehouseInOut.Size = New System.Drawing.Size(656, 304)
-        Me.grdWarehouseInOut.SortBy = EagleControlLibrary.WarehouseGrid.eSortOrder.Nil
+        Me.grdWarehouseInOut.SortBy = EagleControlLibrary.WarehouseGrid.eSortOrder.WarehouseID
         Me.grdWarehouseInOut.TabIndex = 163
         Me.grdWarehouseInOut.TabStop = False
         '

@@ -109,15 +109,15 @@ Public Class frmMaterialWarehouseQuery
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = WarehouseGrid.eGridStyle.Stock
+            .ShowColumn = WarehouseGrid.eGridStyle.MaterialStock_Auto
             .MaterialQuantityFormat = sMaterialQuantityFormat
             .DateFormat = sDateFormat
             .FindByORGANIZATION_ID = mdiBusinessSuite.ORGANIZATION_ID
-            .FindByOldRecord = WarehouseGrid.eBoolean.All
+            .FindByOldRecord = WarehouseGrid.eBoolean.None
             .FindFromWarehouseDate = clsNebula.取時期之開始日(mdiBusinessSuite.DATA_PERIOD)
             .FindTillWarehouseDate = clsNebula.取時期之結束日(mdiBusinessSuite.DATA_PERIOD)
             .CaptionText = clsEagle.譯句子("Material Stock: ")
-            .ShowColumn = WarehouseGrid.eGridStyle.Stock
+            .ShowColumn = WarehouseGrid.eGridStyle.MaterialStock_Auto
         End With
 
         With grdWarehouseInOut
@@ -125,9 +125,9 @@ Public Class frmMaterialWarehouseQuery
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = WarehouseGrid.eGridStyle.NoInOut
+            .ShowColumn = WarehouseGrid.eGridStyle.InOutRecord_Auto
             .FindByORGANIZATION_ID = mdiBusinessSuite.ORGANIZATION_ID
-            .SortBy = WarehouseGrid.eSortOrder.TransactionDate
+            .SortBy = WarehouseGrid.eSortOrder.WarehouseDate
             .AllowSorting = False
             .MaterialQuantityFormat = sMaterialQuantityFormat
             .DateFormat = sDateFormat
@@ -136,7 +136,7 @@ Public Class frmMaterialWarehouseQuery
             ' This property is set only on the in-out grid.
             .FindOrLastRecord = True
             .CaptionText = clsEagle.譯句子("Material In Out: ")
-            .ShowColumn = WarehouseGrid.eGridStyle.NoInOut
+            .ShowColumn = WarehouseGrid.eGridStyle.InOutRecord_Auto
         End With
     End Sub
 
@@ -241,7 +241,7 @@ Public Class frmMaterialWarehouseQuery
     Private Sub grdWarehouseStock_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdWarehouseStock.SizeChanged
         With grdWarehouseStock
             If bNotInitialize Then
-                .ShowColumn = WarehouseGrid.eGridStyle.Stock
+                .ShowColumn = WarehouseGrid.eGridStyle.MaterialStock_Auto
             End If
         End With
     End Sub
@@ -268,7 +268,7 @@ Public Class frmMaterialWarehouseQuery
     Private Sub grdWarehouseInOut_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdWarehouseInOut.SizeChanged
         With grdWarehouseInOut
             If bNotInitialize Then
-                .ShowColumn = WarehouseGrid.eGridStyle.NoInOut
+                .ShowColumn = WarehouseGrid.eGridStyle.InOutRecord_Auto
             End If
         End With
     End Sub
@@ -398,8 +398,8 @@ Public Class frmMaterialWarehouseQuery
                 ' On reverse, the grid column styles are rebuilt before every control is
                 ' translated again.
                 If .rbReverse Then
-                    grdWarehouseStock.ShowColumn = WarehouseGrid.eGridStyle.Stock
-                    grdWarehouseInOut.ShowColumn = WarehouseGrid.eGridStyle.NoInOut
+                    grdWarehouseStock.ShowColumn = WarehouseGrid.eGridStyle.MaterialStock_Auto
+                    grdWarehouseInOut.ShowColumn = WarehouseGrid.eGridStyle.InOutRecord_Auto
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If

@@ -197,7 +197,7 @@ Partial Class frmPersonQuery
         Me.grdPerson.Location = New System.Drawing.Point(8, 8)
         Me.grdPerson.Name = "grdPerson"
         Me.grdPerson.ReadOnly = True
-        Me.grdPerson.ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.vbParticular
+        Me.grdPerson.ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.Particular_Auto
         Me.grdPerson.Size = New System.Drawing.Size(992, 520)
         Me.grdPerson.SortBy = EagleControlLibrary.PersonGrid.eSortOrder.FullName
         Me.grdPerson.TabIndex = 190

@@ -106,10 +106,10 @@ Public Class frmPersonQuery
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
 
-            .ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.vbParticular
+            .ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.Particular_Auto
             .FindByMasterORGANIZATION_IDs = mdiBusinessSuite.ORGANIZATION_ID
 
-            .ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.vbParticular
+            .ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.Particular_Auto
             '2001/12/01
             .CaptionText = clsEagle.譯句子("Person: ")
         End With
@@ -210,11 +210,11 @@ Public Class frmPersonQuery
                 ' unchanged on resize.
                 Select Case sRadioButton
                     Case "radParticular"
-                        .ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.vbParticular
+                        .ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.Particular_Auto
                     Case "radLocation"
-                        .ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.vbLocation
+                        .ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.Location_Auto
                     Case "radContact"
-                        .ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.vbContact
+                        .ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.Contact_Auto
                 End Select
             End If
 
@@ -399,9 +399,9 @@ Public Class frmPersonQuery
 
         With grdPerson
             If chkShowDisconPerson.Checked = True Then
-                .FindByDisconPerson = EagleControlLibrary.PersonGrid.eBoolean.vbYes
+                .FindByDisconPerson = EagleControlLibrary.PersonGrid.eBoolean.Yes
             Else
-                .FindByDisconPerson = EagleControlLibrary.PersonGrid.eBoolean.vbNo
+                .FindByDisconPerson = EagleControlLibrary.PersonGrid.eBoolean.No
             End If
             If chkAllOrganization.Checked = True Then
                 .FindByMasterORGANIZATION_IDs = -2
@@ -448,9 +448,9 @@ Public Class frmPersonQuery
 
             '大哥哥給Parameter, Ctrl 再給Translate功能, grdPerson自己會記得, 真不錯 2001/10/22
             If chkShowDisconPerson.Checked = True Then
-                .FindByDisconPerson = EagleControlLibrary.PersonGrid.eBoolean.vbYes
+                .FindByDisconPerson = EagleControlLibrary.PersonGrid.eBoolean.Yes
             Else
-                .FindByDisconPerson = EagleControlLibrary.PersonGrid.eBoolean.vbNo
+                .FindByDisconPerson = EagleControlLibrary.PersonGrid.eBoolean.No
             End If
             If chkAllOrganization.Checked = True Then
                 .FindByMasterORGANIZATION_IDs = -2
@@ -475,11 +475,11 @@ Public Class frmPersonQuery
 
             Select Case sRadioButton
                 Case "radParticular"
-                    grdPerson.ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.vbParticular
+                    grdPerson.ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.Particular_Auto
                 Case "radLocation"
-                    grdPerson.ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.vbLocation
+                    grdPerson.ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.Location_Auto
                 Case "radContact"
-                    grdPerson.ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.vbContact
+                    grdPerson.ShowColumn = EagleControlLibrary.PersonGrid.eGridStyle.Contact_Auto
             End Select
 
             .LoadPerson()

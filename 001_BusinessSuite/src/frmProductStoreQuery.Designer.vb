@@ -329,9 +329,9 @@ Partial Class frmProductStoreQuery
         Me.grdProductStoreStock.Location = New System.Drawing.Point(8, 8)
         Me.grdProductStoreStock.Name = "grdProductStoreStock"
         Me.grdProductStoreStock.ReadOnly = True
-        Me.grdProductStoreStock.ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.StockCostStyle
+        Me.grdProductStoreStock.ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.ProductStock_Auto
         Me.grdProductStoreStock.Size = New System.Drawing.Size(656, 304)
-        Me.grdProductStoreStock.SortBy = EagleControlLibrary.ProductStoreGrid.eSortOrder.ByPrimaryKey
+        Me.grdProductStoreStock.SortBy = EagleControlLibrary.ProductStoreGrid.eSortOrder.ProductStoreID
         Me.grdProductStoreStock.TabIndex = 168
         Me.grdProductStoreStock.TabStop = False
         '
@@ -345,9 +345,9 @@ Partial Class frmProductStoreQuery
         Me.grdProductStoreInOut.Location = New System.Drawing.Point(8, 312)
         Me.grdProductStoreInOut.Name = "grdProductStoreInOut"
         Me.grdProductStoreInOut.ReadOnly = True
-        Me.grdProductStoreInOut.ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.InOutStyle
+        Me.grdProductStoreInOut.ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.InOutRecord_Auto
         Me.grdProductStoreInOut.Size = New System.Drawing.Size(656, 304)
-        Me.grdProductStoreInOut.SortBy = EagleControlLibrary.ProductStoreGrid.eSortOrder.ByPrimaryKey
+        Me.grdProductStoreInOut.SortBy = EagleControlLibrary.ProductStoreGrid.eSortOrder.ProductStoreID
         Me.grdProductStoreInOut.TabIndex = 169
         Me.grdProductStoreInOut.TabStop = False
         '

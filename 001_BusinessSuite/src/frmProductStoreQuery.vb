@@ -110,7 +110,7 @@ Public Class frmProductStoreQuery
             .FindFromProductStoreDate = clsNebula.取時期之開始日(DATA_PERIOD)
             .FindTillProductStoreDate = clsNebula.取時期之結束日(DATA_PERIOD)
             .CaptionText = clsEagle.譯句子("Product Stock: ")
-            .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.StockCostStyle
+            .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.ProductStock_Auto
         End With
 
         With grdProductStoreInOut
@@ -118,8 +118,8 @@ Public Class frmProductStoreQuery
             .Database = DATABASE
             .UserID = USER_ID
             .Password = PASSWORD
-            .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.InOutStyle
-            .SortBy = EagleControlLibrary.ProductStoreGrid.eSortOrder.ByJournalDateProductStockFromInOutReference
+            .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.InOutRecord_Auto
+            .SortBy = EagleControlLibrary.ProductStoreGrid.eSortOrder.ProductStoreDate
             .AllowSorting = False
             .ProductQuantityFormat = sProductQuantityFormat
             .DateFormat = sDateFormat
@@ -128,7 +128,7 @@ Public Class frmProductStoreQuery
             .FindTillProductStoreDate = clsNebula.取時期之結束日(DATA_PERIOD)
             .FindOrLastRecord = True
             .CaptionText = clsEagle.譯句子("Product In Out: ")
-            .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.InOutStyle
+            .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.InOutRecord_Auto
         End With
     End Sub
 
@@ -218,7 +218,7 @@ Public Class frmProductStoreQuery
         With grdProductStoreStock
             ' The column style is reapplied after each resize, but only once the form is
             ' initialized.
-            If bNotInitialize Then .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.StockCostStyle
+            If bNotInitialize Then .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.ProductStock_Auto
         End With
     End Sub
 
@@ -244,7 +244,7 @@ Public Class frmProductStoreQuery
 
     Private Sub grdProductStoreInOut_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdProductStoreInOut.SizeChanged
         With grdProductStoreInOut
-            If bNotInitialize Then .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.InOutStyle
+            If bNotInitialize Then .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.InOutRecord_Auto
         End With
     End Sub
 
@@ -388,8 +388,8 @@ Public Class frmProductStoreQuery
                 ' For a reverse, the grid column styles are reset before the whole form is
                 ' translated again.
                 If .rbReverse Then
-                    grdProductStoreStock.ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.StockCostStyle
-                    grdProductStoreInOut.ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.InOutStyle
+                    grdProductStoreStock.ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.ProductStock_Auto
+                    grdProductStoreInOut.ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.InOutRecord_Auto
                     clsMDI.翻譯表格所有物件(Me, TRANSLATE_DATASET)
                 End If
             End If

@@ -191,9 +191,9 @@ Partial Public Class frmPurchaseOrder
         Me.grdMaterialCost.Location = New System.Drawing.Point(8, 40)
         Me.grdMaterialCost.Name = "grdMaterialCost"
         Me.grdMaterialCost.ReadOnly = True
-        Me.grdMaterialCost.ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.MaterialCategory
+        Me.grdMaterialCost.ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.MaterialCost_Auto
         Me.grdMaterialCost.Size = New System.Drawing.Size(496, 280)
-        Me.grdMaterialCost.SortBy = EagleControlLibrary.MaterialCostGrid.eSortOrder.SupplierNameBranch
+        Me.grdMaterialCost.SortBy = EagleControlLibrary.MaterialCostGrid.eSortOrder.CostID
         Me.grdMaterialCost.TabIndex = 57
         Me.grdMaterialCost.TabStop = False
         '
@@ -290,9 +290,9 @@ Partial Public Class frmPurchaseOrder
         Me.grdPurchaseOrder.Location = New System.Drawing.Point(8, 320)
         Me.grdPurchaseOrder.Name = "grdPurchaseOrder"
         Me.grdPurchaseOrder.ReadOnly = True
-        Me.grdPurchaseOrder.ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.PurchasePart
+        Me.grdPurchaseOrder.ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.PurchaseOrder_Auto
         Me.grdPurchaseOrder.Size = New System.Drawing.Size(656, 280)
-        Me.grdPurchaseOrder.SortBy = EagleControlLibrary.PurchaseOrderGrid.eSortOrder.PurchaseNoMaterialNo
+        Me.grdPurchaseOrder.SortBy = EagleControlLibrary.PurchaseOrderGrid.eSortOrder.PurchaseID
         Me.grdPurchaseOrder.TabIndex = 107
         Me.grdPurchaseOrder.TabStop = False
         '

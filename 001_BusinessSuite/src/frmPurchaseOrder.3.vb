@@ -257,14 +257,14 @@ Partial Public Class frmPurchaseOrder
             .Database = DATABASE
             .UserID = USER_ID
             .Password = PASSWORD
-            .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.PurchaseOrder
+            .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.MaterialCost_Auto
             .UnitCostFormat = sUnitCostFormat
             .MaterialQuantityFormat = sMaterialQuantityFormat
             .DateFormat = sDateFormat
             .FindByORGANIZATION_ID = ORGANIZATION_ID
             ' Material costs are looked up as at today's date each time the form loads.
             .FindByCostAsAt = Today()
-            .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.PurchaseOrder
+            .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.MaterialCost_Auto
         End With
 
         With grdPurchaseOrder
@@ -272,7 +272,7 @@ Partial Public Class frmPurchaseOrder
             .Database = DATABASE
             .UserID = USER_ID
             .Password = PASSWORD
-            .ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.PurchaseInst
+            .ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.PurchaseOrder_Auto
             .FindByORGANIZATION_ID = ORGANIZATION_ID
             .FindByWarehouseOrgID = ORGANIZATION_ID
             .CurrencyFormat = sCurrencyFormat
@@ -282,7 +282,7 @@ Partial Public Class frmPurchaseOrder
             .PercentFormat = sPercentFormat
             .FindFromPurchaseDate = clsNebula.取時期之開始日(DATA_PERIOD)
             .FindTillPurchaseDate = clsNebula.取時期之結束日(DATA_PERIOD)
-            .ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.PurchaseInst
+            .ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.PurchaseOrder_Auto
         End With
     End Sub
 
@@ -463,7 +463,7 @@ Partial Public Class frmPurchaseOrder
         With grdMaterialCost
             If bNotInitialize Then
                 ' The column style is reapplied on every resize once loading is done.
-                .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.PurchaseOrder
+                .ShowColumn = EagleControlLibrary.MaterialCostGrid.eGridStyle.MaterialCost_Auto
             End If
         End With
     End Sub
@@ -495,7 +495,7 @@ Partial Public Class frmPurchaseOrder
     Private Sub grdPurchaseOrder_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPurchaseOrder.SizeChanged
         With grdPurchaseOrder
             If bNotInitialize Then
-                .ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.PurchaseInst
+                .ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.PurchaseOrder_Auto
             End If
         End With
     End Sub

@@ -622,8 +622,8 @@ Partial Public Class frmPurchaseOrder
                 ' Reverse also switches both grids to the Report style and retranslates every
                 ' control on the form.
                 If .rbReverse Then
-                    grdMaterialCost.ShowColumn = MaterialCostGrid.eGridStyle.Report
-                    grdPurchaseOrder.ShowColumn = PurchaseOrderGrid.eGridStyle.Report
+                    grdMaterialCost.ShowColumn = MaterialCostGrid.eGridStyle.MaterialCost_Auto
+                    grdPurchaseOrder.ShowColumn = PurchaseOrderGrid.eGridStyle.PurchaseOrder_Auto
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
 
                 End If

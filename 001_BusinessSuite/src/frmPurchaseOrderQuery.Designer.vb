@@ -95,9 +95,9 @@ Partial Public Class frmPurchaseOrderQuery
         Me.grdPurchaseOrder.Location = New System.Drawing.Point(8, 8)
         Me.grdPurchaseOrder.Name = "grdPurchaseOrder"
         Me.grdPurchaseOrder.ReadOnly = True
-        Me.grdPurchaseOrder.ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.初
+        Me.grdPurchaseOrder.ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.PurchaseOrderQuery_Auto
         Me.grdPurchaseOrder.Size = New System.Drawing.Size(992, 376)
-        Me.grdPurchaseOrder.SortBy = EagleControlLibrary.PurchaseOrderGrid.eSortOrder.由產品編號排序由綠到紅由供應鍵編號排序由綠到紅由採購日期排序由綠到紅
+        Me.grdPurchaseOrder.SortBy = EagleControlLibrary.PurchaseOrderGrid.eSortOrder.MaterialNameNo
         Me.grdPurchaseOrder.TabIndex = 0
         Me.grdPurchaseOrder.TabStop = False
         '
@@ -173,9 +173,9 @@ Partial Public Class frmPurchaseOrderQuery
         Me.grdMaterialReceive.Location = New System.Drawing.Point(8, 392)
         Me.grdMaterialReceive.Name = "grdMaterialReceive"
         Me.grdMaterialReceive.ReadOnly = True
-        Me.grdMaterialReceive.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.收料日期收料批號料號數量
+        Me.grdMaterialReceive.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.ReceiveRecord_Auto
         Me.grdMaterialReceive.Size = New System.Drawing.Size(496, 208)
-        Me.grdMaterialReceive.SortBy = EagleControlLibrary.MaterialReceiveGrid.eSortOrder.由收料單編號排序由綠到紅
+        Me.grdMaterialReceive.SortBy = EagleControlLibrary.MaterialReceiveGrid.eSortOrder.ReceiveID
         Me.grdMaterialReceive.TabIndex = 84
         Me.grdMaterialReceive.TabStop = False
         '

@@ -150,12 +150,12 @@ Partial Public Class frmPurchaseOrderQuery
             .UserID = USER_ID
             .Password = PASSWORD
 
-            .ShowColumn = .eGridStyle.初
+            .ShowColumn = .eGridStyle.PurchaseOrderQuery_Auto
             .MaterialQuantityFormat = sMaterialQuantityFormat
             .DateFormat = sDateFormat
             .FindByORGANIZATION_ID = ORGANIZATION_ID
             .FindByWarehouseOrgID = ORGANIZATION_ID
-            .FindByPurchaseClear = EagleControlLibrary.PurchaseOrderGrid.eBoolean.否
+            .FindByPurchaseClear = EagleControlLibrary.PurchaseOrderGrid.eBoolean.No
             ' Load's first batReload overwrites these dates from the pickers, so the first query
             ' uses the picker values.
             .FindFromPurchaseDate = clsNebula.取時期之開始日(DATA_PERIOD)
@@ -165,7 +165,7 @@ Partial Public Class frmPurchaseOrderQuery
             .FindTillETA = clsNebula.取時期之結束日(DATA_PERIOD)
 
             .CaptionText = clsEagle.譯句子("Purchase Order: ")
-            .ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.初
+            .ShowColumn = EagleControlLibrary.PurchaseOrderGrid.eGridStyle.PurchaseOrderQuery_Auto
         End With
 
         With grdMaterialReceive
@@ -174,14 +174,14 @@ Partial Public Class frmPurchaseOrderQuery
             .UserID = USER_ID
             .Password = PASSWORD
 
-            .ShowColumn = .eGridStyle.收料日期收料批號料號數量
+            .ShowColumn = .eGridStyle.ReceiveRecord_Auto
             .MaterialQuantityFormat = sMaterialQuantityFormat
             .DateFormat = sDateFormat
             .FindByORGANIZATION_ID = ORGANIZATION_ID
             .FindByDiscrepancyInstID = -2
 
             .CaptionText = clsEagle.譯句子("Material Receive: ")
-            .ShowColumn = .eGridStyle.收料日期收料批號料號數量
+            .ShowColumn = .eGridStyle.ReceiveRecord_Auto
         End With
     End Sub
 
@@ -255,13 +255,13 @@ Partial Public Class frmPurchaseOrderQuery
     Private Sub grdPurchaseOrder_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPurchaseOrder.SizeChanged
         With grdPurchaseOrder
             ' Column layout is reapplied on resize only after Load has finished.
-            If bNotInitialize Then .ShowColumn = .eGridStyle.初
+            If bNotInitialize Then .ShowColumn = .eGridStyle.PurchaseOrderQuery_Auto
         End With
     End Sub
 
     Private Sub grdMaterialReceive_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMaterialReceive.SizeChanged
         With grdMaterialReceive
-            If bNotInitialize Then .ShowColumn = .eGridStyle.收料日期收料批號料號數量
+            If bNotInitialize Then .ShowColumn = .eGridStyle.ReceiveRecord_Auto
         End With
     End Sub
 
@@ -452,8 +452,8 @@ Partial Public Class frmPurchaseOrderQuery
                 Call clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
                 clsEagle.Translate = TRANSLATE_DATASET
                 If .rbReverse Then
-                    grdPurchaseOrder.ShowColumn = grdPurchaseOrder.eGridStyle.初
-                    grdMaterialReceive.ShowColumn = grdMaterialReceive.eGridStyle.收料日期收料批號料號數量
+                    grdPurchaseOrder.ShowColumn = grdPurchaseOrder.eGridStyle.PurchaseOrderQuery_Auto
+                    grdMaterialReceive.ShowColumn = grdMaterialReceive.eGridStyle.ReceiveRecord_Auto
                     Call clsMDI.翻譯表格所有物件(Me, TRANSLATE_DATASET)
                 End If
             End If
@@ -501,9 +501,9 @@ Partial Public Class frmPurchaseOrderQuery
             .FindByMaterialID = CInt(fcbMaterialNameNo.SelectedValue)
 
             If chkPurchaseClear.Checked Then
-                .FindByPurchaseClear = .eBoolean.是
+                .FindByPurchaseClear = .eBoolean.Yes
             Else
-                .FindByPurchaseClear = .eBoolean.否
+                .FindByPurchaseClear = .eBoolean.No
             End If
             .LoadPurchaseOrder()
 

@@ -411,7 +411,7 @@ Partial Class frmStockTransfer
         Me.grdProductStore.Location = New System.Drawing.Point(0, 56)
         Me.grdProductStore.Name = "grdProductStore"
         Me.grdProductStore.ReadOnly = True
-        Me.grdProductStore.ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.Transfer
+        Me.grdProductStore.ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.ProductBalance_Auto
         Me.grdProductStore.Size = New System.Drawing.Size(492, 384)
         Me.grdProductStore.SortBy = EagleControlLibrary.ProductStoreGrid.eSortOrder.ProductNameNo
         Me.grdProductStore.TabIndex = 100
@@ -473,7 +473,7 @@ Partial Class frmStockTransfer
         Me.grdWarehouse.Location = New System.Drawing.Point(0, 56)
         Me.grdWarehouse.Name = "grdWarehouse"
         Me.grdWarehouse.ReadOnly = True
-        Me.grdWarehouse.ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.Transfer
+        Me.grdWarehouse.ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.MaterialBalance_Auto
         Me.grdWarehouse.Size = New System.Drawing.Size(492, 384)
         Me.grdWarehouse.SortBy = EagleControlLibrary.WarehouseGrid.eSortOrder.MaterialNameNo
         Me.grdWarehouse.TabIndex = 106

@@ -93,13 +93,13 @@ Public Class frmStockTransfer
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .FindByOldRecord = EagleControlLibrary.WarehouseGrid.eBoolean.AllData
-            .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.Transfer
+            .FindByOldRecord = EagleControlLibrary.WarehouseGrid.eBoolean.None
+            .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.MaterialBalance_Auto
             .MaterialQuantityFormat = sMaterialQuantityFormat
             .FindByORGANIZATION_ID = mdiBusinessSuite.ORGANIZATION_ID
-            .FindByOldRecord = EagleControlLibrary.WarehouseGrid.eBoolean.AllData
+            .FindByOldRecord = EagleControlLibrary.WarehouseGrid.eBoolean.None
             .FindByIsProduct = True
-            .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.Transfer
+            .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.MaterialBalance_Auto
         End With
 
         With grdProductStore
@@ -107,12 +107,12 @@ Public Class frmStockTransfer
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.Transfer
+            .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.ProductBalance_Auto
             .ProductQuantityFormat = sProductQuantityFormat
             .FindByORGANIZATION_ID = mdiBusinessSuite.ORGANIZATION_ID
-            .FindByOldRecord = EagleControlLibrary.ProductStoreGrid.eBoolean.AllData
+            .FindByOldRecord = EagleControlLibrary.ProductStoreGrid.eBoolean.None
             .FindByIsMaterial = True
-            .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.Transfer
+            .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.ProductBalance_Auto
         End With
 
     End Sub
@@ -210,7 +210,7 @@ Public Class frmStockTransfer
     Private Sub grdWarehouse_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdWarehouse.SizeChanged
         With grdWarehouse
             ' Reapplies the Transfer column style on every resize once loading is done.
-            If bNotInitialize Then .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.Transfer
+            If bNotInitialize Then .ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.MaterialBalance_Auto
         End With
     End Sub
 
@@ -240,7 +240,7 @@ Public Class frmStockTransfer
 
     Private Sub grdProductStore_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdProductStore.SizeChanged
         With grdProductStore
-            If bNotInitialize Then .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.Transfer
+            If bNotInitialize Then .ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.ProductBalance_Auto
         End With
     End Sub
 
@@ -355,8 +355,8 @@ Public Class frmStockTransfer
                 ' After a reversed label change, the grid column styles are reset and the whole
                 ' form is translated again.
                 If .rbReverse Then
-                    grdWarehouse.ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.Transfer
-                    grdProductStore.ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.Transfer
+                    grdWarehouse.ShowColumn = EagleControlLibrary.WarehouseGrid.eGridStyle.MaterialBalance_Auto
+                    grdProductStore.ShowColumn = EagleControlLibrary.ProductStoreGrid.eGridStyle.ProductBalance_Auto
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If

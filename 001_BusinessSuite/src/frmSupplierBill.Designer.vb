@@ -522,9 +522,9 @@ Partial Class frmSupplierBill
         Me.grdMaterialReceive.Location = New System.Drawing.Point(8, 8)
         Me.grdMaterialReceive.Name = "grdMaterialReceive"
         Me.grdMaterialReceive.ReadOnly = True
-        Me.grdMaterialReceive.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.NORMAL
+        Me.grdMaterialReceive.ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.SupplierBill_Auto
         Me.grdMaterialReceive.Size = New System.Drawing.Size(656, 296)
-        Me.grdMaterialReceive.SortBy = EagleControlLibrary.MaterialReceiveGrid.eSortOrder.RECEIVE_DATE
+        Me.grdMaterialReceive.SortBy = EagleControlLibrary.MaterialReceiveGrid.eSortOrder.ReceiveDate
         Me.grdMaterialReceive.TabIndex = 0
         Me.grdMaterialReceive.TabStop = False
         '

@@ -246,7 +246,7 @@ Public Class frmSupplierBill
             .Database = mdiBusinessSuite.DATABASE
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
-            .ShowColumn = MaterialReceiveGrid.eGridStyle.NORMAL
+            .ShowColumn = MaterialReceiveGrid.eGridStyle.SupplierBill_Auto
             .CurrencyFormat = sCurrencyFormat
             .MaterialQuantityFormat = sMaterialQuantityFormat
             .FindByBillOrgID = mdiBusinessSuite.ORGANIZATION_ID
@@ -255,7 +255,7 @@ Public Class frmSupplierBill
             .FindByReadyToBill = MaterialReceiveGrid.eBoolean.YES
             .FindFromReceiveDate = clsNebula.取時期之開始日(mdiBusinessSuite.DATA_PERIOD)
             .FindTillReceiveDate = clsNebula.取時期之結束日(mdiBusinessSuite.DATA_PERIOD)
-            .ShowColumn = MaterialReceiveGrid.eGridStyle.NORMAL
+            .ShowColumn = MaterialReceiveGrid.eGridStyle.SupplierBill_Auto
         End With
 
         With grdSupplierBill
@@ -415,7 +415,7 @@ Public Class frmSupplierBill
     Private Sub grdMaterialReceive_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMaterialReceive.SizeChanged
         With grdMaterialReceive
             If bNotInitialize Then
-                .ShowColumn = MaterialReceiveGrid.eGridStyle.NORMAL
+                .ShowColumn = MaterialReceiveGrid.eGridStyle.SupplierBill_Auto
             End If
         End With
     End Sub
@@ -742,7 +742,7 @@ Public Class frmSupplierBill
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
                 ' When rbReverse is set, the grid columns and translations are applied again.
                 If .rbReverse Then
-                    grdMaterialReceive.ShowColumn = MaterialReceiveGrid.eGridStyle.NORMAL
+                    grdMaterialReceive.ShowColumn = MaterialReceiveGrid.eGridStyle.SupplierBill_Auto
                     grdSupplierBill.ShowColumn = SupplierBillGrid.eGridStyle.NORMAL
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
