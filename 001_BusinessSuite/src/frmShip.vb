@@ -139,11 +139,11 @@ Public Class frmShip
             Else
                 ' The checkbox state is stored under its control name, the same key read back at
                 ' load, so the list choice persists. This happens only when the close goes ahead.
-                clsEagle.維選擇(mdiBusinessSuite.ORGANIZATION_ID, chkShipSameHQ.Name, chkShipSameHQ.Checked.ToString, NONE)
+                clsEagle.維選擇(mdiBusinessSuite.ORGANIZATION_ID, chkShipSameHQ.Name, chkShipSameHQ.Checked.ToString, EagleClass.ePOP.NONE)
                 mdiBusinessSuite.FORM_OPEN_ARRAYLIST.Remove(Me.Name)
             End If
         Else
-            clsEagle.維選擇(mdiBusinessSuite.ORGANIZATION_ID, chkShipSameHQ.Name, chkShipSameHQ.Checked.ToString, NONE)
+            clsEagle.維選擇(mdiBusinessSuite.ORGANIZATION_ID, chkShipSameHQ.Name, chkShipSameHQ.Checked.ToString, EagleClass.ePOP.NONE)
             mdiBusinessSuite.FORM_OPEN_ARRAYLIST.Remove(Me.Name)
         End If
     End Sub
@@ -308,9 +308,9 @@ Public Class frmShip
         If chkShipSameHQ.Checked And bGlobalUser Then
             ' Company 0 holds the shared head office list, and the charge is stored as a fraction,
             ' so a spinner value of 5 is saved as 0.05.
-            clsEagle.增運送(0, txtShipMethod.Text, CDec(numShipFee.Text), CDec(nudShipCharge.Value / 100), txtShipNote.Text, ALL)
+            clsEagle.增運送(0, txtShipMethod.Text, CDec(numShipFee.Text), CDec(nudShipCharge.Value / 100), txtShipNote.Text, EagleClass.ePOP.ALL)
         Else
-            clsEagle.增運送(mdiBusinessSuite.ORGANIZATION_ID, txtShipMethod.Text, CDec(numShipFee.Text), CDec(nudShipCharge.Value / 100), txtShipNote.Text, ALL)
+            clsEagle.增運送(mdiBusinessSuite.ORGANIZATION_ID, txtShipMethod.Text, CDec(numShipFee.Text), CDec(nudShipCharge.Value / 100), txtShipNote.Text, EagleClass.ePOP.ALL)
         End If
 
         ' On failure the entries stay in the fields so the user can retry.
@@ -330,9 +330,9 @@ Public Class frmShip
     Private Sub btnCorrect_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles btnCorrect.Click
         If chkShipSameHQ.Checked And bGlobalUser Then
-            clsEagle.改運送(iShipID, 0, txtShipMethod.Text, CDec(numShipFee.Text), CDec(nudShipCharge.Value / 100), txtShipNote.Text, ALL)
+            clsEagle.改運送(iShipID, 0, txtShipMethod.Text, CDec(numShipFee.Text), CDec(nudShipCharge.Value / 100), txtShipNote.Text, EagleClass.ePOP.ALL)
         Else
-            clsEagle.改運送(iShipID, mdiBusinessSuite.ORGANIZATION_ID, txtShipMethod.Text, CDec(numShipFee.Text), CDec(nudShipCharge.Value / 100), txtShipNote.Text, ALL)
+            clsEagle.改運送(iShipID, mdiBusinessSuite.ORGANIZATION_ID, txtShipMethod.Text, CDec(numShipFee.Text), CDec(nudShipCharge.Value / 100), txtShipNote.Text, EagleClass.ePOP.ALL)
         End If
 
         If clsEagle.pbSuccess Then
@@ -360,7 +360,7 @@ Public Class frmShip
             MsgBoxStyle.OkCancel, .譯句子("Delete Ship Method"))
 
             If mbrOkCancel = MsgBoxResult.Ok Then
-                .刪運送(iShipID, ALL)
+                .刪運送(iShipID, EagleClass.ePOP.ALL)
 
                 If .pbSuccess Then
                     With grdShip
