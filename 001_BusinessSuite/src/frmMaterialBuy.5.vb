@@ -292,7 +292,7 @@ Partial Public Class frmMaterialBuy
 		End With
 
 	End Sub
-	Private Sub btnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub btnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdd.Click
 
 		With clsEagle
 			' Intangible items are always saved with ShipToStock False, whatever the checkbox
@@ -367,7 +367,7 @@ Partial Public Class frmMaterialBuy
 		End With
 
 	End Sub
-	Private Sub btnCorrect_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub btnCorrect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCorrect.Click
 
 		With clsEagle
 			dMaterialBalance = clsEagle.取材料庫存(iMaterialID, mdiBusinessSuite.ORGANIZATION_ID)
@@ -462,7 +462,7 @@ Partial Public Class frmMaterialBuy
 
 	End Sub
 	Private Sub btnDelete_Click(ByVal sender As Object, _
-								ByVal e As System.EventArgs)
+								ByVal e As System.EventArgs) Handles btnDelete.Click
 
 		With clsEagle
 			' Confirmation comes first. The balance below is read whatever the answer.
@@ -642,7 +642,7 @@ Partial Public Class frmMaterialBuy
 		Me.btnNext.Focus()
 
 	End Sub
-	Private Sub btnExit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub btnExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit.Click
 		Me.Close()
 	End Sub
 

@@ -1,0 +1,71 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmHowToStart
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+    Friend WithEvents txtHowToStart As System.Windows.Forms.TextBox
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Me.txtHowToStart = New System.Windows.Forms.TextBox
+        Me.btnClose = New System.Windows.Forms.Button
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.SuspendLayout()
+        '
+        'txtHowToStart
+        '
+        Me.txtHowToStart.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.txtHowToStart.BackColor = System.Drawing.SystemColors.Window
+        Me.txtHowToStart.Location = New System.Drawing.Point(8, 8)
+        Me.txtHowToStart.Multiline = True
+        Me.txtHowToStart.Name = "txtHowToStart"
+        Me.txtHowToStart.ReadOnly = True
+        Me.txtHowToStart.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.txtHowToStart.Size = New System.Drawing.Size(520, 344)
+        Me.txtHowToStart.TabIndex = 1
+        Me.txtHowToStart.TabStop = False
+        Me.txtHowToStart.Text = ""
+        '
+        'btnClose
+        '
+        Me.btnClose.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnClose.Location = New System.Drawing.Point(456, 360)
+        Me.btnClose.Name = "btnClose"
+        Me.btnClose.Size = New System.Drawing.Size(72, 24)
+        Me.btnClose.TabIndex = 0
+        Me.btnClose.Text = "Close"
+        '
+        'frmHowToStart
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.CancelButton = Me.btnClose
+        Me.ClientSize = New System.Drawing.Size(536, 392)
+        Me.Controls.Add(Me.txtHowToStart)
+        Me.Controls.Add(Me.btnClose)
+        Me.Name = "frmHowToStart"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "How To Start"
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class

@@ -1,0 +1,87 @@
+''' <summary>
+''' The built-in web browser: opens the address typed in.
+''' </summary>
+Public Class frmWebBrowser
+    Inherits System.Windows.Forms.Form
+
+#Region " Local Variable "
+    Private clsEagle As New EagleClass
+    Private clsNebula As New NebulaClassLibrary.NebulaClass
+    Private clsMDI As New clsMDIClass
+
+    Private ctlForm As Control
+    Private ctlContainer As Control
+#End Region
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+    End Sub
+
+#Region "  Procedure for Form setting "
+    Private Sub sbrApplyOption()
+        With clsEagle
+            .ServerName = mdiBusinessSuite.SERVER_NAME
+            .Database = mdiBusinessSuite.DATABASE
+            .UserID = mdiBusinessSuite.USER_ID
+            .Password = mdiBusinessSuite.PASSWORD
+            .Translate = mdiBusinessSuite.TRANSLATE_DATASET
+        End With
+
+        With clsMDI
+            .ServerName = mdiBusinessSuite.SERVER_NAME
+            .Database = mdiBusinessSuite.DATABASE
+            .UserID = mdiBusinessSuite.USER_ID
+            .Password = mdiBusinessSuite.PASSWORD
+            If mdiBusinessSuite.TRANSLATE_DATASET IsNot Nothing Then .翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
+            .HelpTipDataSet = mdiBusinessSuite.HELPTIP_DATASET
+        End With
+    End Sub
+
+    Private Sub sbrControlSetting()
+        For Each ctlForm In Me.Controls
+            Call sbrScanControl(ctlForm)
+        Next
+    End Sub
+
+    Private Sub sbrScanControl(ByVal ctlAllControl As Control)
+        With ctlAllControl
+            ToolTip1.SetToolTip(ctlAllControl, clsEagle.譯句子(clsMDI.載幫助(Me.Name, .Name)))
+            If Array.IndexOf(clsMDI.ContainerType, ctlAllControl.GetType) >= 0 Then
+                For Each ctlContainer In ctlAllControl.Controls
+                    Call sbrScanControl(ctlContainer)
+                Next
+            End If
+        End With
+    End Sub
+#End Region
+
+#Region " Form Event "
+    Private Sub frmWebBrowser_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Call sbrApplyOption()
+        If mdiBusinessSuite.SHOW_TOOL_TIP Then Call sbrControlSetting()
+
+        Call sbrDataGuard()
+    End Sub
+
+    Private Sub frmWebBrowser_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        mdiBusinessSuite.FORM_OPEN_ARRAYLIST.Remove(Me.Name)
+    End Sub
+
+    Private Sub txtAddress_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAddress.TextChanged
+        Call sbrDataGuard()
+    End Sub
+
+    Private Sub btnGo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGo.Click
+        webMain.Navigate(Trim(txtAddress.Text))
+    End Sub
+#End Region
+
+    Private Sub sbrDataGuard()
+        btnGo.Enabled = Trim(txtAddress.Text) <> ""
+    End Sub
+
+End Class
