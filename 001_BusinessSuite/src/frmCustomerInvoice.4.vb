@@ -255,7 +255,7 @@ Partial Public Class frmCustomerInvoice
                 ' When the invoice grid has no product name, the delivery grid's name is shown
                 ' instead.
                 If grdCustomerInvoice.psProductNameNo = "" Then
-                    .Text = grdDeliveryOrder.psProductNameNo()
+                    .Text = grdDeliveryOrder.psProductNameNo
                 Else
                     .Text = grdCustomerInvoice.psProductNameNo()
                 End If

@@ -5,7 +5,7 @@ Partial Public Class frmCustomerOrder
 #End Region
 
     Private Sub sbrVariable()
-        If DESIGN Then
+        If mdiBusinessSuite.DESIGN Then
             Me.Text = "OrdInstID:" & fcbOrderNo.SelectedValue & "  CusID:" & fcbCustomerWithOfferOrder.SelectedValue & "  PrdID:" & iProductID & "  OrdID:" & iOrderID & "  OfrID:" & iOfferID & "  Price:" & iPriceID & "   Emp:" & EMPLOYEE_ID & "   Org:" & ORGANIZATION_ID & "  Total Del:" & dDeliveryQuantity.ToString
         End If
     End Sub

@@ -609,27 +609,27 @@ Public Class frmDeliveryOrder
                         If dProductBalance >= .pdOrderBalance Then
                             If bOrderInDelivery Then
                                 numDeliveryQuantity.NumberMax = dDeliveryQuantity + .pdOrderBalance
-                                numDeliveryQuantity.Digit = Format(dDeliveryQuantity, sProductQuantityFormat)
+                                numDeliveryQuantity.Digit = Strings.Format(dDeliveryQuantity, sProductQuantityFormat)
                             Else
                                 numDeliveryQuantity.NumberMax = .pdOrderBalance
-                                numDeliveryQuantity.Digit = Format(.pdOrderBalance, sProductQuantityFormat)
+                                numDeliveryQuantity.Digit = Strings.Format(.pdOrderBalance, sProductQuantityFormat)
                             End If
                         Else
                             If bOrderInDelivery Then
                                 numDeliveryQuantity.NumberMax = dDeliveryQuantity + dProductBalance
-                                numDeliveryQuantity.Digit = Format(dDeliveryQuantity, sProductQuantityFormat)
+                                numDeliveryQuantity.Digit = Strings.Format(dDeliveryQuantity, sProductQuantityFormat)
                             Else
                                 numDeliveryQuantity.NumberMax = dProductBalance
-                                numDeliveryQuantity.Digit = Format(dProductBalance, sProductQuantityFormat)
+                                numDeliveryQuantity.Digit = Strings.Format(dProductBalance, sProductQuantityFormat)
                             End If
                         End If
                     Else
                         If bOrderInDelivery Then
                             numDeliveryQuantity.NumberMax = dDeliveryQuantity + .pdOrderBalance
-                            numDeliveryQuantity.Digit = Format(dDeliveryQuantity, sProductQuantityFormat)
+                            numDeliveryQuantity.Digit = Strings.Format(dDeliveryQuantity, sProductQuantityFormat)
                         Else
                             numDeliveryQuantity.NumberMax = .pdOrderBalance
-                            numDeliveryQuantity.Digit = Format(.pdOrderBalance, sProductQuantityFormat)
+                            numDeliveryQuantity.Digit = Strings.Format(.pdOrderBalance, sProductQuantityFormat)
                         End If
                     End If
                 End If
@@ -670,7 +670,7 @@ Public Class frmDeliveryOrder
         With numDeliveryQuantity
             ' Reformats to the organisation's quantity format only when the text is a valid
             ' number.
-            If .IsNumber Then .Text = Format(CType(.Text, Decimal), sProductQuantityFormat)
+            If .IsNumber Then .Text = Strings.Format(CType(.Text, Decimal), sProductQuantityFormat)
         End With
     End Sub
 
@@ -814,7 +814,7 @@ Public Class frmDeliveryOrder
         With numDeliveryQuantity
             ' The cap is lifted until an order row sets a real one.
             .NumberMax = 9999999999999999.99D
-            .Digit = Format(0, sProductQuantityFormat)
+            .Digit = Strings.Format(0, sProductQuantityFormat)
         End With
         batReloadView_grdCustomerOrderByCustomerShip_ViewOrderInst()
         batReload_grdDeliveryOrderByDeliveryInst()
@@ -1372,27 +1372,27 @@ Public Class frmDeliveryOrder
                     If dProductBalance >= .pdOrderBalance Then
                         If bOrderInDelivery Then
                             numDeliveryQuantity.NumberMax = dDeliveryQuantity + .pdOrderBalance
-                            numDeliveryQuantity.Digit = Format(dDeliveryQuantity, sProductQuantityFormat)
+                            numDeliveryQuantity.Digit = Strings.Format(dDeliveryQuantity, sProductQuantityFormat)
                         Else
                             numDeliveryQuantity.NumberMax = .pdOrderBalance
-                            numDeliveryQuantity.Digit = Format(.pdOrderBalance, sProductQuantityFormat)
+                            numDeliveryQuantity.Digit = Strings.Format(.pdOrderBalance, sProductQuantityFormat)
                         End If
                     Else
                         If bOrderInDelivery Then
                             numDeliveryQuantity.NumberMax = dDeliveryQuantity + dProductBalance
-                            numDeliveryQuantity.Digit = Format(dDeliveryQuantity, sProductQuantityFormat)
+                            numDeliveryQuantity.Digit = Strings.Format(dDeliveryQuantity, sProductQuantityFormat)
                         Else
                             numDeliveryQuantity.NumberMax = dProductBalance
-                            numDeliveryQuantity.Digit = Format(dProductBalance, sProductQuantityFormat)
+                            numDeliveryQuantity.Digit = Strings.Format(dProductBalance, sProductQuantityFormat)
                         End If
                     End If
                 Else
                     If bOrderInDelivery Then
                         numDeliveryQuantity.NumberMax = dDeliveryQuantity + .pdOrderBalance
-                        numDeliveryQuantity.Digit = Format(dDeliveryQuantity, sProductQuantityFormat)
+                        numDeliveryQuantity.Digit = Strings.Format(dDeliveryQuantity, sProductQuantityFormat)
                     Else
                         numDeliveryQuantity.NumberMax = .pdOrderBalance
-                        numDeliveryQuantity.Digit = Format(.pdOrderBalance, sProductQuantityFormat)
+                        numDeliveryQuantity.Digit = Strings.Format(.pdOrderBalance, sProductQuantityFormat)
                     End If
                 End If
             End If
@@ -1401,7 +1401,7 @@ Public Class frmDeliveryOrder
             bContainVariance = clsEagle.查產品交貨含交貨不符(fcbDeliveryNo.SelectedValue, iOrderID)
 
             pnlProductNameNo.Text = clsEagle.譯縮寫("Product: ") & .psProductNameNo
-            pnlStock.Text = clsEagle.譯縮寫("Stock: ") & Format(dProductBalance, sProductQuantityFormat)
+            pnlStock.Text = clsEagle.譯縮寫("Stock: ") & Strings.Format(dProductBalance, sProductQuantityFormat)
             pnlUnit.Text = clsEagle.譯縮寫("Unit: ") & .psUnitSign
         End With
         bItemChanged = False
@@ -1440,14 +1440,14 @@ Public Class frmDeliveryOrder
                 If chkShipFromStock.Checked And Not bIntangibleItem Then
                     If dProductBalance >= .pdOrderBalance Then
                         numDeliveryQuantity.NumberMax = .pdOrderQuantity
-                        numDeliveryQuantity.Digit = Format(dDeliveryQuantity, sProductQuantityFormat)
+                        numDeliveryQuantity.Digit = Strings.Format(dDeliveryQuantity, sProductQuantityFormat)
                     Else
                         numDeliveryQuantity.NumberMax = dDeliveryQuantity + dProductBalance
-                        numDeliveryQuantity.Digit = Format(dDeliveryQuantity, sProductQuantityFormat)
+                        numDeliveryQuantity.Digit = Strings.Format(dDeliveryQuantity, sProductQuantityFormat)
                     End If
                 Else
                     numDeliveryQuantity.NumberMax = .pdOrderQuantity
-                    numDeliveryQuantity.Digit = Format(dDeliveryQuantity, sProductQuantityFormat)
+                    numDeliveryQuantity.Digit = Strings.Format(dDeliveryQuantity, sProductQuantityFormat)
                 End If
             Else
                 If bWarehousingLic Then chkShipFromStock.Checked = bOptionShipFromStock
@@ -1460,7 +1460,7 @@ Public Class frmDeliveryOrder
             bInvoiceDone = .pbInvoiceDone
             If .VisibleRowCount > 0 Then
                 pnlProductNameNo.Text = clsEagle.譯縮寫("Product: ") & .psProductNameNo
-                pnlStock.Text = clsEagle.譯縮寫("Stock: ") & Format(dProductBalance, sProductQuantityFormat)
+                pnlStock.Text = clsEagle.譯縮寫("Stock: ") & Strings.Format(dProductBalance, sProductQuantityFormat)
                 pnlUnit.Text = clsEagle.譯縮寫("Unit:") & .psUnitSign
             End If
         End With

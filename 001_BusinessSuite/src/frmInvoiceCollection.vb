@@ -39,8 +39,8 @@ Public Class frmInvoiceCollection
         If mdiBusinessSuite.DESIGN Then
             Me.Text = "Chg'd:" & CStr(bDataChanged) & _
                       "   Org:" & CStr(mdiBusinessSuite.ORGANIZATION_ID) & _
-                      "  Max:" & Format(Me.numCollectAmount.NumberMax, sCurrencyFormat) & _
-                      "  Min:" & Format(Me.numCollectAmount.NumberMin, sCurrencyFormat)
+                      "  Max:" & Strings.Format(Me.numCollectAmount.NumberMax, sCurrencyFormat) & _
+                      "  Min:" & Strings.Format(Me.numCollectAmount.NumberMin, sCurrencyFormat)
         End If
     End Sub
 #End Region
@@ -95,8 +95,8 @@ Public Class frmInvoiceCollection
             .UserID = mdiBusinessSuite.USER_ID
             .Password = mdiBusinessSuite.PASSWORD
             .DisplayField = FieldName
-            .FindByCompanyGroup = Customer
-            .FindByDisconMasters = Hide
+            .FindByCompanyGroup = EagleControlLibrary.FieldComboBox.eCompanyGroup.Customer
+            .FindByDisconMasters = EagleControlLibrary.FieldComboBox.eBoolean.No
             .FindByMasterORGANIZATION_IDs = mdiBusinessSuite.ORGANIZATION_ID
             .DisplayField = FieldName
             .LoadDataSet()
@@ -108,8 +108,8 @@ Public Class frmInvoiceCollection
             .Password = mdiBusinessSuite.PASSWORD
             .DisplayField = CompanyNameBranch
             .FindByORGANIZATION_ID = mdiBusinessSuite.ORGANIZATION_ID
-            .FindByPrint = Show
-            .FindByDone = Hide
+            .FindByPrint = EagleControlLibrary.FieldComboBox.eBoolean.Yes
+            .FindByDone = EagleControlLibrary.FieldComboBox.eBoolean.No
             .DisplayField = CompanyNameBranch
             .LoadDataSet()
             .ViewOrCustomerIDZero = True
@@ -296,7 +296,7 @@ Public Class frmInvoiceCollection
     Private Sub numCollectAmount_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles numCollectAmount.LostFocus
         'To solve issue when User move from numReceivedAmount to another textbox not support Strerr
         'Allow system check the amount overflow using TextChanged and CusDesc_Error 
-        If Me.numCollectAmount.IsNumber = True Then Me.numCollectAmount.Text = Format(CDec(Me.numCollectAmount.Text), sCurrencyFormat)
+        If Me.numCollectAmount.IsNumber = True Then Me.numCollectAmount.Text = Strings.Format(CDec(Me.numCollectAmount.Text), sCurrencyFormat)
     End Sub
     ''' <summary>
     ''' No bNotInitialize guard is applied here. Reloading the customer list with done entries shown
@@ -304,13 +304,13 @@ Public Class frmInvoiceCollection
     ''' </summary>
     Private Sub chkCollectedInvoice_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkCollectionDone.CheckedChanged
         'To shift the type of Invoice Found
-        Me.numCollectAmount.Text = Format(0, sCurrencyFormat)
+        Me.numCollectAmount.Text = Strings.Format(0, sCurrencyFormat)
         'Avoid customer become Zero as Collection Done more than Collection Remaining
         With Me.fcbCustomerWithInvoice
             If Me.chkCollectionDone.Checked Then
-                .FindByDone = Show
+                .FindByDone = EagleControlLibrary.FieldComboBox.eBoolean.Yes
             Else
-                .FindByDone = Hide
+                .FindByDone = EagleControlLibrary.FieldComboBox.eBoolean.No
             End If
             .DisplayField = CompanyNameBranch
             .LoadDataSet()
@@ -450,7 +450,7 @@ Public Class frmInvoiceCollection
             Me.pnlCurrency.Text = .譯縮寫("Currency: ")
         End With
         With Me.numCollectAmount
-            .Digit = Format(0, sCurrencyFormat)
+            .Digit = Strings.Format(0, sCurrencyFormat)
         End With
     End Sub
 #End Region
@@ -602,7 +602,7 @@ Public Class frmInvoiceCollection
                     .rmInstAmount = Me.mInvoiceInstAmountAfterDeposit
                     '* PASS THE BALANCE DEPOSIT *
                     .rdInstDepositUsed = Me.mInvoiceInstDepositUsed
-                    .pnlGrandTotal.Text = Me.clsEagle.譯句子("Grand Total: ") & Format(Me.mInvoiceInstAmountAfterDeposit, sCurrencyFormat)
+                    .pnlGrandTotal.Text = Me.clsEagle.譯句子("Grand Total: ") & Strings.Format(Me.mInvoiceInstAmountAfterDeposit, sCurrencyFormat)
                     .pnlCurrency.Text = Me.clsEagle.譯句子("Currency: ") & Me.clsEagle.取貨幣名稱(Me.iCustomerCurID)
                     .ShowDialog()
                     '- UPDATE GRID AND SUMMARY AFTER RETURN FROM CAPTURING INSTALMENT
@@ -670,15 +670,15 @@ Public Class frmInvoiceCollection
                     .NumberMax = Me.mInvoiceInstAmount
                     .NumberMin = 0
                 End If
-                .Digit = Format(Me.mInvoiceInstAmount, sCurrencyFormat)
+                .Digit = Strings.Format(Me.mInvoiceInstAmount, sCurrencyFormat)
             End With
             '* CALCULATE EXCHANGE TOLARANCE *
             mAdjustmentLimit = Me.clsEagle.算兌換率調整值(Me.clsEagle.算日期之貨幣兌換率(mdiBusinessSuite.CURRENCY_ID, Me.iCustomerCurID, .pyCollectionDate), Me.iCurrencyDecimal, 3)
 
-            Me.pnlInvoiceInstAmount.Text = Me.clsEagle.譯縮寫("Invoice Amount: ") & Format(Me.mInvoiceInstAmount, sCurrencyFormat)
-            Me.pnlInvoiceInstDeposit.Text = Me.clsEagle.譯縮寫("Deposit Used: ") & Format(Me.mInvoiceInstDepositUsed, sCurrencyFormat)
-            Me.pnlInvoiceInstReceived.Text = Me.clsEagle.譯縮寫("Invoice Received: ") & Format(Me.mInvoiceInstNormalReceived, sCurrencyFormat)
-            Me.pnlInvoiceInstBalance.Text = Me.clsEagle.譯縮寫("Invoice Balance: ") & Format(.pmInvoiceInstBalance, sCurrencyFormat)
+            Me.pnlInvoiceInstAmount.Text = Me.clsEagle.譯縮寫("Invoice Amount: ") & Strings.Format(Me.mInvoiceInstAmount, sCurrencyFormat)
+            Me.pnlInvoiceInstDeposit.Text = Me.clsEagle.譯縮寫("Deposit Used: ") & Strings.Format(Me.mInvoiceInstDepositUsed, sCurrencyFormat)
+            Me.pnlInvoiceInstReceived.Text = Me.clsEagle.譯縮寫("Invoice Received: ") & Strings.Format(Me.mInvoiceInstNormalReceived, sCurrencyFormat)
+            Me.pnlInvoiceInstBalance.Text = Me.clsEagle.譯縮寫("Invoice Balance: ") & Strings.Format(.pmInvoiceInstBalance, sCurrencyFormat)
         End With
         bToTextSub = False
     End Sub

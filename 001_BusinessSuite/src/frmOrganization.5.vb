@@ -253,13 +253,13 @@ Partial Public Class frmOrganization
                         ' Communication must be written before Company, because 增公司 needs
                         ' iCommunicationID.
                         If iCommunicationID = Nothing Then
-                            clsEagle.增通訊(txtPlace.Text, txtPostalCode.Text, fcbCityName.SelectedValue, fcbStateName.SelectedValue, fcbCountryName.SelectedValue, txtWebSite.Text, txtPhoneNo.Text, txtHandphone.Text, txtFaxNo.Text, txtEmail.Text, tMailAddress, afbAddressFormat.SelectedIndex, ePOP.SYSTEM)
+                            clsEagle.增通訊(txtPlace.Text, txtPostalCode.Text, fcbCityName.SelectedValue, fcbStateName.SelectedValue, fcbCountryName.SelectedValue, txtWebSite.Text, txtPhoneNo.Text, txtHandphone.Text, txtFaxNo.Text, txtEmail.Text, tMailAddress, afbAddressFormat.SelectedIndex, EagleClass.ePOP.SYSTEM)
                             iCommunicationID = clsEagle.piCommunicationID
                         Else
-                            clsEagle.改通訊(iCommunicationID, txtPlace.Text, txtPostalCode.Text, fcbCityName.SelectedValue, fcbStateName.SelectedValue, fcbCountryName.SelectedValue, txtWebSite.Text, txtPhoneNo.Text, txtHandphone.Text, txtFaxNo.Text, txtEmail.Text, tMailAddress, afbAddressFormat.SelectedIndex, ePOP.SYSTEM)
+                            clsEagle.改通訊(iCommunicationID, txtPlace.Text, txtPostalCode.Text, fcbCityName.SelectedValue, fcbStateName.SelectedValue, fcbCountryName.SelectedValue, txtWebSite.Text, txtPhoneNo.Text, txtHandphone.Text, txtFaxNo.Text, txtEmail.Text, tMailAddress, afbAddressFormat.SelectedIndex, EagleClass.ePOP.SYSTEM)
                         End If
                         sSupportName = "Company"
-                        clsEagle.增公司(iCommunicationID, fcbFieldName.SelectedValue, txtOrganizationCode.Text, dcbOrganizationName.Text, dcbOrganizationBranch.Text, txtRegistrationNo.Text, txtOrganizationNote.Text, chkDisconOrganization.Checked, ePOP.SYSTEM)
+                        clsEagle.增公司(iCommunicationID, fcbFieldName.SelectedValue, txtOrganizationCode.Text, dcbOrganizationName.Text, dcbOrganizationBranch.Text, txtRegistrationNo.Text, txtOrganizationNote.Text, chkDisconOrganization.Checked, EagleClass.ePOP.SYSTEM)
                         iCompanyID = clsEagle.piCompanyID
                     Catch ex As Exception
                         MsgBox(clsEagle.譯句子(sSupportName) & vbCrLf & ex.Message)
@@ -268,9 +268,9 @@ Partial Public Class frmOrganization
                 Else
                     Try
                         sSupportName = "Communication"
-                        clsEagle.改通訊(iCommunicationID, txtPlace.Text, txtPostalCode.Text, fcbCityName.SelectedValue, fcbStateName.SelectedValue, fcbCountryName.SelectedValue, txtWebSite.Text, txtPhoneNo.Text, txtHandphone.Text, txtFaxNo.Text, txtEmail.Text, tMailAddress, afbAddressFormat.SelectedIndex, ePOP.SYSTEM)
+                        clsEagle.改通訊(iCommunicationID, txtPlace.Text, txtPostalCode.Text, fcbCityName.SelectedValue, fcbStateName.SelectedValue, fcbCountryName.SelectedValue, txtWebSite.Text, txtPhoneNo.Text, txtHandphone.Text, txtFaxNo.Text, txtEmail.Text, tMailAddress, afbAddressFormat.SelectedIndex, EagleClass.ePOP.SYSTEM)
                         sSupportName = "Company"
-                        clsEagle.改公司(iCompanyID, iCommunicationID, fcbFieldName.SelectedValue, txtOrganizationCode.Text, dcbOrganizationName.Text, dcbOrganizationBranch.Text, txtRegistrationNo.Text, txtOrganizationNote.Text, chkDisconOrganization.Checked, False, ePOP.SYSTEM)
+                        clsEagle.改公司(iCompanyID, iCommunicationID, fcbFieldName.SelectedValue, txtOrganizationCode.Text, dcbOrganizationName.Text, dcbOrganizationBranch.Text, txtRegistrationNo.Text, txtOrganizationNote.Text, chkDisconOrganization.Checked, False, EagleClass.ePOP.SYSTEM)
                     Catch ex As Exception
                         MsgBox(clsEagle.譯句子(sSupportName) & vbCrLf & ex.Message)
                         bErrorCaught = True
@@ -287,7 +287,7 @@ Partial Public Class frmOrganization
                                     .變長度為點(nudAccreditorWidth.Value, sMeasurement), .變長度為點(nudAccreditorHeight.Value, sMeasurement), _
                                     .變長度為點(nudCertificationBodyWidth.Value, sMeasurement), .變長度為點(nudCertificationBodyHeight.Value, sMeasurement), _
                                     .變長度為點(nudTradeMarkWidth.Value, sMeasurement), .變長度為點(nudTradeMarkHeight.Value, sMeasurement), _
-                                    ePOP.ALL)
+                                    EagleClass.ePOP.ALL)
                 End With
                 ' Every step after this runs only if the organization write succeeded. On failure
                 ' the form keeps its data and bDataChanged stays as it was.
@@ -295,7 +295,7 @@ Partial Public Class frmOrganization
                     ' Uses the ID of the organization just added, read back from clsEagle. The
                     ' checkbox Name is passed as the key, so renaming the control changes what is
                     ' stored.
-                    clsEagle.維選擇(clsEagle.piOrganizationID, chkLetterHeadImage.Name, chkLetterHeadImage.Checked, ePOP.SYSTEM)
+                    clsEagle.維選擇(clsEagle.piOrganizationID, chkLetterHeadImage.Name, chkLetterHeadImage.Checked, EagleClass.ePOP.SYSTEM)
 
                     ' The list is reloaded only when a new name or branch was typed, which avoids
                     ' a reload on every save.
@@ -336,9 +336,9 @@ Partial Public Class frmOrganization
                 sSupportName = "Communication"
                 ' Updates by the IDs loaded into this form. Communication goes first, matching the
                 ' order used in btnAdd_Click.
-                clsEagle.改通訊(iCommunicationID, txtPlace.Text, txtPostalCode.Text, fcbCityName.SelectedValue, fcbStateName.SelectedValue, fcbCountryName.SelectedValue, txtWebSite.Text, txtPhoneNo.Text, txtHandphone.Text, txtFaxNo.Text, txtEmail.Text, tMailAddress, afbAddressFormat.SelectedIndex, ePOP.SYSTEM)
+                clsEagle.改通訊(iCommunicationID, txtPlace.Text, txtPostalCode.Text, fcbCityName.SelectedValue, fcbStateName.SelectedValue, fcbCountryName.SelectedValue, txtWebSite.Text, txtPhoneNo.Text, txtHandphone.Text, txtFaxNo.Text, txtEmail.Text, tMailAddress, afbAddressFormat.SelectedIndex, EagleClass.ePOP.SYSTEM)
                 sSupportName = "Company"
-                clsEagle.改公司(iCompanyID, iCommunicationID, fcbFieldName.SelectedValue, txtOrganizationCode.Text, dcbOrganizationName.Text, dcbOrganizationBranch.Text, txtRegistrationNo.Text, txtOrganizationNote.Text, chkDisconOrganization.Checked, False, ePOP.SYSTEM)
+                clsEagle.改公司(iCompanyID, iCommunicationID, fcbFieldName.SelectedValue, txtOrganizationCode.Text, dcbOrganizationName.Text, dcbOrganizationBranch.Text, txtRegistrationNo.Text, txtOrganizationNote.Text, chkDisconOrganization.Checked, False, EagleClass.ePOP.SYSTEM)
             Catch ex As Exception
                 MsgBox(clsEagle.譯句子(sSupportName) & vbCrLf & ex.Message)
                 bErrorCaught = True
@@ -354,13 +354,13 @@ Partial Public Class frmOrganization
                                 .變長度為點(nudAccreditorWidth.Value, sMeasurement), .變長度為點(nudAccreditorHeight.Value, sMeasurement), _
                                 .變長度為點(nudCertificationBodyWidth.Value, sMeasurement), .變長度為點(nudCertificationBodyHeight.Value, sMeasurement), _
                                 .變長度為點(nudTradeMarkWidth.Value, sMeasurement), .變長度為點(nudTradeMarkHeight.Value, sMeasurement), _
-                                ePOP.ALL)
+                                EagleClass.ePOP.ALL)
             End With
 
             If clsEagle.pbSuccess = True Then
                 ' Here the form's own iOrganizationID is used, because correcting does not create
                 ' a new ID.
-                clsEagle.維選擇(iOrganizationID, chkLetterHeadImage.Name, chkLetterHeadImage.Checked, ePOP.SYSTEM)
+                clsEagle.維選擇(iOrganizationID, chkLetterHeadImage.Name, chkLetterHeadImage.Checked, EagleClass.ePOP.SYSTEM)
 
                 If Not dcbOrganizationName.Items.Contains(dcbOrganizationName.Text) Then
                     dcbOrganizationName.LoadDistinctData()
@@ -396,7 +396,7 @@ Partial Public Class frmOrganization
             Exit Sub
         Else
             ' Cancel exits before anything is deleted.
-            clsEagle.刪組織(iOrganizationID, iCompanyID, ePOP.ALL)
+            clsEagle.刪組織(iOrganizationID, iCompanyID, EagleClass.ePOP.ALL)
 
             If clsEagle.pbSuccess = True Then
                 With grdOrganization

@@ -83,7 +83,7 @@ Partial Public Class frmProductOffer
     With numProductFee
       .ReadOnly = Not CBool(clsEagle.取選擇值("chkProductFee", mdiBusinessSuite.ORGANIZATION_ID))
       mProductFee = CDec(clsEagle.取選擇值("numFee", mdiBusinessSuite.ORGANIZATION_ID))
-      .Text = Format(mProductFee, sCurrencyFormat)
+      .Text = Strings.Format(mProductFee, sCurrencyFormat)
     End With
 
     With nudOfferTax
@@ -341,7 +341,7 @@ Partial Public Class frmProductOffer
     dtePriceWEFrom.Value = dteOfferDate.Value
 
     grdProduct.CaptionText = clsEagle.譯句子("Average Product Cost: ") & sCurrencySymbol & _
-      Format(clsEagle.算今日產品成本(iProductID, iCurrencyID, mdiBusinessSuite.ORGANIZATION_ID), sCurrencyFormat)
+      Strings.Format(clsEagle.算今日產品成本(iProductID, iCurrencyID, mdiBusinessSuite.ORGANIZATION_ID), sCurrencyFormat)
 
     pnlCurrency.Text = clsEagle.譯縮寫("Currency: ")
     pnlOfferValidTill.Text = clsEagle.譯縮寫("Valid till: ")
@@ -506,7 +506,7 @@ Partial Public Class frmProductOffer
         iCurrencyID = .piCurrencyID
         sCurrencySymbol = .取貨幣符號(iCurrencyID)
         grdProduct.CaptionText = .譯句子("Average Product Cost: ") & sCurrencySymbol & _
-          Format(.算今日產品成本(iProductID, iCurrencyID, mdiBusinessSuite.ORGANIZATION_ID), sCurrencyFormat)
+          Strings.Format(.算今日產品成本(iProductID, iCurrencyID, mdiBusinessSuite.ORGANIZATION_ID), sCurrencyFormat)
         pnlCurrency.Text = .譯縮寫("Currency: ") & .取貨幣名稱(iCurrencyID)
         fcbPaymentMode.SelectedValue = .piPaymentID
       End With

@@ -21,7 +21,7 @@ Partial Public Class frmProductSale
 
 
         ' The caption shows internal ids and change flags only when DESIGN is on.
-        If DESIGN Then
+        If mdiBusinessSuite.DESIGN Then
 
             Me.Text = "PrdID:" & iProductID.ToString & _
                                     "  SalID:" & iSaleID.ToString & _

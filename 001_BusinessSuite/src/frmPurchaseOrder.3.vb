@@ -13,7 +13,7 @@ Partial Public Class frmPurchaseOrder
     Private Sub sbrVariable()
         ' Only with DESIGN set does the title bar show the current IDs and flags. Otherwise this
         ' has no effect.
-        If DESIGN Then
+        If mdiBusinessSuite.DESIGN Then
             Me.Text = "PurIst:" & fcbPurchaseNo.SelectedValue & "  " _
                     & "Sup:" & fcbSupplierWithQuotePurchase.SelectedValue & "  " _
                     & "Mat:" & iMaterialID & "  " _

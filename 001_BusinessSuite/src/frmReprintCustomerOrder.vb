@@ -45,25 +45,25 @@ Partial Public Class frmReprintCustomerOrder
 
         With clsEagle
             .ServerName = SERVER_NAME
-            .Database = DATABASE
+            .Database = mdiBusinessSuite.DATABASE
             .UserID = USER_ID
-            .Password = PASSWORD
+            .Password = mdiBusinessSuite.PASSWORD
             .Translate = TRANSLATE_DATASET
         End With
 
         With clsMDI
             .ServerName = SERVER_NAME
-            .Database = DATABASE
+            .Database = mdiBusinessSuite.DATABASE
             .UserID = USER_ID
-            .Password = PASSWORD
+            .Password = mdiBusinessSuite.PASSWORD
             .HelpTipDataSet = HELPTIP_DATASET
         End With
 
         With fcbCustomerWithOrder
             .ServerName = SERVER_NAME
-            .Database = DATABASE
+            .Database = mdiBusinessSuite.DATABASE
             .UserID = USER_ID
-            .Password = PASSWORD
+            .Password = mdiBusinessSuite.PASSWORD
             .DisplayField = eField.CompanyNameBranch
             .FindByORGANIZATION_ID = ORGANIZATION_ID
             .FindByPrint = eBoolean.Yes
@@ -73,9 +73,9 @@ Partial Public Class frmReprintCustomerOrder
 
         With fcbOrderNo
             .ServerName = SERVER_NAME
-            .Database = DATABASE
+            .Database = mdiBusinessSuite.DATABASE
             .UserID = USER_ID
-            .Password = PASSWORD
+            .Password = mdiBusinessSuite.PASSWORD
             .DisplayField = eField.OrderNo
             .FindByORGANIZATION_ID = ORGANIZATION_ID
             .FindByPrint = eBoolean.Yes

@@ -360,7 +360,7 @@ Public Class frmVoucher : Inherits System.Windows.Forms.Form
         If numVoucherAmount.IsNumber Then
             ' Rewrites the amount with the configured decimals, e.g. with 2 decimals 1234.5
             ' becomes 1,234.50 (separators follow the current culture).
-            numVoucherAmount.Text = Format(CDec(numVoucherAmount.Text), sCurrencyFormat)
+            numVoucherAmount.Text = Strings.Format(CDec(numVoucherAmount.Text), sCurrencyFormat)
         End If
     End Sub
 
@@ -528,7 +528,7 @@ Public Class frmVoucher : Inherits System.Windows.Forms.Form
         dteVoucherDate.Value = Today
         txtVoucherAddress.ResetText()
         txtVoucherNote.ResetText()
-        numVoucherAmount.Text = Format(0, sCurrencyFormat)
+        numVoucherAmount.Text = Strings.Format(0, sCurrencyFormat)
         ' When opened for a transaction, the attention list and text come back to what the caller
         ' supplied.
         If riTransactID > 0 Then
@@ -817,7 +817,7 @@ Public Class frmVoucher : Inherits System.Windows.Forms.Form
             End If
             ' Shows whichever side is posted, e.g. debit 150 and credit 0 display as 150 with the
             ' currency format.
-            numVoucherAmount.Text = Format(.pmTransactDebit + .pmTransactCredit, sCurrencyFormat)
+            numVoucherAmount.Text = Strings.Format(.pmTransactDebit + .pmTransactCredit, sCurrencyFormat)
             ' For a new voucher the address chosen by sbrGetAddress_LoadpncMailAttention is kept.
             If iVoucherID > 0 Then
                 txtVoucherAddress.Text = .ptVoucherAddress

@@ -264,7 +264,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         End Property
     End Class
 
-    Public Class Database
+    Public Class ReportDatabase
         Public ReadOnly Tables As New Tables
     End Class
 
@@ -285,7 +285,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
     Public Class ReportDocument : Inherits System.ComponentModel.Component
 
         Private _ReportDefinition As New ReportDefinition
-        Private _Database As New Database
+        Private _Database As New ReportDatabase
         Private ReadOnly _PrintOptions As New PrintOptions
         Friend SortFields As New List(Of String)
         Friend ParameterValues As New ParameterFields
@@ -298,7 +298,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
             End Get
         End Property
 
-        Public ReadOnly Property Database() As Database
+        Public ReadOnly Property Database() As ReportDatabase
             Get
                 Return _Database
             End Get
@@ -330,7 +330,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         ''' </summary>
         Public Sub Load(ByVal sFileName As String)
             _ReportDefinition = New ReportDefinition
-            _Database = New Database
+            _Database = New ReportDatabase
             SortFields = New List(Of String)
             RecordSelectionFormula = ""
             ReportFile.Read(Me, sFileName)
