@@ -382,7 +382,7 @@ Public Class InstalmentGrid
         NoSort = 0
         DEFAULT_ = 0
         Ascending = 1
-        LastDueDate = 2
+        LastDueDate = 1
     End Enum
 
     Private osSortInstalment As String
@@ -402,8 +402,6 @@ Public Class InstalmentGrid
                     osSortInstalment = " InstalmentID "
                 Case eSortOrder.Ascending
                     osSortInstalment = " TransactDate, InstalmentID "
-                Case eSortOrder.LastDueDate
-                    osSortInstalment = " TransactDate DESC, InstalmentID DESC "
             End Select
         End Set
     End Property

@@ -378,10 +378,9 @@ Public Class TradeGridTests
             Assert.Equal(100D, .pdTransactCredit)
             Assert.Equal("monthly", .ptTransactRemitNote)
             ' The deposit is no remittance.
-            .CurrentRowIndex = 1
-            .TransferToVariable()
-            Assert.Equal(0, .piRemitID)
-            Assert.Equal(CShort(-1), .piToOrgID)
+            Dim rw As DataRow = .DataSet.Tables("dtRemittance_Transact").Rows(1)
+            Assert.Equal(0, CInt(rw("RemitID")))
+            Assert.Equal(-1, CInt(rw("ToOrgID")))
             ' No account chosen (-1): nothing.
             .FindByFromAccID = -1
             .LoadRemittance()
@@ -458,6 +457,96 @@ Public Class TradeGridTests
             ' The name view narrows the rows loaded.
             .ViewByMaterialNameNo = "nu"
             Assert.Equal(New String() {"Nut"}, Column(grd, "MaterialNameNo"))
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub CustomerInvoiceDeposit_TheOrderDepositsOfAnInvoiceAndTheirUse_AreListed()
+        Dim l As New List(Of String)(INVOICES)
+        l.Add("INSERT INTO Account (CurrencyID, OrganizationID, AccountName) VALUES (1, 1, 'Deposits')")
+        NewDatabase(Rows(l.ToArray))
+        Dim clsEagle As EagleClassLibrary.EagleClass = NewEagle()
+        Dim iDeposit, iUse As Integer
+        With clsEagle
+            ' 8.00 deposit received on order CO-1, and 3.00 of it used on invoice INV-1, as frmInstalment and
+            ' frmCustomerInvoiceInstalment write them.
+            .增交易(1, 1, 0, 0, #2/2/2024#, "DP-1", "Deposit CO-1", 0, 8, 0, 8, "", False, EagleClassLibrary.EagleClass.ePOP.THROW_EX)
+            iDeposit = .piTransactID
+            .增攤付(0, 0, 0, 1, 0, 0, 0, iDeposit, EagleClassLibrary.EagleClass.ePOP.THROW_EX)
+            .增交易(1, 1, 0, 0, #2/15/2024#, "DU-1", "Use Deposit from Order No CO-1", 3, 0, 3, 0, "used", False, EagleClassLibrary.EagleClass.ePOP.THROW_EX)
+            iUse = .piTransactID
+            .增攤付(0, 0, 0, 1, 1, 0, iUse, 0, EagleClassLibrary.EagleClass.ePOP.THROW_EX)
+        End With
+
+        Dim grdDeposit As OrderInstalmentGrid = Connect(New OrderInstalmentGrid)
+        With grdDeposit
+            .ShowColumn = OrderInstalmentGrid.eGridStyle.ForPurchaseDeposit
+            .FindByORGANIZATION_ID = 1
+            .FindByInvoiceInstID = 1
+            .LoadOrderInstalment()
+            Assert.Equal(1, .RowCount)
+            .TransferToVariable()
+            Assert.Equal(1, .piOrderInstID)
+            Assert.Equal(CShort(1), .piAccountID)
+            Assert.Equal("CO-1", .psOrderNo)
+            ' The form sums the deposits of the data set by name.
+            Dim rw As DataRow = .DataSet.Tables("dtCustomerOrder_Instalment").Rows(0)
+            Assert.Equal(1, CInt(rw("InvoiceInstID")))
+            Assert.Equal(8D, CDec(rw("TransactCredit")))
+            ' No invoice chosen (-1): nothing.
+            .FindByInvoiceInstID = -1
+            .LoadOrderInstalment()
+            Assert.Equal(0, .RowCount)
+        End With
+
+        Dim grdUsed As InstalmentGrid = Connect(New InstalmentGrid)
+        With grdUsed
+            .ShowColumn = InstalmentGrid.eGridStyle.InvoiceCollection
+            .FindByOrderInstID = -3
+            .FindByInvoiceInstID = 1
+            .LoadInstalment()
+            Assert.Equal(1, .RowCount)
+            Dim rw As DataRow = .DataSet.Tables("dtInstalment_Transact").Rows(0)
+            Assert.Equal(iUse, CInt(rw("FromTransactID")))
+            Assert.Equal(1, CInt(rw("FromAccID")))
+            Assert.Equal(3D, CDec(rw("TransactDebit")))
+            Assert.Equal("DU-1", CStr(rw("FromTransactNo")))
+            .TransferToVariable()
+            Assert.Equal("INV-1", .psInvoiceNo)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub ProductSaleGrid_TheLinesOfASale_AreListedForTheSaleEditor()
+        NewDatabase(Rows( _
+            "INSERT INTO ProductSaleInstruction (CustomerID, CurrencyID, OrganizationID, SaleNo, SaleDate) VALUES (1, 1, 1, 'S-1', '5/1/2024')", _
+            "INSERT INTO ProductSaleInstruction (CustomerID, CurrencyID, OrganizationID, SaleNo, SaleDate) VALUES (1, 1, 1, 'S-2', '5/2/2024')", _
+            "INSERT INTO ProductSale (SaleInstID, ProductID, SaleQuantity, SalePrice, SaleFee, ShipFromStock) VALUES (1, 1, 2, 6, 1, 1)", _
+            "INSERT INTO ProductSale (SaleInstID, ProductID, SaleQuantity, SalePrice) VALUES (1, 2, 3, 2)", _
+            "INSERT INTO ProductSale (SaleInstID, ProductID, SaleQuantity, SalePrice) VALUES (2, 1, 1, 6)"))
+        Dim grd As ProductSaleGrid = Connect(New ProductSaleGrid)
+        With grd
+            ' As frmProductSale sets and reloads it for sale S-1.
+            .ShowColumn = ProductSaleGrid.eGridStyle.ProductSaleItem
+            .SortBy = ProductSaleGrid.eSortOrder.ItemDescending
+            .FindByORGANIZATION_ID = 1
+            .FindFromSaleDate = #5/1/2024#
+            .FindTillSaleDate = #5/31/2024#
+            .FindBySaleInstID = 1
+            .LoadProductSale()
+            Assert.Equal(New String() {"Nut", "Bolt (B-1)"}, Column(grd, "ProductNameNo"))
+            ' The editor looks the product up in the data set by name.
+            Dim rw As DataRow = .DataSet.Tables("dtProductSale").Rows(1)
+            Assert.Equal(1, CInt(rw("ProductID")))
+            Assert.Equal(6D, CDec(rw("SalePrice")))
+            Assert.True(CBool(rw("ShipFromStock")))
+            .TransferToVariable()
+            Assert.Equal(6D, .pmSaleExtended)
+            Assert.Equal("S-1", .psSaleNo)
+            ' No sale chosen (-1): nothing.
+            .FindBySaleInstID = -1
+            .LoadProductSale()
+            Assert.Equal(0, .RowCount)
         End With
     End Sub
 
