@@ -12,7 +12,6 @@ Public Class frmIncharge
     ''' <summary>The company whose persons in charge are edited, and its communication record.</summary>
     Friend riCompanyID, riCompanyCmmID As Int32
     Dim iInchargeID, iPersonID, iCommunicationID As Int32
-    Dim iLastSaluteID As Int16
     ''' <summary>
     ''' The person's address part, kept as read so that a correction writes it back unchanged. A new
     ''' person in charge takes the company's address.
@@ -71,8 +70,9 @@ Public Class frmIncharge
             .Password = mdiBusinessSuite.PASSWORD
             .ShowColumn = EagleControlLibrary.InchargeGrid.eGridStyle.Particular
             .FindByMasterORGANIZATION_IDs = -2
-            ' Only the persons in charge at this company, the discontinued ones too.
-            .FindByCompanyID = riCompanyID
+            ' Only the persons in charge at this company, the discontinued ones too; with no
+            ' company yet, -1 shows none.
+            If riCompanyID = 0 Then .FindByCompanyID = -1 Else .FindByCompanyID = riCompanyID
             .FindByDisconPerson = EagleControlLibrary.InchargeGrid.eBoolean.None
             .ShowColumn = EagleControlLibrary.InchargeGrid.eGridStyle.Particular
         End With
@@ -250,7 +250,13 @@ Public Class frmIncharge
                 tPersonNote = .ptPersonNote
                 iCommunicationID = .piCommunicationID
             End With
-            sbrReadCommunication(iCommunicationID)
+            sbrReadAddress(iCommunicationID)
+            With clsEagle
+                txtPhoneNo.Text = .psPhoneNo
+                txtHandphone.Text = .psHandphone
+                txtFaxNo.Text = .psFaxNo
+                txtEmail.Text = .psEmail
+            End With
         Else
             batReset()
         End If
@@ -259,8 +265,8 @@ Public Class frmIncharge
         bToTextSub = False
     End Sub
 
-    ''' <summary>Keeps the address part of a communication record and shows its numbers.</summary>
-    Private Sub sbrReadCommunication(ByVal iReadCommunicationID As Int32)
+    ''' <summary>Reads a communication record and keeps its address part.</summary>
+    Private Sub sbrReadAddress(ByVal iReadCommunicationID As Int32)
         With clsEagle
             .讀通訊(iReadCommunicationID)
             tPlace = .ptPlace
@@ -271,10 +277,6 @@ Public Class frmIncharge
             sWebSite = .psWebSite
             tMailAddress = .ptMailAddress
             iAddressFormat = .piAddressFormat
-            txtPhoneNo.Text = .psPhoneNo
-            txtHandphone.Text = .psHandphone
-            txtFaxNo.Text = .psFaxNo
-            txtEmail.Text = .psEmail
         End With
     End Sub
 
@@ -314,19 +316,15 @@ Public Class frmIncharge
         Try
             With fcbSaluteName
                 sSupportName = "Salute"
-                iLastSaluteID = CShort(.SelectedValue)
+                ' The list is reloaded only when the name was new; the ID is selected either way.
                 clsEagle.增尊稱(.Text, EagleClass.ePOP.SYSTEM)
-                If clsEagle.pbSuccess Then
-                    .LoadDataSet()
-                    .SelectedValue = clsEagle.piSaluteID
-                Else
-                    .SelectedValue = iLastSaluteID
-                End If
+                If clsEagle.pbSuccess Then .LoadDataSet()
+                .SelectedValue = clsEagle.piSaluteID
             End With
 
             sSupportName = "Communication"
             If iCommunicationID = 0 Then
-                sbrReadCommunication(riCompanyCmmID)
+                sbrReadAddress(riCompanyCmmID)
                 clsEagle.增通訊(tPlace, sPostalCode, iCityID, iStateID, iCountryID, sWebSite, _
                                 txtPhoneNo.Text, txtHandphone.Text, txtFaxNo.Text, txtEmail.Text, _
                                 tMailAddress, iAddressFormat, EagleClass.ePOP.SYSTEM)
@@ -368,13 +366,15 @@ Public Class frmIncharge
     End Sub
 
     Private Sub batReload_grdIncharge(ByVal bLastRow As Boolean)
+        Dim iLastRow As Integer
         With grdIncharge
+            iLastRow = .CurrentRowIndex
             .LoadIncharge()
             If .VisibleRowCount > 0 Then
                 If bLastRow Then
                     .CurrentRowIndex = .RowCount - 1
                 Else
-                    .CurrentRowIndex = clsNebula.修超出為正整數(.RowIndex, .RowCount - 1)
+                    .CurrentRowIndex = clsNebula.修超出為正整數(iLastRow, .RowCount - 1)
                 End If
             End If
         End With

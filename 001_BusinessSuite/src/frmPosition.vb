@@ -84,7 +84,8 @@ Public Class frmPosition
             .Password = mdiBusinessSuite.PASSWORD
             .DateFormat = sDateFormat
             .ShowColumn = EagleControlLibrary.PositionGrid.eGridStyle.Position
-            .FindByEMPLOYEE_ID = riEmployeeID
+            ' With no employee yet, -1 shows none.
+            If riEmployeeID = 0 Then .FindByEMPLOYEE_ID = -1 Else .FindByEMPLOYEE_ID = riEmployeeID
             .FindByOldPosition = EagleControlLibrary.PositionGrid.eBoolean.None
             .SortBy = EagleControlLibrary.PositionGrid.eSortOrder.PositionID
             .ShowColumn = EagleControlLibrary.PositionGrid.eGridStyle.Position
