@@ -1,11 +1,5 @@
 Partial Public Class clsMDIClass
 
-    ''' <summary>Whether frmInstalment pays out (from an account) or collects (into one).</summary>
-    Public Enum eTransactType
-        PAY
-        COLLECT
-    End Enum
-
     ''' <summary>
     ''' Leaves the control in pgrdDataGrid when it is a grid (DataGrid or one of the library's grids),
     ''' so the translation code can go on to its column headers; any other control leaves Nothing.
@@ -15,3 +9,9 @@ Partial Public Class clsMDIClass
     End Sub
 
 End Class
+
+''' <summary>Whether frmInstalment pays out (from an account) or collects (into one).</summary>
+Public Enum eTransactType
+    PAY
+    COLLECT
+End Enum

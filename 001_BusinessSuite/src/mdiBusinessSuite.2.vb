@@ -41,7 +41,7 @@ Partial Public Class mdiBusinessSuite
     Public Shared CONFIG_HASHTABLE As New Hashtable
     Public Shared FORM_OPEN_ARRAYLIST As New ArrayList
 
-    Public Shared SA_PASSWORD As String = "<SA_PASSWORD>"
+    Public Shared SA_PASSWORD As String = Environment.GetEnvironmentVariable("SA_PASSWORD")
     Public Shared DOMAIN As String = "http://www.vendor.example"
     Public Shared SECURE_DOMAIN As String = "https://secure.vendor.example"
 

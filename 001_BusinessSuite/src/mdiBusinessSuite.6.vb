@@ -335,7 +335,7 @@ Partial Public Class mdiBusinessSuite
             DATA_PERIOD = ""
             INSTANCE_NAME = CStr(CONFIG_HASHTABLE.Item("InstanceName"))
             SERVER_NAME = sComputerName & INSTANCE_NAME
-            SA_PASSWORD = "YOUR_SA_PASSWORD"
+            SA_PASSWORD = Environment.GetEnvironmentVariable("SA_PASSWORD")
 
             If bUseXML Then
                 pnlSQLServer.Text = "SQL Server: N/A"
