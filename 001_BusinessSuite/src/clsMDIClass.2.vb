@@ -9,9 +9,3 @@ Partial Public Class clsMDIClass
     End Sub
 
 End Class
-
-''' <summary>Whether frmInstalment pays out (from an account) or collects (into one).</summary>
-Public Enum eTransactType
-    PAY
-    COLLECT
-End Enum

@@ -1,9 +1,14 @@
 Imports NebulaClassLibrary
 Imports EagleControlLibrary
-Imports Business_Suite.clsMDIClass
 
 Partial Public Class frmInstalment
     Inherits System.Windows.Forms.Form
+
+    ''' <summary>Whether the form pays out (from an account) or collects (into one).</summary>
+    Public Enum eTransactType
+        PAY
+        COLLECT
+    End Enum
 
 #Region " Sub Routine "
 

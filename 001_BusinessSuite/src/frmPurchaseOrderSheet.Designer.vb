@@ -1,0 +1,328 @@
+Partial Class frmPurchaseOrderSheet
+    Inherits System.Windows.Forms.Form
+#Region " Windows Form Designer generated code "
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents crvReportViewer As RalleTro.ReportViewer
+    Friend WithEvents lblSupplierNameBranch As System.Windows.Forms.Label
+    Friend WithEvents fcbSupplierWithPurchase As EagleControlLibrary.FieldComboBox
+    Friend WithEvents lblPurchaseNo As System.Windows.Forms.Label
+    Friend WithEvents fcbPurchaseNo As EagleControlLibrary.FieldComboBox
+    Friend WithEvents lblPurchaseInstPrint As System.Windows.Forms.Label
+    Friend WithEvents aynPurchaseInstPrint As RalleTro.AllYesNoComboBox
+    Friend WithEvents lblPurchaseInstClear As System.Windows.Forms.Label
+    Friend WithEvents aynPurchaseInstClear As RalleTro.AllYesNoComboBox
+    Friend WithEvents lblReportTitle As System.Windows.Forms.Label
+    Friend WithEvents txtReportTitle As System.Windows.Forms.TextBox
+    Friend WithEvents lblReportNote As System.Windows.Forms.Label
+    Friend WithEvents txtReportNote As System.Windows.Forms.TextBox
+    Friend WithEvents lblPrinter As System.Windows.Forms.Label
+    Friend WithEvents cbxPrinter As System.Windows.Forms.ComboBox
+    Friend WithEvents chkExport As System.Windows.Forms.CheckBox
+    Friend WithEvents chkHideLetterhead As System.Windows.Forms.CheckBox
+    Friend WithEvents chkShowSignature As System.Windows.Forms.CheckBox
+    Friend WithEvents btnPreview As System.Windows.Forms.Button
+    Friend WithEvents btnPrint As System.Windows.Forms.Button
+    Friend WithEvents btnExit As System.Windows.Forms.Button
+    Friend WithEvents FormContextMenu As System.Windows.Forms.ContextMenu
+    Friend WithEvents cmnChangeLabel As System.Windows.Forms.MenuItem
+    Friend WithEvents cmnHelp As System.Windows.Forms.MenuItem
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Me.crvReportViewer = New RalleTro.ReportViewer
+        Me.lblSupplierNameBranch = New System.Windows.Forms.Label
+        Me.fcbSupplierWithPurchase = New EagleControlLibrary.FieldComboBox
+        Me.lblPurchaseNo = New System.Windows.Forms.Label
+        Me.fcbPurchaseNo = New EagleControlLibrary.FieldComboBox
+        Me.lblPurchaseInstPrint = New System.Windows.Forms.Label
+        Me.aynPurchaseInstPrint = New RalleTro.AllYesNoComboBox
+        Me.lblPurchaseInstClear = New System.Windows.Forms.Label
+        Me.aynPurchaseInstClear = New RalleTro.AllYesNoComboBox
+        Me.lblReportTitle = New System.Windows.Forms.Label
+        Me.txtReportTitle = New System.Windows.Forms.TextBox
+        Me.lblReportNote = New System.Windows.Forms.Label
+        Me.txtReportNote = New System.Windows.Forms.TextBox
+        Me.lblPrinter = New System.Windows.Forms.Label
+        Me.cbxPrinter = New System.Windows.Forms.ComboBox
+        Me.chkExport = New System.Windows.Forms.CheckBox
+        Me.chkHideLetterhead = New System.Windows.Forms.CheckBox
+        Me.chkShowSignature = New System.Windows.Forms.CheckBox
+        Me.btnPreview = New System.Windows.Forms.Button
+        Me.btnPrint = New System.Windows.Forms.Button
+        Me.btnExit = New System.Windows.Forms.Button
+        Me.FormContextMenu = New System.Windows.Forms.ContextMenu
+        Me.cmnChangeLabel = New System.Windows.Forms.MenuItem
+        Me.cmnHelp = New System.Windows.Forms.MenuItem
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.SuspendLayout()
+        '
+        'crvReportViewer
+        '
+        Me.crvReportViewer.ActiveViewIndex = -1
+        Me.crvReportViewer.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.crvReportViewer.DockPadding.Top = 120
+        Me.crvReportViewer.Location = New System.Drawing.Point(0, 0)
+        Me.crvReportViewer.Name = "crvReportViewer"
+        Me.crvReportViewer.ReportSource = Nothing
+        Me.crvReportViewer.ShowCloseButton = False
+        Me.crvReportViewer.ShowExportButton = False
+        Me.crvReportViewer.ShowGotoPageButton = False
+        Me.crvReportViewer.ShowGroupTreeButton = False
+        Me.crvReportViewer.ShowRefreshButton = False
+        Me.crvReportViewer.Size = New System.Drawing.Size(1008, 622)
+        Me.crvReportViewer.TabIndex = 20
+        '
+        'lblSupplierNameBranch
+        '
+        Me.lblSupplierNameBranch.Location = New System.Drawing.Point(8, 0)
+        Me.lblSupplierNameBranch.Name = "lblSupplierNameBranch"
+        Me.lblSupplierNameBranch.Size = New System.Drawing.Size(248, 16)
+        Me.lblSupplierNameBranch.TabIndex = 101
+        Me.lblSupplierNameBranch.Text = "Supplier"
+        '
+        'fcbSupplierWithPurchase
+        '
+        Me.fcbSupplierWithPurchase.AllowEdit = EagleControlLibrary.FieldComboBox.eEditable.False
+        Me.fcbSupplierWithPurchase.DisplayMember = "CompanyNameBranch"
+        Me.fcbSupplierWithPurchase.ForeColor = System.Drawing.Color.Blue
+        Me.fcbSupplierWithPurchase.Location = New System.Drawing.Point(8, 16)
+        Me.fcbSupplierWithPurchase.Mandatory = False
+        Me.fcbSupplierWithPurchase.MaxDropDownItems = 20
+        Me.fcbSupplierWithPurchase.Name = "fcbSupplierWithPurchase"
+        Me.fcbSupplierWithPurchase.Size = New System.Drawing.Size(248, 21)
+        Me.fcbSupplierWithPurchase.TabIndex = 0
+        Me.fcbSupplierWithPurchase.ValueMember = "SupplierID"
+        Me.fcbSupplierWithPurchase.Word = Nothing
+        '
+        'lblPurchaseNo
+        '
+        Me.lblPurchaseNo.Location = New System.Drawing.Point(264, 0)
+        Me.lblPurchaseNo.Name = "lblPurchaseNo"
+        Me.lblPurchaseNo.Size = New System.Drawing.Size(160, 16)
+        Me.lblPurchaseNo.TabIndex = 102
+        Me.lblPurchaseNo.Text = "PO No"
+        '
+        'fcbPurchaseNo
+        '
+        Me.fcbPurchaseNo.AllowEdit = EagleControlLibrary.FieldComboBox.eEditable.False
+        Me.fcbPurchaseNo.BackColor = System.Drawing.Color.LightYellow
+        Me.fcbPurchaseNo.DisplayMember = "PurchaseNo"
+        Me.fcbPurchaseNo.ForeColor = System.Drawing.Color.Blue
+        Me.fcbPurchaseNo.Location = New System.Drawing.Point(264, 16)
+        Me.fcbPurchaseNo.Mandatory = True
+        Me.fcbPurchaseNo.MaxDropDownItems = 20
+        Me.fcbPurchaseNo.Name = "fcbPurchaseNo"
+        Me.fcbPurchaseNo.Size = New System.Drawing.Size(160, 21)
+        Me.fcbPurchaseNo.TabIndex = 1
+        Me.fcbPurchaseNo.ValueMember = "PurchaseInstID"
+        Me.fcbPurchaseNo.Word = Nothing
+        '
+        'lblPurchaseInstPrint
+        '
+        Me.lblPurchaseInstPrint.Location = New System.Drawing.Point(432, 0)
+        Me.lblPurchaseInstPrint.Name = "lblPurchaseInstPrint"
+        Me.lblPurchaseInstPrint.Size = New System.Drawing.Size(80, 16)
+        Me.lblPurchaseInstPrint.TabIndex = 103
+        Me.lblPurchaseInstPrint.Text = "PO Printed"
+        '
+        'aynPurchaseInstPrint
+        '
+        Me.aynPurchaseInstPrint.AllowEdit = False
+        Me.aynPurchaseInstPrint.ForeColor = System.Drawing.Color.Blue
+        Me.aynPurchaseInstPrint.Location = New System.Drawing.Point(432, 16)
+        Me.aynPurchaseInstPrint.Name = "aynPurchaseInstPrint"
+        Me.aynPurchaseInstPrint.Size = New System.Drawing.Size(80, 21)
+        Me.aynPurchaseInstPrint.TabIndex = 2
+        '
+        'lblPurchaseInstClear
+        '
+        Me.lblPurchaseInstClear.Location = New System.Drawing.Point(520, 0)
+        Me.lblPurchaseInstClear.Name = "lblPurchaseInstClear"
+        Me.lblPurchaseInstClear.Size = New System.Drawing.Size(80, 16)
+        Me.lblPurchaseInstClear.TabIndex = 104
+        Me.lblPurchaseInstClear.Text = "PO Cleared"
+        '
+        'aynPurchaseInstClear
+        '
+        Me.aynPurchaseInstClear.AllowEdit = False
+        Me.aynPurchaseInstClear.ForeColor = System.Drawing.Color.Blue
+        Me.aynPurchaseInstClear.Location = New System.Drawing.Point(520, 16)
+        Me.aynPurchaseInstClear.Name = "aynPurchaseInstClear"
+        Me.aynPurchaseInstClear.Size = New System.Drawing.Size(80, 21)
+        Me.aynPurchaseInstClear.TabIndex = 3
+        '
+        'lblReportTitle
+        '
+        Me.lblReportTitle.Location = New System.Drawing.Point(8, 48)
+        Me.lblReportTitle.Name = "lblReportTitle"
+        Me.lblReportTitle.Size = New System.Drawing.Size(248, 16)
+        Me.lblReportTitle.TabIndex = 105
+        Me.lblReportTitle.Text = "Report Title"
+        '
+        'txtReportTitle
+        '
+        Me.txtReportTitle.Location = New System.Drawing.Point(8, 64)
+        Me.txtReportTitle.MaxLength = 100
+        Me.txtReportTitle.Name = "txtReportTitle"
+        Me.txtReportTitle.Size = New System.Drawing.Size(248, 20)
+        Me.txtReportTitle.TabIndex = 4
+        Me.txtReportTitle.Text = "Purchase Order"
+        '
+        'lblReportNote
+        '
+        Me.lblReportNote.Location = New System.Drawing.Point(264, 48)
+        Me.lblReportNote.Name = "lblReportNote"
+        Me.lblReportNote.Size = New System.Drawing.Size(336, 16)
+        Me.lblReportNote.TabIndex = 106
+        Me.lblReportNote.Text = "Report Note"
+        '
+        'txtReportNote
+        '
+        Me.txtReportNote.Location = New System.Drawing.Point(264, 64)
+        Me.txtReportNote.MaxLength = 1000
+        Me.txtReportNote.Multiline = True
+        Me.txtReportNote.Name = "txtReportNote"
+        Me.txtReportNote.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.txtReportNote.Size = New System.Drawing.Size(336, 48)
+        Me.txtReportNote.TabIndex = 5
+        Me.txtReportNote.Text = ""
+        '
+        'lblPrinter
+        '
+        Me.lblPrinter.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lblPrinter.Location = New System.Drawing.Point(768, 0)
+        Me.lblPrinter.Name = "lblPrinter"
+        Me.lblPrinter.Size = New System.Drawing.Size(232, 16)
+        Me.lblPrinter.TabIndex = 107
+        Me.lblPrinter.Text = "Printer"
+        '
+        'cbxPrinter
+        '
+        Me.cbxPrinter.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cbxPrinter.ItemHeight = 13
+        Me.cbxPrinter.Location = New System.Drawing.Point(768, 16)
+        Me.cbxPrinter.Name = "cbxPrinter"
+        Me.cbxPrinter.Size = New System.Drawing.Size(232, 21)
+        Me.cbxPrinter.TabIndex = 6
+        '
+        'chkExport
+        '
+        Me.chkExport.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.chkExport.Location = New System.Drawing.Point(768, 48)
+        Me.chkExport.Name = "chkExport"
+        Me.chkExport.Size = New System.Drawing.Size(112, 16)
+        Me.chkExport.TabIndex = 7
+        Me.chkExport.Text = "Export To File"
+        '
+        'chkHideLetterhead
+        '
+        Me.chkHideLetterhead.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.chkHideLetterhead.Location = New System.Drawing.Point(888, 48)
+        Me.chkHideLetterhead.Name = "chkHideLetterhead"
+        Me.chkHideLetterhead.Size = New System.Drawing.Size(112, 16)
+        Me.chkHideLetterhead.TabIndex = 8
+        Me.chkHideLetterhead.Text = "Hide letterhead"
+        '
+        'chkShowSignature
+        '
+        Me.chkShowSignature.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.chkShowSignature.Location = New System.Drawing.Point(888, 64)
+        Me.chkShowSignature.Name = "chkShowSignature"
+        Me.chkShowSignature.Size = New System.Drawing.Size(112, 16)
+        Me.chkShowSignature.TabIndex = 9
+        Me.chkShowSignature.Text = "Show Signature"
+        '
+        'btnPreview
+        '
+        Me.btnPreview.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnPreview.Location = New System.Drawing.Point(768, 88)
+        Me.btnPreview.Name = "btnPreview"
+        Me.btnPreview.Size = New System.Drawing.Size(72, 24)
+        Me.btnPreview.TabIndex = 10
+        Me.btnPreview.Text = "Pre&view"
+        '
+        'btnPrint
+        '
+        Me.btnPrint.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnPrint.Location = New System.Drawing.Point(848, 88)
+        Me.btnPrint.Name = "btnPrint"
+        Me.btnPrint.Size = New System.Drawing.Size(72, 24)
+        Me.btnPrint.TabIndex = 11
+        Me.btnPrint.Text = "&Print"
+        '
+        'btnExit
+        '
+        Me.btnExit.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnExit.Location = New System.Drawing.Point(928, 88)
+        Me.btnExit.Name = "btnExit"
+        Me.btnExit.Size = New System.Drawing.Size(72, 24)
+        Me.btnExit.TabIndex = 12
+        Me.btnExit.Text = "E&xit"
+        '
+        'FormContextMenu
+        '
+        Me.FormContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.cmnChangeLabel, Me.cmnHelp})
+        '
+        'cmnChangeLabel
+        '
+        Me.cmnChangeLabel.Index = 0
+        Me.cmnChangeLabel.Text = "Change Label"
+        '
+        'cmnHelp
+        '
+        Me.cmnHelp.Index = 1
+        Me.cmnHelp.Text = "Help"
+        '
+        'frmPurchaseOrderSheet
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(1008, 622)
+        Me.ContextMenu = Me.FormContextMenu
+        Me.Controls.Add(Me.btnExit)
+        Me.Controls.Add(Me.btnPrint)
+        Me.Controls.Add(Me.btnPreview)
+        Me.Controls.Add(Me.chkShowSignature)
+        Me.Controls.Add(Me.chkHideLetterhead)
+        Me.Controls.Add(Me.chkExport)
+        Me.Controls.Add(Me.cbxPrinter)
+        Me.Controls.Add(Me.lblPrinter)
+        Me.Controls.Add(Me.txtReportNote)
+        Me.Controls.Add(Me.lblReportNote)
+        Me.Controls.Add(Me.txtReportTitle)
+        Me.Controls.Add(Me.lblReportTitle)
+        Me.Controls.Add(Me.aynPurchaseInstClear)
+        Me.Controls.Add(Me.lblPurchaseInstClear)
+        Me.Controls.Add(Me.aynPurchaseInstPrint)
+        Me.Controls.Add(Me.lblPurchaseInstPrint)
+        Me.Controls.Add(Me.fcbPurchaseNo)
+        Me.Controls.Add(Me.lblPurchaseNo)
+        Me.Controls.Add(Me.fcbSupplierWithPurchase)
+        Me.Controls.Add(Me.lblSupplierNameBranch)
+        Me.Controls.Add(Me.crvReportViewer)
+        Me.MinimumSize = New System.Drawing.Size(1016, 656)
+        Me.Name = "frmPurchaseOrderSheet"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Purchase Order Sheet"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+#End Region
+End Class
