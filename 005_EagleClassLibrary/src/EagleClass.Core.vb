@@ -746,6 +746,21 @@ Partial Public Class EagleClass
         End Try
     End Sub
 
+    ''' <summary>Saves a numbering format of the organization: the row of the name is corrected, or added when there is none.</summary>
+    Public Sub 維自動號碼(ByVal sNumberName As String, ByVal iOrganizationID As Short, ByVal sFirstNo As String, ByVal iPrefixLength As Short, _
+                          ByVal iDigitLength As Short, ByVal ePopMessage As ePOP)
+        pbSuccess = True
+        Try
+            If fcnExecute("UPDATE AutoNumber SET FirstNo = @FirstNo, PrefixLength = @PrefixLength, DigitLength = @DigitLength WHERE NumberName = @NumberName AND OrganizationID = @OrganizationID", _
+                          "@FirstNo", sFirstNo, "@PrefixLength", iPrefixLength, "@DigitLength", iDigitLength, "@NumberName", sNumberName, "@OrganizationID", iOrganizationID) = 0 Then
+                fcnExecute("INSERT INTO AutoNumber (OrganizationID, NumberName, FirstNo, PrefixLength, DigitLength) VALUES (@OrganizationID, @NumberName, @FirstNo, @PrefixLength, @DigitLength)", _
+                           "@OrganizationID", iOrganizationID, "@NumberName", sNumberName, "@FirstNo", sFirstNo, "@PrefixLength", iPrefixLength, "@DigitLength", iDigitLength)
+            End If
+        Catch ex As Exception
+            sbrPOP(ex, ePopMessage, "維自動號碼")
+        End Try
+    End Sub
+
     ''' <summary>True when the organization has set the first number of the format.</summary>
     Public Function 查自動號碼已設(ByVal sNumberName As String, ByVal iOrganizationID As Short) As Boolean
         讀自動號碼(sNumberName, iOrganizationID)
@@ -830,11 +845,11 @@ Partial Public Class EagleClass
     End Function
 
     Public Function 取下收據號碼(ByVal iOrganizationID As Short, ByVal iPrefixLength As Integer, ByVal iDigitLength As Integer, ByVal sFirstNo As String) As String
-        Return fcnNextNo("Voucher", "VoucherNo", "OrganizationID", iOrganizationID, iPrefixLength, 2, iDigitLength, sFirstNo, " AND IsReceipt = 1")
+        Return fcnNextNo("Voucher", "VoucherNo", "OrganizationID", iOrganizationID, iPrefixLength, 2, iDigitLength, sFirstNo, " AND VoucherType = 1")
     End Function
 
     Public Function 取下付憑號碼(ByVal iOrganizationID As Short, ByVal iPrefixLength As Integer, ByVal iDigitLength As Integer, ByVal sFirstNo As String) As String
-        Return fcnNextNo("Voucher", "VoucherNo", "OrganizationID", iOrganizationID, iPrefixLength, 2, iDigitLength, sFirstNo, " AND IsReceipt = 0")
+        Return fcnNextNo("Voucher", "VoucherNo", "OrganizationID", iOrganizationID, iPrefixLength, 2, iDigitLength, sFirstNo, " AND VoucherType = 2")
     End Function
 
     Public Function 取下差異號碼(ByVal iOrganizationID As Short, ByVal iPrefixLength As Integer, ByVal iDigitLength As Integer, ByVal sFirstNo As String) As String

@@ -98,6 +98,20 @@ Public Class CoreTests
     End Sub
 
     <Fact>
+    Public Sub Numbering_EveryFormat_ReadsItsDocumentTable()
+        Dim clsEagle As EagleClass = fcnEagle()
+        clsEagle.psMessage = ""
+        Dim aNext() As String = {clsEagle.取下員工號碼(1, 1, 4, "E260001"), clsEagle.取下項目號碼(1, 4, "I0001"), clsEagle.取下出價號碼(1, 1, 6, "F26000001"), _
+                                 clsEagle.取下交貨號碼(1, 1, 6, "D26000001"), clsEagle.取下發票號碼(1, 1, 6, "V26000001"), clsEagle.取下銷售號碼(1, 1, 6, "S26000001"), _
+                                 clsEagle.取下收據號碼(1, 1, 6, "R26000001"), clsEagle.取下付憑號碼(1, 1, 6, "P26000001"), clsEagle.取下差異號碼(1, 1, 6, "X26000001"), _
+                                 clsEagle.取下索款號碼(1, 1, 6, "B26000001"), clsEagle.取下退還號碼(1, 1, 6, "T26000001"), clsEagle.取下破棄號碼(1, 1, 6, "L26000001"), _
+                                 clsEagle.取下支票號碼(1)}
+
+        Assert.Equal("", clsEagle.psMessage)
+        Assert.Equal(New String() {"E260001", "I0001", "F26000001", "D26000001", "V26000001", "S26000001", "R26000001", "P26000001", "X26000001", "B26000001", "T26000001", "L26000001", "1"}, aNext)
+    End Sub
+
+    <Fact>
     Public Sub UserRights_AfterMaintain()
         Dim clsEagle As EagleClass = fcnEagle()
         clsEagle.維用戶權限(5, 1, 3, 0, 2, 0, 1, 4, False, EagleClass.ePOP.THROW_EX)

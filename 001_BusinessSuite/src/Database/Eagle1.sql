@@ -1813,9 +1813,10 @@ GO
 -- ReportSettingGrid: the print settings of report objects with their positions and sizes (stored in twips) in
 -- millimetres and inches, as the print setup edits them.
 CREATE VIEW [vReport_PrintSetting] AS SELECT ps.ReportObjectID, ps.OrganizationID, ps.ReportID, ps.DocumentID, ps.ReportObject,
-    ps.ReportObjectName, ps.ObjectLeft * 25.4 / 1440 AS mmLeft, ps.ObjectTop * 25.4 / 1440 AS mmTop,
-    ps.ObjectWidth * 25.4 / 1440 AS mmWidth, ps.ObjectHeight * 25.4 / 1440 AS mmHeight, ps.ObjectLeft / 1440.0 AS InchLeft,
-    ps.ObjectTop / 1440.0 AS InchTop, ps.ObjectWidth / 1440.0 AS InchWidth, ps.ObjectHeight / 1440.0 AS InchHeight, ps.FontName,
+    ps.ReportObjectName, CAST(ps.ObjectLeft AS float) * 25.4 / 1440 AS mmLeft, CAST(ps.ObjectTop AS float) * 25.4 / 1440 AS mmTop,
+    CAST(ps.ObjectWidth AS float) * 25.4 / 1440 AS mmWidth, CAST(ps.ObjectHeight AS float) * 25.4 / 1440 AS mmHeight,
+    CAST(ps.ObjectLeft AS float) / 1440 AS InchLeft, CAST(ps.ObjectTop AS float) / 1440 AS InchTop,
+    CAST(ps.ObjectWidth AS float) / 1440 AS InchWidth, CAST(ps.ObjectHeight AS float) / 1440 AS InchHeight, ps.FontName,
     ps.FontSize, ps.FontStyleCode, ps.FontColor, ps.Alignment, ps.DecimalPlace, ps.ObjectType, ps.ShowObject, ps.BackPage,
     COALESCE(r.ReportName, '') AS ReportName
     FROM PrintSetting ps LEFT JOIN Report r ON ps.ReportID = r.ReportID
