@@ -100,13 +100,13 @@ Partial Public Class EagleClass
         Return rwInst
     End Function
 
-    ''' <summary>The notes of a supplier (all suppliers for 0 or less) in the organization, newest number last.</summary>
+    ''' <summary>The notes of a supplier in the organization, by number.</summary>
     Private Function fcnDisList(ByVal eNote As eDisNote, ByVal iSupplierID As Integer, ByVal iOrganizationID As Short) As DataSet
         Dim sTable As String = "", sID As String = "", sStem As String = ""
         sbrDisNames(eNote, sTable, sID, sStem)
-        Dim sSQL As String = "SELECT " & sID & ", " & sStem & "No, " & sStem & "Date, SupplierID FROM " & sTable & " WHERE OrganizationID = @OrganizationID"
-        If iSupplierID > 0 Then sSQL &= " AND SupplierID = @SupplierID"
-        Return fcnPurDataSet("dt" & sTable, sSQL & " ORDER BY " & sStem & "No", "@OrganizationID", iOrganizationID, "@SupplierID", iSupplierID)
+        Return fcnPurDataSet("dt" & sTable, "SELECT " & sID & ", " & sStem & "No, " & sStem & "Date, SupplierID FROM " & sTable & _
+                             " WHERE OrganizationID = @OrganizationID AND SupplierID = @SupplierID ORDER BY " & sStem & "No", _
+                             "@OrganizationID", iOrganizationID, "@SupplierID", iSupplierID)
     End Function
 
     ''' <summary>The discrepancy lines a note took (vMaterialReceive_PurchaseOrder rows).</summary>
@@ -334,6 +334,16 @@ Partial Public Class EagleClass
             ptReturnRemark = fcnPurText(rwInst("ReturnRemark"))
         End If
     End Sub
+
+    ''' <summary>The return notes of a supplier (table dtMaterialReturnInstruction).</summary>
+    Public Function 選材料退還指示(ByVal iSupplierID As Integer, ByVal iOrganizationID As Short) As DataSet
+        Try
+            Return fcnDisList(eDisNote.Return, iSupplierID, iOrganizationID)
+        Catch ex As Exception
+            sbrPOP(ex, ePOP.BIN, "選材料退還指示")
+            Return New DataSet
+        End Try
+    End Function
 
     ''' <summary>Puts a discrepancy line marked "to return" on the return note.</summary>
     Public Sub 增材料差異退還(ByVal iReturnInstID As Integer, ByVal iReceiveID As Integer, ByVal ePopMessage As ePOP)
@@ -591,17 +601,15 @@ Partial Public Class EagleClass
 #Region "Bill payment"
 
     ''' <summary>
-    ''' The bills of a supplier (all for 0 or less) in the organization, paid or not as bBillPaymentDone asks, with
-    ''' their balance (table dtSupplierBillInstruction).
+    ''' The bills of a supplier in the organization, paid or not as bBillPaymentDone asks, with their balance
+    ''' (table dtSupplierBillInstruction).
     ''' </summary>
     Public Function 選供應商帳單指示_付款(ByVal iSupplierID As Integer, ByVal iOrganizationID As Short, ByVal bBillPaymentDone As Boolean) As DataSet
         Try
-            Dim sSQL As String = "SELECT BillInstID, SupplierID, BillNo, BillDate, PaymentDate, BillInstAmount, BillInstPaid, " & _
-                "BillInstAmount - BillInstPaid AS BillInstBalance, BillPaymentDone FROM SupplierBillInstruction WHERE OrganizationID = @OrganizationID " & _
-                "AND (DebitNo IS NULL OR DebitNo = '') AND BillPaymentDone = @Done"
-            If iSupplierID > 0 Then sSQL &= " AND SupplierID = @SupplierID"
-            Return fcnPurDataSet("dtSupplierBillInstruction", sSQL & " ORDER BY PaymentDate, BillNo", "@OrganizationID", iOrganizationID, _
-                                 "@Done", bBillPaymentDone, "@SupplierID", iSupplierID)
+            Return fcnPurDataSet("dtSupplierBillInstruction", "SELECT BillInstID, SupplierID, BillNo, BillDate, PaymentDate, BillInstAmount, " & _
+                "BillInstPaid, BillInstAmount - BillInstPaid AS BillInstBalance, BillPaymentDone FROM SupplierBillInstruction WHERE " & _
+                "OrganizationID = @OrganizationID AND SupplierID = @SupplierID AND (DebitNo IS NULL OR DebitNo = '') AND BillPaymentDone = @Done " & _
+                "ORDER BY PaymentDate, BillNo", "@OrganizationID", iOrganizationID, "@SupplierID", iSupplierID, "@Done", bBillPaymentDone)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "選供應商帳單指示_付款")
             Return New DataSet

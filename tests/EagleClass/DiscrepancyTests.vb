@@ -82,22 +82,38 @@ Public Class DiscrepancyTests
     End Sub
 
     <Fact>
-    Public Sub Return_TakesTheLineToReturn_LocksIt_AndGivesItBack()
+    Public Sub Return_TakesTheLineOffTheListToReturn_LocksIt_AndGivesItBack()
         Dim clsEagle As EagleClassLibrary.EagleClass = NewEagleWithReceipt()
+        ' The return form's list of the supplier's items to return.
+        Dim grdToReturn As New EagleControlLibrary.MaterialReceiveGrid
+        With grdToReturn
+            .BindingContext = New BindingContext
+            .ServerName = StandIn.ServerName : .Database = sDatabase : .UserID = "sa" : .Password = StandIn.SaPassword
+            .FindByORGANIZATION_ID = ORG : .FindBySupplierID = SUPPLIER : .FindByDiscrepancyInstID = -3
+            .FindByToReturn = EagleControlLibrary.MaterialReceiveGrid.eBoolean.Yes
+            .ShowColumn = EagleControlLibrary.MaterialReceiveGrid.eGridStyle.ReceiveDiscrepancy_Auto
+        End With
         With clsEagle
             Dim iLineID As Integer = NewDiscrepancy(clsEagle, 5D, False, True, False, False)
+            grdToReturn.LoadMaterialReceive()
+            Assert.Equal(1, grdToReturn.RowCount)
+
             .新材料退還指示(SUPPLIER, EMPLOYEE, ORG, "R1-00001", #3/12/2024#, "by truck", NONE)
             Dim iReturnInstID As Integer = .piReturnInstID
             .增材料差異退還(iReturnInstID, iLineID, NONE)
             Assert.True(.pbSuccess, .psMessage)
+            grdToReturn.LoadMaterialReceive()
+            Assert.Equal(0, grdToReturn.RowCount)
             Assert.Equal(1, .選材料接收_依退還指示(iReturnInstID).Tables("dtMaterialReceive_PurchaseOrder").Rows.Count)
             Assert.True(CBool(StandInScalar("SELECT DiscrepancyClear FROM MaterialReceive WHERE ReceiveID = " & iLineID)))
             Assert.Equal("R1-00002", .取下退還號碼(ORG, 1, 5, "R1-00001"))
 
-            ' A returned line is neither returned twice nor changed.
+            ' A returned line is neither returned twice nor changed, and its note is not removed.
             .增材料差異退還(iReturnInstID, iLineID, NONE)
             Assert.False(.pbSuccess)
             .刪材料接收差異(iLineID, NONE)
+            Assert.False(.pbSuccess)
+            .除材料退還指示(iReturnInstID, NONE)
             Assert.False(.pbSuccess)
 
             .刪材料差異退還(iLineID, NONE)
@@ -179,7 +195,7 @@ Public Class DiscrepancyTests
 
             .更供應商帳單指示付款_驗已付款(SUPPLIER, CInt(dtBills.Rows(0)("BillInstID")), ORG, #4/2/2024#, 1000D, NONE)
             Assert.Equal(0, .選供應商帳單指示_付款(SUPPLIER, ORG, False).Tables("dtSupplierBillInstruction").Rows.Count)
-            Assert.Equal(1, .選供應商帳單指示_付款(0, ORG, True).Tables("dtSupplierBillInstruction").Rows.Count)
+            Assert.Equal(1, .選供應商帳單指示_付款(SUPPLIER, ORG, True).Tables("dtSupplierBillInstruction").Rows.Count)
         End With
     End Sub
 
