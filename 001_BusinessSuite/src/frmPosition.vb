@@ -124,7 +124,8 @@ Public Class frmPosition
         bDataChanged = False
         sbrDataGuard()
         sbrVariable()
-        grdPosition.Focus()
+        ' An empty grid cannot take the focus on Mono (its DataGrid throws), so the department takes it.
+        If grdPosition.VisibleRowCount > 0 Then grdPosition.Focus() Else fcbDepartmentName.Focus()
     End Sub
 
     Private Sub frmPosition_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
