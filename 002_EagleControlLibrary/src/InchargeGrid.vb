@@ -35,6 +35,13 @@ Public Class InchargeGrid
         _NotLoadDataSet = True
     End Sub
 
+    ''' <summary>
+    ''' Call after the selection changes. The public p* fields are only refreshed here.
+    ''' </summary>
+    Public Sub TransferToVariable()
+        sbrTransferToVariable()
+    End Sub
+
 #End Region
 
     '-----------------------------------------------------------------------------------------------------
@@ -48,6 +55,13 @@ Public Class InchargeGrid
     Private sEagleControlString As String
     Private dvIncharge As New DataView
     Private dsIncharge As New DataSet
+
+    'データベースの行数を返す
+    Public ReadOnly Property RowCount() As Integer
+        Get
+            Return iRowCount
+        End Get
+    End Property
 
 #End Region
 
@@ -87,12 +101,25 @@ Public Class InchargeGrid
         End Set
     End Property
 
+    'データのロード
+    Public ReadOnly Property NotLoadDataSet() As Boolean
+        Get
+            Return _NotLoadDataSet
+        End Get
+    End Property
+
 #End Region ' PropertiesSet
 
     '-----------------------------------------------------------------------------------------------------
     ' Subroutine
     '-----------------------------------------------------------------------------------------------------
 #Region "Subroutine"
+
+    ''' <summary>
+    ''' Filled by TransferToVariable from the current row; reset to 0 when there is no current row or
+    ''' its ID is null.
+    ''' </summary>
+    Public piInchargeID, piPersonID As Integer
 
     Private htFindParameter As New Hashtable
 
@@ -119,7 +146,7 @@ Public Class InchargeGrid
                 "InchargeID, PersonID, CompanyID, FullName, DepartmentName, TitleName, PhoneNo, " & _
                 "HandPhone, Email, DisconPerson " & _
                 "FROM vIncharge_Person_Communication WHERE " & _
-                fsFindInchargeID & fsFindMasterORGANIZATION_ID & fsFindSupplierID & fsFindCustomerID & fsFindDisconPerson & _
+                fsFindInchargeID & fsFindMasterORGANIZATION_ID & fsFindCompanyID & fsFindSupplierID & fsFindCustomerID & fsFindDisconPerson & _
                 " ORDER BY " & osSortIncharge
 
             cmd = New SqlCommand(sSelectSQL, scn)
@@ -146,6 +173,20 @@ Public Class InchargeGrid
         End Try
     End Sub
 
+    ' 選択された下記項目をテキストボックスに転送
+    Private Sub sbrTransferToVariable()
+        ' CurrentRowIndex is -1 when there is no current row. The indexes below follow the order
+        ' in which ShowColumn adds the columns, which is also the SELECT order.
+        iRowIndex = CurrentRowIndex
+        If iRowIndex >= 0 AndAlso Not IsDBNull(Item(iRowIndex, 0)) Then
+            piInchargeID = CInt(Item(iRowIndex, 0))
+            piPersonID = CInt(Item(iRowIndex, 1))
+        Else
+            piInchargeID = 0
+            piPersonID = 0
+        End If
+    End Sub
+
 #End Region    ' Subroutine
 
     '-----------------------------------------------------------------------------------------------------
@@ -153,7 +194,7 @@ Public Class InchargeGrid
     '-----------------------------------------------------------------------------------------------------
 #Region "WHERE Condition"
 
-    Private fsFindInchargeID, fsFindMasterORGANIZATION_ID, fsFindSupplierID, fsFindCustomerID, fsFindDisconPerson As String
+    Private fsFindInchargeID, fsFindMasterORGANIZATION_ID, fsFindCompanyID, fsFindSupplierID, fsFindCustomerID, fsFindDisconPerson As String
 
     ''' <summary>
     ''' None leaves a condition out. The other names are spellings the forms use for the same
@@ -182,6 +223,29 @@ Public Class InchargeGrid
                         " AND (BankOrgID = @MasterORGANIZATION_ID OR SupplierOrgID = @MasterORGANIZATION_ID OR CustomerOrgID = @MasterORGANIZATION_ID" & _
                         " OR (BankOrgID IS NULL AND SupplierOrgID IS NULL AND CustomerOrgID IS NULL)) "
                     htFindParameter("@MasterORGANIZATION_ID") = Value
+            End Select
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Takes effect at the next load. 0 keeps IDs above 0, -2 only ID 0, -3 IDs from 0 up; any other
+    ''' value matches that ID (-1, no company, matches none).
+    ''' </summary>
+    Public WriteOnly Property FindByCompanyID() As Integer
+        Set(ByVal Value As Integer)
+            Select Case Value
+                Case 0
+                    fsFindCompanyID = " AND CompanyID > 0 "
+                    htFindParameter.Remove("@CompanyID")
+                Case -2
+                    fsFindCompanyID = " AND CompanyID = 0 "
+                    htFindParameter.Remove("@CompanyID")
+                Case -3
+                    fsFindCompanyID = " AND CompanyID >= 0 "
+                    htFindParameter.Remove("@CompanyID")
+                Case Else
+                    fsFindCompanyID = " AND CompanyID = @CompanyID "
+                    htFindParameter("@CompanyID") = Value
             End Select
         End Set
     End Property

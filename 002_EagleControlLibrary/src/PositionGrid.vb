@@ -55,6 +55,13 @@ Public Class PositionGrid
     Private dvPosition As New DataView
     Private dsPosition As New DataSet
 
+    'データベースの行数を返す
+    Public ReadOnly Property RowCount() As Integer
+        Get
+            Return iRowCount
+        End Get
+    End Property
+
 #End Region
 
     '-----------------------------------------------------------------------------------------------------
@@ -124,6 +131,7 @@ Public Class PositionGrid
     ''' Filled by TransferToVariable from the current row; reset to 0, "", False or Nothing when
     ''' there is no current row or its ID is null.
     ''' </summary>
+    Public piPositionID As Integer
     Public ptJobDescription As String
 
     Private htFindParameter As New Hashtable
@@ -184,8 +192,10 @@ Public Class PositionGrid
         ' in which ShowColumn adds the columns, which is also the SELECT order.
         iRowIndex = CurrentRowIndex
         If iRowIndex >= 0 AndAlso Not IsDBNull(Item(iRowIndex, 0)) Then
+            piPositionID = CInt(Item(iRowIndex, 0))
             ptJobDescription = CStr(Item(iRowIndex, 6))
         Else
+            piPositionID = 0
             ptJobDescription = ""
         End If
     End Sub

@@ -47,6 +47,20 @@ Partial Public Class EagleClass
     '讀項目, 增材料, 增產品
     Public piItemID As Integer, piUnitID As Short, piMaterialID As Integer, piProductID As Integer
     Public pbIntangibleItem As Boolean
+    Public piCategoryID As Short
+    Public psItemCode As String = "", psItemName As String = "", psItemNo As String = ""
+    '讀材料, 讀產品
+    Public pdMaterialLevel As Decimal, pdProductLevel As Decimal
+    Public ptMaterialNote As String = "", ptProductNote As String = ""
+    Public pbDisconMaterial As Boolean, pbDisconProduct As Boolean
+    '讀負責人, 增負責人
+    Public piInchargeID As Integer, piDepartmentID As Short, piTitleID As Short
+    Public ptInchargeNote As String = ""
+    Public pbDisconIncharge As Boolean
+    '讀職位
+    Public pyPositionWEFrom As Date, pyPositionWETill As Date
+    Public ptPositionNote As String = ""
+    Public pbOldPosition As Boolean
 
 #End Region
 
@@ -684,6 +698,54 @@ Partial Public Class EagleClass
         pbDataRead = True
     End Sub
 
+    ''' <summary>True while the person is in charge at a company, an employee, a user or named in transactions.</summary>
+    Public Function 查人物已使用(ByVal iPersonID As Integer) As Boolean
+        Return fcnMasUsed("查人物已使用", "PersonID", iPersonID, "Incharge", "Employee", "UserAccess", "Transact")
+    End Function
+
+    ''' <summary>Deletes a person; refused while the person is used.</summary>
+    Public Sub 刪人物(ByVal iPersonID As Integer, ByVal ePopMessage As ePOP)
+        sbrMasDelete(ePopMessage, "刪人物", 查人物已使用(iPersonID), "DELETE FROM Person WHERE PersonID = @ID", "@ID", iPersonID)
+    End Sub
+
+    ''' <summary>Makes the person one in charge at the company; the ID is left in piInchargeID.</summary>
+    Public Sub 增負責人(ByVal iPersonID As Integer, ByVal iCompanyID As Integer, ByVal iDepartmentID As Short, ByVal iTitleID As Short, _
+                        ByVal tInchargeNote As String, ByVal bDisconIncharge As Boolean, ByVal ePopMessage As ePOP)
+        piInchargeID = fcnMasInsert(ePopMessage, "增負責人", "INSERT INTO Incharge (PersonID, CompanyID, DepartmentID, TitleID, InchargeNote, DisconIncharge) " & _
+                                    "VALUES (@PersonID, @CompanyID, @DepartmentID, @TitleID, @Note, @Discon)", _
+                                    "@PersonID", iPersonID, "@CompanyID", iCompanyID, "@DepartmentID", iDepartmentID, "@TitleID", iTitleID, _
+                                    "@Note", fcnMasText(tInchargeNote), "@Discon", bDisconIncharge)
+    End Sub
+
+    Public Sub 改負責人(ByVal iInchargeID As Integer, ByVal iPersonID As Integer, ByVal iCompanyID As Integer, ByVal iDepartmentID As Short, _
+                        ByVal iTitleID As Short, ByVal tInchargeNote As String, ByVal bDisconIncharge As Boolean, ByVal ePopMessage As ePOP)
+        sbrMasExecute(ePopMessage, "改負責人", "UPDATE Incharge SET PersonID = @PersonID, CompanyID = @CompanyID, DepartmentID = @DepartmentID, TitleID = @TitleID, " & _
+                      "InchargeNote = @Note, DisconIncharge = @Discon WHERE InchargeID = @ID", _
+                      "@PersonID", iPersonID, "@CompanyID", iCompanyID, "@DepartmentID", iDepartmentID, "@TitleID", iTitleID, _
+                      "@Note", fcnMasText(tInchargeNote), "@Discon", bDisconIncharge, "@ID", iInchargeID)
+    End Sub
+
+    ''' <summary>Takes the person off the company; the person stays.</summary>
+    Public Sub 刪負責人(ByVal iInchargeID As Integer, ByVal ePopMessage As ePOP)
+        sbrMasExecute(ePopMessage, "刪負責人", "DELETE FROM Incharge WHERE InchargeID = @ID", "@ID", iInchargeID)
+    End Sub
+
+    ''' <summary>Reads a person in charge into piDepartmentID, piTitleID, ptInchargeNote and pbDisconIncharge.</summary>
+    Public Sub 讀負責人(ByVal iInchargeID As Integer)
+        pbDataRead = False
+        Dim rw As DataRow = fcnMasRow("讀負責人", "SELECT * FROM Incharge WHERE InchargeID = @ID", "@ID", iInchargeID)
+        If rw Is Nothing Then
+            piInchargeID = 0 : piDepartmentID = 0 : piTitleID = 0 : ptInchargeNote = "" : pbDisconIncharge = False
+            Exit Sub
+        End If
+        piInchargeID = CInt(rw("InchargeID"))
+        piDepartmentID = CShort(rw("DepartmentID"))
+        piTitleID = CShort(rw("TitleID"))
+        ptInchargeNote = fcnMasText(rw("InchargeNote"))
+        pbDisconIncharge = CBool(rw("DisconIncharge"))
+        pbDataRead = True
+    End Sub
+
     ''' <summary>
     ''' Adds an employee of the organization; the ID is left in piEmployeeID. When the employee number
     ''' is already taken in the organization nothing is added and pbExist is True.
@@ -724,6 +786,56 @@ Partial Public Class EagleClass
     Public Sub 改變員工職位_失效日(ByVal iEmployeeID As Integer, ByVal yDateLeft As Date, ByVal ePopMessage As ePOP)
         sbrMasExecute(ePopMessage, "改變員工職位_失效日", "UPDATE JobPosition SET PositionWETill = @DateLeft, OldPosition = 1 WHERE EmployeeID = @EmployeeID AND OldPosition = 0", _
                       "@DateLeft", yDateLeft, "@EmployeeID", iEmployeeID)
+    End Sub
+
+    ''' <summary>Reads a position into piDepartmentID, piTitleID, pyPositionWEFrom, pyPositionWETill, ptPositionNote and pbOldPosition.</summary>
+    Public Sub 讀職位(ByVal iPositionID As Integer)
+        pbDataRead = False
+        Dim rw As DataRow = fcnMasRow("讀職位", "SELECT * FROM JobPosition WHERE PositionID = @ID", "@ID", iPositionID)
+        If rw Is Nothing Then
+            piDepartmentID = 0 : piTitleID = 0 : pyPositionWEFrom = Today : pyPositionWETill = Today : ptPositionNote = "" : pbOldPosition = False
+            Exit Sub
+        End If
+        piDepartmentID = CShort(rw("DepartmentID"))
+        piTitleID = CShort(rw("TitleID"))
+        pyPositionWEFrom = fcnMasDate(rw("PositionWEFrom"))
+        pyPositionWETill = fcnMasDate(rw("PositionWETill"))
+        ptPositionNote = fcnMasText(rw("PositionNote"))
+        pbOldPosition = CBool(rw("OldPosition"))
+        pbDataRead = True
+    End Sub
+
+    ''' <summary>
+    ''' A new position of the employee in force from the date: the current position becomes an old
+    ''' position ending that day.
+    ''' </summary>
+    Public Sub 增職位(ByVal iEmployeeID As Integer, ByVal iDepartmentID As Short, ByVal iTitleID As Short, ByVal yPositionWEFrom As Date, _
+                      ByVal tPositionNote As String, ByVal ePopMessage As ePOP)
+        sbrMasExecute(ePopMessage, "增職位", "UPDATE JobPosition SET OldPosition = 1, PositionWETill = @From WHERE EmployeeID = @EmployeeID AND OldPosition = 0; " & _
+                      "INSERT INTO JobPosition (EmployeeID, DepartmentID, TitleID, PositionWEFrom, PositionNote, OldPosition) " & _
+                      "VALUES (@EmployeeID, @DepartmentID, @TitleID, @From, @Note, 0)", _
+                      "@From", yPositionWEFrom.Date, "@EmployeeID", iEmployeeID, "@DepartmentID", iDepartmentID, "@TitleID", iTitleID, _
+                      "@Note", fcnMasText(tPositionNote))
+    End Sub
+
+    ''' <summary>Corrects a position and its start; the position before it then ends on that day.</summary>
+    Public Sub 改職位(ByVal iPositionID As Integer, ByVal iDepartmentID As Short, ByVal iTitleID As Short, ByVal yPositionWEFrom As Date, _
+                      ByVal tPositionNote As String, ByVal ePopMessage As ePOP)
+        Dim iEmployeeID As Integer = CInt(fcnMasGet("改職位", 0, "SELECT EmployeeID FROM JobPosition WHERE PositionID = @ID", "@ID", iPositionID))
+        sbrMasExecute(ePopMessage, "改職位", "UPDATE JobPosition SET PositionWETill = @From WHERE PositionID = " & _
+                      "(SELECT MAX(PositionID) FROM JobPosition WHERE EmployeeID = @EmployeeID AND PositionID < @ID); " & _
+                      "UPDATE JobPosition SET DepartmentID = @DepartmentID, TitleID = @TitleID, PositionWEFrom = @From, PositionNote = @Note WHERE PositionID = @ID", _
+                      "@From", yPositionWEFrom.Date, "@EmployeeID", iEmployeeID, "@ID", iPositionID, "@DepartmentID", iDepartmentID, _
+                      "@TitleID", iTitleID, "@Note", fcnMasText(tPositionNote))
+    End Sub
+
+    ''' <summary>Deletes a position; when it was the current one, the employee's latest remaining position is current again.</summary>
+    Public Sub 刪職位(ByVal iPositionID As Integer, ByVal ePopMessage As ePOP)
+        Dim iEmployeeID As Integer = CInt(fcnMasGet("刪職位", 0, "SELECT EmployeeID FROM JobPosition WHERE PositionID = @ID", "@ID", iPositionID))
+        sbrMasExecute(ePopMessage, "刪職位", "DELETE FROM JobPosition WHERE PositionID = @ID; " & _
+                      "UPDATE JobPosition SET OldPosition = 0, PositionWETill = NULL WHERE PositionID = (SELECT MAX(PositionID) FROM JobPosition WHERE EmployeeID = @EmployeeID) " & _
+                      "AND (SELECT COUNT(*) FROM JobPosition WHERE EmployeeID = @EmployeeID AND OldPosition = 0) = 0", _
+                      "@ID", iPositionID, "@EmployeeID", iEmployeeID)
     End Sub
 
     ''' <summary>Deletes an employee with the positions held; refused while the employee is in records.</summary>
@@ -1339,16 +1451,45 @@ Partial Public Class EagleClass
                       "@UnitID", iUnitID, "@Name", fcnMasText(sItemName), "@No", fcnMasText(sItemNo), "@Intangible", bIntangibleItem, "@ID", iItemID)
     End Sub
 
-    ''' <summary>Reads an item into piItemID, piUnitID and pbIntangibleItem.</summary>
+    ''' <summary>Adds an item with its category; the ID is left in piItemID.</summary>
+    Public Sub 增項目(ByVal iUnitID As Short, ByVal iCategoryID As Short, ByVal sItemCode As String, ByVal sItemName As String, ByVal sItemNo As String, _
+                      ByVal bIntangibleItem As Boolean, ByVal ePopMessage As ePOP)
+        piItemID = fcnMasInsert(ePopMessage, "增項目", "INSERT INTO Item (UnitID, CategoryID, ItemCode, ItemName, ItemNo, IntangibleItem) " & _
+                                "VALUES (@UnitID, @CategoryID, @Code, @Name, @No, @Intangible)", "@UnitID", iUnitID, "@CategoryID", iCategoryID, _
+                                "@Code", fcnMasText(sItemCode), "@Name", fcnMasText(sItemName), "@No", fcnMasText(sItemNo), "@Intangible", bIntangibleItem)
+    End Sub
+
+    Public Sub 改項目(ByVal iItemID As Integer, ByVal iUnitID As Short, ByVal iCategoryID As Short, ByVal sItemCode As String, ByVal sItemName As String, _
+                      ByVal sItemNo As String, ByVal bIntangibleItem As Boolean, ByVal ePopMessage As ePOP)
+        sbrMasExecute(ePopMessage, "改項目", "UPDATE Item SET UnitID = @UnitID, CategoryID = @CategoryID, ItemCode = @Code, ItemName = @Name, ItemNo = @No, " & _
+                      "IntangibleItem = @Intangible WHERE ItemID = @ID", "@UnitID", iUnitID, "@CategoryID", iCategoryID, "@Code", fcnMasText(sItemCode), _
+                      "@Name", fcnMasText(sItemName), "@No", fcnMasText(sItemNo), "@Intangible", bIntangibleItem, "@ID", iItemID)
+    End Sub
+
+    ''' <summary>Deletes an item; refused while it is a material or product of any organization.</summary>
+    Public Sub 刪項目(ByVal iItemID As Integer, ByVal ePopMessage As ePOP)
+        sbrMasDelete(ePopMessage, "刪項目", 查項目已使用(iItemID), "DELETE FROM Item WHERE ItemID = @ID", "@ID", iItemID)
+    End Sub
+
+    ''' <summary>True when the item is a material or a product of any organization.</summary>
+    Public Function 查項目已使用(ByVal iItemID As Integer) As Boolean
+        Return fcnMasUsed("查項目已使用", "ItemID", iItemID, "Material", "Product")
+    End Function
+
+    ''' <summary>Reads an item into piItemID, piUnitID, piCategoryID, psItemCode, psItemName, psItemNo and pbIntangibleItem.</summary>
     Public Sub 讀項目(ByVal iItemID As Integer)
         pbDataRead = False
         Dim rw As DataRow = fcnMasRow("讀項目", "SELECT * FROM Item WHERE ItemID = @ID", "@ID", iItemID)
         If rw Is Nothing Then
-            piItemID = 0 : piUnitID = 0 : pbIntangibleItem = False
+            piItemID = 0 : piUnitID = 0 : piCategoryID = 0 : psItemCode = "" : psItemName = "" : psItemNo = "" : pbIntangibleItem = False
             Exit Sub
         End If
         piItemID = CInt(rw("ItemID"))
         piUnitID = CShort(rw("UnitID"))
+        piCategoryID = CShort(rw("CategoryID"))
+        psItemCode = fcnMasText(rw("ItemCode"))
+        psItemName = fcnMasText(rw("ItemName"))
+        psItemNo = fcnMasText(rw("ItemNo"))
         pbIntangibleItem = CBool(rw("IntangibleItem"))
         pbDataRead = True
     End Sub
@@ -1388,6 +1529,48 @@ Partial Public Class EagleClass
         piProductID = fcnMasInsert(ePopMessage, "增產品", "INSERT INTO Product (ItemID, OrganizationID, ProductLevel, ProductNote, DisconProduct) " & _
                                    "VALUES (@ItemID, @OrganizationID, @Level, @Note, @Discon)", "@ItemID", iItemID, "@OrganizationID", iOrganizationID, _
                                    "@Level", dProductLevel, "@Note", fcnMasText(tProductNote), "@Discon", bDisconProduct)
+    End Sub
+
+    Public Sub 改材料(ByVal iMaterialID As Integer, ByVal iItemID As Integer, ByVal iOrganizationID As Short, ByVal dMaterialLevel As Decimal, _
+                      ByVal tMaterialNote As String, ByVal bDisconMaterial As Boolean, ByVal ePopMessage As ePOP)
+        sbrMasExecute(ePopMessage, "改材料", "UPDATE Material SET ItemID = @ItemID, OrganizationID = @OrganizationID, MaterialLevel = @Level, " & _
+                      "MaterialNote = @Note, DisconMaterial = @Discon WHERE MaterialID = @ID", "@ItemID", iItemID, "@OrganizationID", iOrganizationID, _
+                      "@Level", dMaterialLevel, "@Note", fcnMasText(tMaterialNote), "@Discon", bDisconMaterial, "@ID", iMaterialID)
+    End Sub
+
+    Public Sub 改產品(ByVal iProductID As Integer, ByVal iItemID As Integer, ByVal iOrganizationID As Short, ByVal dProductLevel As Decimal, _
+                      ByVal tProductNote As String, ByVal bDisconProduct As Boolean, ByVal ePopMessage As ePOP)
+        sbrMasExecute(ePopMessage, "改產品", "UPDATE Product SET ItemID = @ItemID, OrganizationID = @OrganizationID, ProductLevel = @Level, " & _
+                      "ProductNote = @Note, DisconProduct = @Discon WHERE ProductID = @ID", "@ItemID", iItemID, "@OrganizationID", iOrganizationID, _
+                      "@Level", dProductLevel, "@Note", fcnMasText(tProductNote), "@Discon", bDisconProduct, "@ID", iProductID)
+    End Sub
+
+    ''' <summary>Reads a material into pdMaterialLevel, ptMaterialNote and pbDisconMaterial.</summary>
+    Public Sub 讀材料(ByVal iMaterialID As Integer)
+        pbDataRead = False
+        Dim rw As DataRow = fcnMasRow("讀材料", "SELECT * FROM Material WHERE MaterialID = @ID", "@ID", iMaterialID)
+        If rw Is Nothing Then
+            pdMaterialLevel = 0 : ptMaterialNote = "" : pbDisconMaterial = False
+            Exit Sub
+        End If
+        pdMaterialLevel = CDec(rw("MaterialLevel"))
+        ptMaterialNote = fcnMasText(rw("MaterialNote"))
+        pbDisconMaterial = CBool(rw("DisconMaterial"))
+        pbDataRead = True
+    End Sub
+
+    ''' <summary>Reads a product into pdProductLevel, ptProductNote and pbDisconProduct.</summary>
+    Public Sub 讀產品(ByVal iProductID As Integer)
+        pbDataRead = False
+        Dim rw As DataRow = fcnMasRow("讀產品", "SELECT * FROM Product WHERE ProductID = @ID", "@ID", iProductID)
+        If rw Is Nothing Then
+            pdProductLevel = 0 : ptProductNote = "" : pbDisconProduct = False
+            Exit Sub
+        End If
+        pdProductLevel = CDec(rw("ProductLevel"))
+        ptProductNote = fcnMasText(rw("ProductNote"))
+        pbDisconProduct = CBool(rw("DisconProduct"))
+        pbDataRead = True
     End Sub
 
     Public Sub 刪材料(ByVal iMaterialID As Integer, ByVal ePopMessage As ePOP)

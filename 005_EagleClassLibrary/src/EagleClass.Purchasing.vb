@@ -271,6 +271,51 @@ Partial Public Class EagleClass
         End Try
     End Function
 
+    ''' <summary>Corrects a product movement; its balance is worked out again from the movement before it.</summary>
+    Public Sub 改產品貨倉(ByVal iProductStoreID As Integer, ByVal iProductID As Integer, ByVal iEmployeeID As Integer, _
+                          ByVal iOrganizationID As Short, ByVal yProductStoreDate As Date, ByVal dProductIn As Decimal, _
+                          ByVal dProductOut As Decimal, ByVal sProductStoreReference As String, ByVal tProductStoreNote As String, _
+                          ByVal ePopMessage As ePOP)
+        pbSuccess = True
+        Try
+            Dim dLastBalance As Decimal = fcnPurDecimal(fcnScalar("SELECT ProductBalance FROM ProductStore WHERE ProductStoreID = " & _
+                "(SELECT MAX(ProductStoreID) FROM ProductStore WHERE ProductID = @ProductID AND OrganizationID = @OrganizationID AND ProductStoreID < @ProductStoreID)", _
+                "@ProductID", iProductID, "@OrganizationID", iOrganizationID, "@ProductStoreID", iProductStoreID))
+            fcnExecute("UPDATE ProductStore SET EmployeeID = @EmployeeID, ProductStoreDate = @Date, ProductIn = @In, ProductOut = @Out, " & _
+                       "ProductBalance = @Balance, ProductStoreReference = @Reference, ProductStoreNote = @Note WHERE ProductStoreID = @ProductStoreID", _
+                       "@EmployeeID", iEmployeeID, "@Date", yProductStoreDate.Date, "@In", dProductIn, "@Out", dProductOut, _
+                       "@Balance", dLastBalance + dProductIn - dProductOut, "@Reference", sProductStoreReference, _
+                       "@Note", tProductStoreNote, "@ProductStoreID", iProductStoreID)
+        Catch ex As Exception
+            sbrPOP(ex, ePopMessage, "改產品貨倉")
+        End Try
+    End Sub
+
+    ''' <summary>Deletes a product movement; the movement before it becomes the latest again.</summary>
+    Public Sub 刪產品貨倉(ByVal iProductStoreID As Integer, ByVal iProductID As Integer, ByVal iOrganizationID As Short, ByVal ePopMessage As ePOP)
+        pbSuccess = True
+        Try
+            fcnExecute("DELETE FROM ProductStore WHERE ProductStoreID = @ProductStoreID", "@ProductStoreID", iProductStoreID)
+            Dim oLastID As Object = fcnScalar("SELECT MAX(ProductStoreID) FROM ProductStore WHERE ProductID = @ProductID AND OrganizationID = @OrganizationID", _
+                                              "@ProductID", iProductID, "@OrganizationID", iOrganizationID)
+            If Not oLastID Is Nothing Then fcnExecute("UPDATE ProductStore SET OldRecord = 0 WHERE ProductStoreID = @ID", "@ID", oLastID)
+        Catch ex As Exception
+            sbrPOP(ex, ePopMessage, "刪產品貨倉")
+        End Try
+    End Sub
+
+    ''' <summary>The date of the product movement before the latest (the bound for correcting the latest), 1/1/2000 with none.</summary>
+    Public Function 取產品貨倉_上最後存貨日(ByVal iProductID As Integer, ByVal iOrganizationID As Short) As Date
+        Try
+            Dim rwPrevious As DataRow = fcnPurStockRow(True, iProductID, iOrganizationID, True)
+            If rwPrevious Is Nothing Then Return #1/1/2000#
+            Return fcnPurDate(rwPrevious("ProductStoreDate")).Date
+        Catch ex As Exception
+            sbrPOP(ex, ePOP.BIN, "取產品貨倉_上最後存貨日")
+            Return #1/1/2000#
+        End Try
+    End Function
+
     Public Function 查產品貨倉有紀錄(ByVal iProductID As Integer) As Boolean
         Try
             pbExist = fcnPurExists("SELECT COUNT(*) FROM ProductStore WHERE ProductID = @ProductID", "@ProductID", iProductID)

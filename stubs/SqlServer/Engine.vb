@@ -63,16 +63,28 @@ Partial Public Class Session
         End If
         Dim v As String = Nothing
         If _columnDecls.TryGetValue(name, v) Then Return v
-        ' The expression columns of views.
+        ' The expression columns of views: kept when all of one kind.
         Using cmd As New SqliteCommand("SELECT DISTINCT decl FROM __viewcols WHERE col = @c", Conn)
             cmd.Parameters.Add(New SqliteParameter("@c", name))
             Using r As SqliteDataReader = cmd.ExecuteReader()
-                If r.Read() Then v = r.GetString(0)
-                If r.Read() Then v = Nothing
+                While r.Read()
+                    Dim d As String = r.GetString(0)
+                    If v Is Nothing Then
+                        v = d
+                    ElseIf TypeFamily(v) Is Nothing OrElse TypeFamily(v) <> TypeFamily(d) Then
+                        v = Nothing : Exit While
+                    End If
+                End While
             End Using
         End Using
         _columnDecls(name) = v
         Return v
+    End Function
+
+    ''' <summary>The type kept for a view's expression column; Nothing when the object is no view or the column no expression.</summary>
+    Private Function ViewColumnDecl(ByVal view As String, ByVal column As String) As String
+        If view Is Nothing OrElse column = "" Then Return Nothing
+        Return CStr(Server.Scalar(Conn, "SELECT decl FROM __viewcols WHERE view = @v AND col = @c", "@v", view, "@c", column))
     End Function
 
     Private Shared Function TypeFamily(ByVal decl As String) As String
@@ -487,7 +499,7 @@ Partial Public Class Session
                 End If
                 CheckRight("SELECT", TargetName(toks, s, e, "FROM"))
                 Dim sql As String = Tr(toks, s, e)
-                Dim n As Integer = SendQuery(sql, reply, SelectItems(toks, s, e))
+                Dim n As Integer = SendQuery(sql, reply, SelectItems(toks, s, e), TargetName(toks, s, e, "FROM"))
                 LastRowCount = n
                 reply.Done(doneToken, &H10, &HC1, n)
             Case "INSERT", "UPDATE", "DELETE"
@@ -630,7 +642,7 @@ Partial Public Class Session
 
 #Region "Results"
     ''' <summary>Runs a query and sends its result set; returns the row count.</summary>
-    Private Function SendQuery(ByVal sql As String, ByVal reply As TokenWriter, ByVal items As List(Of SelectItem)) As Integer
+    Private Function SendQuery(ByVal sql As String, ByVal reply As TokenWriter, ByVal items As List(Of SelectItem), ByVal source As String) As Integer
         Dim cols As New List(Of ColInfo)
         Dim rows As New List(Of Object())
         Dim decl As New List(Of String)
@@ -664,6 +676,7 @@ Partial Public Class Session
             Dim guesses As New List(Of String)
             If decl(k) <> "" Then guesses.Add(decl(k))
             If items IsNot Nothing AndAlso k < items.Count AndAlso items(k).Decl IsNot Nothing Then guesses.Add(items(k).Decl)
+            If ViewColumnDecl(source, cols(k).Name) IsNot Nothing Then guesses.Add(ViewColumnDecl(source, cols(k).Name))
             If cols(k).Name <> "" AndAlso ColumnDecl(cols(k).Name) IsNot Nothing Then guesses.Add(ColumnDecl(cols(k).Name))
             Dim typed As Boolean = False
             For Each g As String In guesses
@@ -765,7 +778,8 @@ Partial Public Class Session
             If Not (TypeOf v Is Date OrElse (TypeOf v Is String AndAlso StoredDate.IsMatch(CStr(v)))) Then allDate = False
         Next
         If Not any Then
-            c.Kind = SqlKind.Int
+            ' Nothing to go by: text, which a DataTable filled again later can still take any value into.
+            c.Kind = SqlKind.NVarChar
         ElseIf anyBlob Then
             c.Kind = SqlKind.VarBinary
         ElseIf allBool Then
@@ -784,6 +798,11 @@ Partial Public Class Session
     ''' <summary>A stored value as the .NET value of the column's type.</summary>
     Private Shared Function Normalize(ByVal c As ColInfo, ByVal v As Object) As Object
         If TypeOf v Is DBNull Then Return v
+        ' SQL Server stores '' given for a number as 0 and for a date as 1/1/1900; SQLite keeps the text.
+        ' (In SqlKind the numbers, bit and dates come before NVarChar.)
+        If TypeOf v Is String AndAlso CStr(v).Trim() = "" AndAlso c.Kind < SqlKind.NVarChar Then
+            v = If(c.Kind = SqlKind.DateTime, CObj(#1/1/1900#), CObj(0L))
+        End If
         Try
             Select Case c.Kind
                 Case SqlKind.Int, SqlKind.SmallInt, SqlKind.TinyInt, SqlKind.BigInt

@@ -80,34 +80,29 @@ Partial Public Class Session
         End If
         ' CASE ... END: the type of its first THEN, else of its ELSE
         If t.U = "CASE" AndAlso toks(e - 1).U = "END" Then Return CaseDecl(toks, s, e)
-        ' Operands of + - * / at the top level
+        ' Operands of + - * / % at the top level
         Dim parts As New List(Of Integer())
+        Dim ops As New List(Of String)
         Dim depth As Integer = 0, caseDepth As Integer = 0, st As Integer = s
+        Dim op As String = "+"
         For m As Integer = s To e - 1
             If TSql.IsOp(toks(m), "(") Then depth += 1
             If TSql.IsOp(toks(m), ")") Then depth -= 1
             If toks(m).U = "CASE" Then caseDepth += 1
             If toks(m).U = "END" Then caseDepth -= 1
             If depth = 0 AndAlso caseDepth = 0 AndAlso toks(m).Kind = TK.Op AndAlso "+-*/%".Contains(toks(m).Text) AndAlso toks(m).Text.Length = 1 Then
-                If m > st Then parts.Add(New Integer() {st, m})
+                If m > st Then parts.Add(New Integer() {st, m}) : ops.Add(op)
+                op = toks(m).Text
                 st = m + 1
             End If
         Next
-        If st < e AndAlso parts.Count > 0 Then parts.Add(New Integer() {st, e})
+        If st < e AndAlso parts.Count > 0 Then parts.Add(New Integer() {st, e}) : ops.Add(op)
         If parts.Count > 1 Then
             Dim decls As New List(Of String)
             For Each p As Integer() In parts
                 decls.Add(ExprDecl(toks, p(0), p(1)))
             Next
-            If decls.Any(Function(d) IsText(d)) Then Return "nvarchar"
-            If decls.Any(Function(d) d Is Nothing) Then Return Nothing
-            If decls.Any(Function(d) Regex.IsMatch(d, "date")) Then Return "datetime"
-            If decls.Any(Function(d) Regex.IsMatch(d, "float|real")) Then Return "float"
-            If decls.Any(Function(d) Regex.IsMatch(d, "money")) Then Return "money"
-            Dim dec As String = decls.FirstOrDefault(Function(d) Regex.IsMatch(d, "decimal|numeric"))
-            If dec IsNot Nothing Then Return dec
-            If decls.Any(Function(d) Regex.IsMatch(d, "bigint")) Then Return "bigint"
-            Return "int"
+            Return ArithmeticDecl(decls, ops)
         End If
         If parts.Count = 1 Then Return ExprDecl(toks, parts(0)(0), parts(0)(1))
         ' One operand
@@ -115,7 +110,7 @@ Partial Public Class Session
             Case TK.Str : Return If(e - s = 1, "nvarchar", Nothing)
             Case TK.Num
                 If e - s <> 1 Then Return Nothing
-                If t.Text.Contains(".") Then Return "decimal(18," & (t.Text.Length - t.Text.IndexOf("."c) - 1) & ")"
+                If t.Text.Contains(".") Then Return "decimal(" & Math.Max(1, t.Text.Replace(".", "").TrimStart("0"c).Length) & "," & (t.Text.Length - t.Text.IndexOf("."c) - 1) & ")"
                 Return "int"
             Case TK.Var
                 Dim v As Object = VariableValue(t.Text)
@@ -132,6 +127,46 @@ Partial Public Class Session
         If t.Kind = TK.Word AndAlso e - s = 1 AndAlso (t.U = "SYSTEM_USER" OrElse t.U = "CURRENT_USER") Then Return "nvarchar"
         If IsColumnRef(toks, s, e) Then Return ColumnDecl(toks(e - 1).Text)
         Return Nothing
+    End Function
+
+    ''' <summary>The type of operands joined by + - * / % (ops(i) stands before operand i), by SQL Server's rules:
+    ''' text joins; a date stays a date; float before decimal before money before whole numbers; a decimal's precision and scale
+    ''' as SQL Server works them out (e.g. int / 1440.0 gives decimal(17,6)).</summary>
+    Private Shared Function ArithmeticDecl(ByVal decls As List(Of String), ByVal ops As List(Of String)) As String
+        If decls.Any(Function(d) IsText(d)) Then Return "nvarchar"
+        If decls.Any(Function(d) d Is Nothing) Then Return Nothing
+        If decls.Any(Function(d) Regex.IsMatch(d, "date")) Then Return "datetime"
+        If decls.Any(Function(d) Regex.IsMatch(d, "float|real")) Then Return "float"
+        Dim anyDecimal As Boolean = decls.Any(Function(d) Regex.IsMatch(d, "decimal|numeric"))
+        If Not anyDecimal Then
+            If decls.Any(Function(d) Regex.IsMatch(d, "money")) Then Return "money"
+            If decls.Any(Function(d) Regex.IsMatch(d, "bigint")) Then Return "bigint"
+            Return "int"
+        End If
+        Dim p As Integer = 0, sc As Integer = 0
+        For i As Integer = 0 To decls.Count - 1
+            Dim p2 As Integer, s2 As Integer
+            Dim d As String = decls(i).ToLowerInvariant()
+            Dim m As Match = Regex.Match(d, "(decimal|numeric)\s*(\(\s*(\d+)\s*(,\s*(\d+))?\s*\))?")
+            If m.Success Then
+                p2 = If(m.Groups(3).Value = "", 18, CInt(m.Groups(3).Value)) : s2 = If(m.Groups(5).Value = "", 0, CInt(m.Groups(5).Value))
+            ElseIf d.Contains("money") Then
+                p2 = 19 : s2 = 4
+            Else
+                p2 = If(d.Contains("bigint"), 19, If(d.Contains("smallint"), 5, If(d.Contains("tinyint"), 3, 10))) : s2 = 0
+            End If
+            If i = 0 Then p = p2 : sc = s2 : Continue For
+            Dim np As Integer, ns As Integer
+            Select Case ops(i)
+                Case "*" : ns = sc + s2 : np = p + p2 + 1
+                Case "/" : ns = Math.Max(6, sc + p2 + 1) : np = p - sc + s2 + ns
+                Case "%" : ns = Math.Max(sc, s2) : np = Math.Min(p - sc, p2 - s2) + ns
+                Case Else : ns = Math.Max(sc, s2) : np = Math.Max(p - sc, p2 - s2) + ns + 1
+            End Select
+            If np > 38 Then ns = Math.Max(Math.Min(ns, 6), ns - (np - 38)) : np = 38
+            p = np : sc = ns
+        Next
+        Return "decimal(" & p & "," & sc & ")"
     End Function
 
     Private Function CaseDecl(ByVal toks As List(Of Tok), ByVal s As Integer, ByVal e As Integer) As String
