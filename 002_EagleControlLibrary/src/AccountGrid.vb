@@ -176,6 +176,7 @@ Public Class AccountGrid
 
             ' A new view starts with no RowFilter; the ViewBy filters apply again when one is set.
             dvAccount = New DataView(dsAccount.Tables("dtAccount_Company"))
+            dvAccount.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvAccount
 
         Catch ex As Exception
@@ -320,6 +321,7 @@ Public Class AccountGrid
             End If
         Next
         dvAccount.RowFilter = sFilter
+        dvAccount.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvAccount
     End Sub
 

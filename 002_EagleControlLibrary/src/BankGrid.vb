@@ -178,6 +178,7 @@ Public Class BankGrid
             iRowCount = dsBank.Tables("dtBank_Company_Communication").Rows.Count
 
             dvBank = New DataView(dsBank.Tables("dtBank_Company_Communication"))
+            dvBank.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvBank
 
         Catch ex As Exception

@@ -232,6 +232,7 @@ Public Class CategoryGrid
             iRowCount = dsCategory.Tables("dtCategory").Rows.Count
 
             dvCategory = New System.Data.DataView(dsCategory.Tables("dtCategory"))
+            dvCategory.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvCategory
 
         Catch ex    ' 例外・エラー発生時の処理

@@ -178,6 +178,7 @@ Public Class CompanyGrid
             iRowCount = dsCompany.Tables("dtCompany_Communication").Rows.Count
 
             dvCompany = New DataView(dsCompany.Tables("dtCompany_Communication"))
+            dvCompany.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvCompany
 
         Catch ex As Exception

@@ -201,6 +201,7 @@ Public Class CurrencyForexGrid
             iRowCount = dsCurrencyForex.Tables("dtCurrency_Forex").Rows.Count
 
             dvCurrencyForex = New DataView(dsCurrencyForex.Tables("dtCurrency_Forex"))
+            dvCurrencyForex.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvCurrencyForex
 
         Catch ex As Exception

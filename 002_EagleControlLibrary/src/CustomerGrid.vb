@@ -180,6 +180,7 @@ Public Class CustomerGrid
 
             ' A new view starts with no RowFilter; the ViewBy filters apply again when one is set.
             dvCustomer = New DataView(dsCustomer.Tables("dtCustomer_Company_Communication"))
+            dvCustomer.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvCustomer
 
         Catch ex As Exception
@@ -333,6 +334,7 @@ Public Class CustomerGrid
             End If
         Next
         dvCustomer.RowFilter = sFilter
+        dvCustomer.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvCustomer
     End Sub
 

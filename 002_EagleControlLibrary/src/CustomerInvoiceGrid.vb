@@ -210,6 +210,7 @@ Public Class CustomerInvoiceGrid
 
             dvCustomerInvoice = New DataView(dsCustomerInvoice.Tables("dtCustomerInvoice_Delivery"))
             dvCustomerInvoice.RowFilter = fcnRowFilter()
+            dvCustomerInvoice.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvCustomerInvoice
 
         Catch ex As Exception
@@ -425,6 +426,7 @@ Public Class CustomerInvoiceGrid
 
     Private Sub sbrViewCustomerInvoice()
         dvCustomerInvoice.RowFilter = fcnRowFilter()
+        dvCustomerInvoice.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvCustomerInvoice
     End Sub
 

@@ -303,6 +303,7 @@ Public Class CustomerOrderGrid
             ' A new view starts with no RowFilter, so after each load every fetched row is shown.
             ' The stored ViewBy terms apply again only when a ViewBy property is next set.
             dvCustomerOrder = New DataView(dsCustomerOrder.Tables("dtCustomerOrder_Price"))
+            dvCustomerOrder.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             Me.DataSource = dvCustomerOrder
         Catch errSQL
             ' On a failed query the message is shown and nothing is rethrown; the old rows are
@@ -463,6 +464,7 @@ Public Class CustomerOrderGrid
         ' The OrderInstID term carries no AND and must stay first; the others begin with AND. This
         ' is DataColumn expression syntax, not T-SQL.
         dvCustomerOrder.RowFilter = vsFilterOrderInstID & vsFilterCategoryID & vsFilterProductNameNo & vsFilterOrderNo & vsFilterOfferInstID
+        dvCustomerOrder.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvCustomerOrder
     End Sub
     ''' <summary>

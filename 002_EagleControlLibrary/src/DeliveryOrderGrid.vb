@@ -279,6 +279,7 @@ Public Class DeliveryOrderGrid
             dvDeliveryOrder = New DataView(dsDeliveryOrder.Tables("dtDeliveryOrder_CustomerOrder"))
             ' Rebinding to the new view drops any earlier ViewBy filter until a ViewBy setter runs
             ' again.
+            dvDeliveryOrder.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             Me.DataSource = dvDeliveryOrder
 
         Catch ex As Exception
@@ -448,6 +449,7 @@ Public Class DeliveryOrderGrid
         dvDeliveryOrder.RowFilter = vsFilterDeliveryInstID _
             & vsFilterOrderInstID & vsFilterCategoryID _
             & vsFilterProductID & vsFilterProductNameNo
+        dvDeliveryOrder.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvDeliveryOrder
     End Sub
 

@@ -232,6 +232,7 @@ Public Class DepartmentGrid
             iRowCount = dsDepartment.Tables("dtDepartment").Rows.Count
 
             dvDepartment = New System.Data.DataView(dsDepartment.Tables("dtDepartment"))
+            dvDepartment.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvDepartment
 
         Catch ex    ' 例外・エラー発生時の処理

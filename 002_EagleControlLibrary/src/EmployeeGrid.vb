@@ -196,6 +196,7 @@ Public Class EmployeeGrid
 
             ' A new view starts with no RowFilter; the ViewBy filters apply again when one is set.
             dvEmployee = New DataView(dsEmployee.Tables("dtEmployee_Person_Communication"))
+            dvEmployee.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvEmployee
 
         Catch ex As Exception
@@ -381,6 +382,7 @@ Public Class EmployeeGrid
             End If
         Next
         dvEmployee.RowFilter = sFilter
+        dvEmployee.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvEmployee
     End Sub
 

@@ -175,6 +175,7 @@ Public Class FieldGrid
             Me.iRowCount = dsField.Tables("dtField").Rows.Count
 
             dvField = New DataView(dsField.Tables("dtField"))
+            dvField.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             Me.DataSource = dvField
 
         Catch ex As Exception

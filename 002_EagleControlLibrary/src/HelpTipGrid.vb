@@ -186,6 +186,7 @@ Public Class HelpTipGrid
             ' The new view has no row filter. The stored ViewBy filters apply again only when one
             ' of those properties is next set.
             dvHelpTip = New System.Data.DataView(dsHelpTip.Tables("dtHelpTip"))
+            dvHelpTip.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvHelpTip
         Catch vException
             ' Errors are shown to the user and not rethrown. RowCount changes only after a
@@ -240,6 +241,7 @@ Public Class HelpTipGrid
         ' Order matters: vsFilterFormID is always a complete term, and the other two are either
         ' empty or start with AND.
         dvHelpTip.RowFilter = vsFilterFormID & vsFilterFormTypeID & vsFilterControlName
+        dvHelpTip.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvHelpTip
     End Sub
 

@@ -163,6 +163,7 @@ Public Class InchargeGrid
             iRowCount = dsIncharge.Tables("dtIncharge_Person_Communication").Rows.Count
 
             dvIncharge = New DataView(dsIncharge.Tables("dtIncharge_Person_Communication"))
+            dvIncharge.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvIncharge
 
         Catch ex As Exception

@@ -201,6 +201,7 @@ Public Class InstalmentGrid
 
             dvInstalment = New DataView(dsInstalment.Tables("dtInstalment_Transact"))
             dvInstalment.RowFilter = fcnRowFilter()
+            dvInstalment.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvInstalment
 
         Catch ex As Exception
@@ -368,6 +369,7 @@ Public Class InstalmentGrid
 
     Private Sub sbrViewInstalment()
         dvInstalment.RowFilter = fcnRowFilter()
+        dvInstalment.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvInstalment
     End Sub
 

@@ -179,6 +179,7 @@ Public Class InvoiceCollectionGrid
 
             dvInvoiceCollection = New DataView(dsInvoiceCollection.Tables("dtCustomerInvoice_Collection"))
             dvInvoiceCollection.RowFilter = fcnRowFilter()
+            dvInvoiceCollection.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvInvoiceCollection
 
         Catch ex As Exception
@@ -364,6 +365,7 @@ Public Class InvoiceCollectionGrid
 
     Private Sub sbrViewInvoiceCollection()
         dvInvoiceCollection.RowFilter = fcnRowFilter()
+        dvInvoiceCollection.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvInvoiceCollection
     End Sub
 

@@ -180,6 +180,7 @@ Public Class LanguageGrid
             iRowCount = dsLanguage.Tables("dtLanguage").Rows.Count
             ' The fresh view drops any earlier row filter until a ViewBy property is set again.
             dvLanguage = New System.Data.DataView(dsLanguage.Tables("dtLanguage"))
+            dvLanguage.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvLanguage
         Catch vException
             MsgBox(vException.Message)
@@ -232,6 +233,7 @@ Public Class LanguageGrid
         ' vsFilterClassName always holds a complete term, so each non-empty AND clause joins
         ' validly.
         dvLanguage.RowFilter = vsFilterClassName & vsFilterControlType & vsFilterControlName & vsFilterEnglish
+        dvLanguage.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvLanguage
     End Sub
 #End Region

@@ -203,6 +203,7 @@ Public Class MaterialBuyGrid
 
             dvMaterialBuy = New DataView(dsMaterialBuy.Tables("dtMaterialBuy"))
             dvMaterialBuy.RowFilter = fcnRowFilter()
+            dvMaterialBuy.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvMaterialBuy
 
         Catch ex As Exception
@@ -395,6 +396,7 @@ Public Class MaterialBuyGrid
 
     Private Sub sbrViewMaterialBuy()
         dvMaterialBuy.RowFilter = fcnRowFilter()
+        dvMaterialBuy.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvMaterialBuy
     End Sub
 

@@ -282,6 +282,7 @@ Public Class MaterialCostGrid
             ' The new view starts with no RowFilter. Category and name filters set before a load
             ' take effect only after a ViewBy property is set again.
             dvMaterialCost = New DataView(dsMaterialCost.Tables("dtMaterial_Cost_Warehouse"))
+            dvMaterialCost.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvMaterialCost
 
         Catch ex As Exception
@@ -397,6 +398,7 @@ Public Class MaterialCostGrid
         ' never is empty, so the name part can begin with " AND ".
         dvMaterialCost.RowFilter = vsFilterCategoryID _
           + vsFilterMaterialNameNo
+        dvMaterialCost.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvMaterialCost
     End Sub
 

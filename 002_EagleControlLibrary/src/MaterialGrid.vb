@@ -169,6 +169,7 @@ Public Class MaterialGrid
 
             ' A new view starts with no RowFilter; the ViewBy filters apply again when one is set.
             dvMaterial = New DataView(dsMaterial.Tables("dtMaterial_Item"))
+            dvMaterial.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvMaterial
 
         Catch ex As Exception
@@ -314,6 +315,7 @@ Public Class MaterialGrid
             End If
         Next
         dvMaterial.RowFilter = sFilter
+        dvMaterial.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvMaterial
     End Sub
 

@@ -94,6 +94,7 @@ Partial Public Class MaterialReceiveGrid
             ' A new view starts with an empty RowFilter. The stored ViewBy filters are applied
             ' again only when a ViewBy property is next set.
             dvMaterialReceive = New DataView(dsMaterialReceive.Tables("dtMaterialReceive_PurchaseOrder"))
+            dvMaterialReceive.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             Me.DataSource = dvMaterialReceive
         Catch e As Exception
             ' When Fill fails, the DataSet has already been cleared, and iRowCount and DataSource
@@ -279,6 +280,7 @@ Partial Public Class MaterialReceiveGrid
         ' filter runs in memory over the rows already loaded, with no database query.
         dvMaterialReceive.RowFilter = vsFilterReceiveInstID & vsFilterPurchaseInstID _
                 & vsFilterCategoryID & vsFilterMaterialID & vsFilterMaterialNameNo
+        dvMaterialReceive.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvMaterialReceive
 
     End Sub

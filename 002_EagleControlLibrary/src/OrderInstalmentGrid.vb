@@ -172,6 +172,7 @@ Public Class OrderInstalmentGrid
 
             dvOrderInstalment = New DataView(dsOrderInstalment.Tables("dtCustomerOrder_Instalment"))
             dvOrderInstalment.RowFilter = fcnRowFilter()
+            dvOrderInstalment.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvOrderInstalment
 
         Catch ex As Exception
@@ -276,6 +277,7 @@ Public Class OrderInstalmentGrid
 
     Private Sub sbrViewOrderInstalment()
         dvOrderInstalment.RowFilter = fcnRowFilter()
+        dvOrderInstalment.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvOrderInstalment
     End Sub
 

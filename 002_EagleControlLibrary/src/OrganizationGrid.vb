@@ -184,6 +184,7 @@ Public Class OrganizationGrid
             iRowCount = dsOrganization.Tables("dtOrganization_Company_Communication").Rows.Count
 
             dvOrganization = New DataView(dsOrganization.Tables("dtOrganization_Company_Communication"))
+            dvOrganization.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvOrganization
 
         Catch ex As Exception

@@ -196,6 +196,7 @@ Public Class PaymentGrid
             iRowCount = dsPayment.Tables("dtPayment").Rows.Count
 
             dvPayment = New DataView(dsPayment.Tables("dtPayment"))
+            dvPayment.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvPayment
 
         Catch ex As Exception

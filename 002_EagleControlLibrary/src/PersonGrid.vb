@@ -220,6 +220,7 @@ Partial Public Class PersonGrid
             ' A new view is built on every load, so a RowFilter set through the ViewBy properties
             ' is not applied to the reloaded rows until one of them is set again.
             dvPerson = New DataView(dsPerson.Tables("dtPerson_Communication"))
+            dvPerson.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             Me.DataSource = dvPerson
 
         Catch e As Exception
@@ -352,6 +353,7 @@ Partial Public Class PersonGrid
         ' comes first with no AND, and the others start with " AND". By default, rows whose
         ' GenderID is 0 or null are hidden.
         dvPerson.RowFilter = vsFilterGenderID & vsFilterFullName & vsFilterCountryID & vsFilterStateID
+        dvPerson.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvPerson
     End Sub
 

@@ -176,6 +176,7 @@ Public Class PositionGrid
             iRowCount = dsPosition.Tables("dtJobPosition_Department_Title").Rows.Count
 
             dvPosition = New DataView(dsPosition.Tables("dtJobPosition_Department_Title"))
+            dvPosition.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvPosition
 
         Catch ex As Exception

@@ -196,6 +196,7 @@ Public Class ProductContentGrid
             iRowCount = dsProductContent.Tables("dtProduct_Content_Material").Rows.Count
 
             dvProductContent = New DataView(dsProductContent.Tables("dtProduct_Content_Material"))
+            dvProductContent.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvProductContent
 
         Catch ex As Exception

@@ -169,6 +169,7 @@ Public Class ProductGrid
 
             ' A new view starts with no RowFilter; the ViewBy filters apply again when one is set.
             dvProduct = New DataView(dsProduct.Tables("dtProduct_Item"))
+            dvProduct.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvProduct
 
         Catch ex As Exception
@@ -295,6 +296,7 @@ Public Class ProductGrid
             End If
         Next
         dvProduct.RowFilter = sFilter
+        dvProduct.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvProduct
     End Sub
 

@@ -206,6 +206,7 @@ Public Class ProductPriceGrid
 
             dvProductPrice = New DataView(dsProductPrice.Tables("dtProduct_Price_Store"))
             dvProductPrice.RowFilter = fcnRowFilter()
+            dvProductPrice.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvProductPrice
 
         Catch ex As Exception
@@ -448,6 +449,7 @@ Public Class ProductPriceGrid
 
     Private Sub sbrViewProductPrice()
         dvProductPrice.RowFilter = fcnRowFilter()
+        dvProductPrice.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvProductPrice
     End Sub
 

@@ -204,6 +204,7 @@ Public Class ProductSaleGrid
 
             dvProductSale = New DataView(dsProductSale.Tables("dtProductSale"))
             dvProductSale.RowFilter = fcnRowFilter()
+            dvProductSale.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvProductSale
 
         Catch ex As Exception
@@ -397,6 +398,7 @@ Public Class ProductSaleGrid
 
     Private Sub sbrViewProductSale()
         dvProductSale.RowFilter = fcnRowFilter()
+        dvProductSale.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvProductSale
     End Sub
 

@@ -193,6 +193,7 @@ Public Class ProductStoreGrid
             ' change it.
             iRowCount = dsProductStore.Tables("dtProductStore_Product").Rows.Count
             dvProductStore = New DataView(dsProductStore.Tables("dtProductStore_Product"))
+            dvProductStore.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             Me.DataSource = dvProductStore
         Catch eProductStore As Exception
             MsgBox(eProductStore.Message)
@@ -298,6 +299,7 @@ Public Class ProductStoreGrid
         ' vsFilterCategoryID is never empty and comes first, so the other filters can each
         ' start with " AND ".
         dvProductStore.RowFilter = vsFilterCategoryID & vsFilterProductID & vsFilterProductNameNo & vsFilterProductStoreReference
+        dvProductStore.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvProductStore
     End Sub
 

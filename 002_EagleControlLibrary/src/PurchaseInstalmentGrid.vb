@@ -172,6 +172,7 @@ Public Class PurchaseInstalmentGrid
 
             dvPurchaseInstalment = New DataView(dsPurchaseInstalment.Tables("dtPurchaseOrder_Instalment"))
             dvPurchaseInstalment.RowFilter = fcnRowFilter()
+            dvPurchaseInstalment.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvPurchaseInstalment
 
         Catch ex As Exception
@@ -276,6 +277,7 @@ Public Class PurchaseInstalmentGrid
 
     Private Sub sbrViewPurchaseInstalment()
         dvPurchaseInstalment.RowFilter = fcnRowFilter()
+        dvPurchaseInstalment.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvPurchaseInstalment
     End Sub
 

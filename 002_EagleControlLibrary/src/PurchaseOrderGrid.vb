@@ -285,6 +285,7 @@ Public Class PurchaseOrderGrid
             ' The new view starts with no RowFilter. Stored ViewBy filters show again only when
             ' one of the ViewBy properties is next set.
             dvPurchaseOrder = New DataView(dsPurchaseOrder.Tables("dtPurchaseOrder_Cost"))
+            dvPurchaseOrder.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvPurchaseOrder
         Catch ex As Exception
             ' Any load error, including a failed connection, ends in a message box and is not
@@ -804,6 +805,7 @@ Public Class PurchaseOrderGrid
     ''' </summary>
     Private Sub sbrViewPurchaseOrder()
         dvPurchaseOrder.RowFilter = vsFilterPurchaseInstID & vsFilterCategoryID & vsFilterMaterialNameNo & vsFilterPurchaseNo
+        dvPurchaseOrder.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvPurchaseOrder
     End Sub
 

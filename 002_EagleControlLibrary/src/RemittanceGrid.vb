@@ -190,6 +190,7 @@ Public Class RemittanceGrid
 
             dvRemittance = New DataView(dsRemittance.Tables("dtRemittance_Transact"))
             dvRemittance.RowFilter = fcnRowFilter()
+            dvRemittance.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvRemittance
 
         Catch ex As Exception
@@ -350,6 +351,7 @@ Public Class RemittanceGrid
 
     Private Sub sbrViewRemittance()
         dvRemittance.RowFilter = fcnRowFilter()
+        dvRemittance.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvRemittance
     End Sub
 

@@ -158,6 +158,7 @@ Public Class ReportSettingGrid
 
             dvReportSetting = New DataView(dsReportSetting.Tables("dtReport_PrintSetting"))
             dvReportSetting.RowFilter = fcnRowFilter()
+            dvReportSetting.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvReportSetting
 
         Catch ex As Exception
@@ -272,6 +273,7 @@ Public Class ReportSettingGrid
 
     Private Sub sbrViewReportSetting()
         dvReportSetting.RowFilter = fcnRowFilter()
+        dvReportSetting.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvReportSetting
     End Sub
 

@@ -196,6 +196,7 @@ Public Class ShipGrid
             iRowCount = dsShip.Tables("dtShip").Rows.Count
 
             dvShip = New DataView(dsShip.Tables("dtShip"))
+            dvShip.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvShip
 
         Catch ex As Exception

@@ -195,6 +195,7 @@ Public Class SupplierBillGrid
 
             dvSupplierBill = New DataView(dsSupplierBill.Tables("dtSupplierBill_MaterialReceive"))
             dvSupplierBill.RowFilter = fcnRowFilter()
+            dvSupplierBill.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvSupplierBill
 
         Catch ex As Exception
@@ -420,6 +421,7 @@ Public Class SupplierBillGrid
 
     Private Sub sbrViewSupplierBill()
         dvSupplierBill.RowFilter = fcnRowFilter()
+        dvSupplierBill.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvSupplierBill
     End Sub
 

@@ -180,6 +180,7 @@ Public Class SupplierGrid
 
             ' A new view starts with no RowFilter; the ViewBy filters apply again when one is set.
             dvSupplier = New DataView(dsSupplier.Tables("dtSupplier_Company_Communication"))
+            dvSupplier.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvSupplier
 
         Catch ex As Exception
@@ -333,6 +334,7 @@ Public Class SupplierGrid
             End If
         Next
         dvSupplier.RowFilter = sFilter
+        dvSupplier.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvSupplier
     End Sub
 

@@ -156,6 +156,7 @@ Public Class UserGrid
             ' The new view has no RowFilter. The stored ViewBy filters apply again only when a
             ' ViewBy property is next set.
             dvUser = New DataView(dsUser.Tables("dtUser"))
+            dvUser.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvUser
         Catch ex
             MsgBox(ex.Message)
@@ -346,6 +347,7 @@ Public Class UserGrid
     Private vsFilterFullName As String
     Private Sub sbrViewUser()
         dvUser.RowFilter = vsFilterPersonID & vsFilterFullName
+        dvUser.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvUser
     End Sub
     Public WriteOnly Property ViewByPersonID() As Integer

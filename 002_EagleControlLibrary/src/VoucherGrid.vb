@@ -193,6 +193,7 @@ Public Class VoucherGrid
 
             dvVoucher = New DataView(dsVoucher.Tables("dtVoucher_Transact"))
             dvVoucher.RowFilter = fcnRowFilter()
+            dvVoucher.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvVoucher
 
         Catch ex As Exception
@@ -454,6 +455,7 @@ Public Class VoucherGrid
 
     Private Sub sbrViewVoucher()
         dvVoucher.RowFilter = fcnRowFilter()
+        dvVoucher.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvVoucher
     End Sub
 

@@ -688,6 +688,7 @@ Public Class WarehouseGrid
             ' A new DataView replaces the old one, so any RowFilter set through the ViewBy
             ' properties before this load is dropped; set them after LoadWarehouse.
             dvWarehouse = New DataView(dsWarehouse.Tables("dtWarehouse_Material"))
+            dvWarehouse.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             Me.DataSource = dvWarehouse
         Catch ex As Exception
             ' On failure the message is shown and RowCount and DataSource keep their previous
@@ -775,6 +776,7 @@ Public Class WarehouseGrid
         ' Applied to the current view only, so it has to run again after each LoadWarehouse.
         dvWarehouse.RowFilter = vsFilterCategoryID & vsFilterMaterialID & vsFilterMaterialNameNo & vsFilterWarehouseReference
 
+        dvWarehouse.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvWarehouse
     End Sub
 
