@@ -5,6 +5,7 @@ Imports Business_Suite
 ''' program folder, against the SQL Server stand-in. Every window the start opens over it (a dialog or a
 ''' message box) is noted and closed again, so the start runs through to its end.
 ''' </summary>
+<Collection("Business Suite forms")>
 Public Class StartTests
 
     ''' <summary>Starts the program in folder sFolder and returns the names of the windows it opened, in order.</summary>
