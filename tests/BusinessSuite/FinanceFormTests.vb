@@ -65,8 +65,7 @@ Public Class FinanceFormTests
         frm.Close()
     End Sub
 
-    <Fact(Skip:="The SQL Server stand-in gives the view column CompanyNameBranch of an empty result the type int (stubs/SqlServer/Engine.vb ColumnDecl: " & _
-                "views disagree on its declared type), so MaterialBuyGrid's reload after its first, empty load can't store the name.")>
+    <Fact>
     Public Sub MaterialBuy_AddOnABuy_AddsTheLine_AndItsAmount()
         Dim oOrg As AdministrationTests.FormData = AdministrationTests.FormData.NewOrganization("buy")
         Dim iUnitID As Short = CShort(oOrg.fcnSql("INSERT INTO Unit (UnitSign, UnitName) VALUES ('pc', 'Piece'); SELECT SCOPE_IDENTITY()"))
