@@ -1,8 +1,8 @@
 ' Stand-in for SQL Server: the SQL Server type of a result column that SQLite gives no declared type
 ' for (expressions, and the expression columns of views), worked out from the T-SQL the way SQL Server
 ' types it: a column keeps its declared type through ISNULL, SUM, MAX, CASE ...; CAST and CONVERT give
-' their type; arithmetic takes the widest type of its operands. The types of views' expression columns
-' are kept in __viewcols when the view is made.
+' their type; arithmetic follows SQL Server's type precedence and decimal precision and scale. The types
+' of views' expression columns are kept in __viewcols when the view is made.
 
 Partial Public Class Session
 

@@ -138,6 +138,26 @@ Public Class SqlServerTests
     End Sub
 
     <Fact>
+    Public Sub MaterialReceiveGrid_loaded_empty_keeps_the_types_of_the_view_columns()
+        ' A grid filled empty and then again with rows needs its columns typed alike both times.
+        Dim db As String = StandIn.NewDatabase("emptygrid")
+        Assert.Equal(0, CInt(Scalar(db, "SELECT COUNT(*) FROM vMaterialReceive_PurchaseOrder")))
+        Using grid As New EagleControlLibrary.MaterialReceiveGrid
+            grid.BindingContext = New BindingContext
+            grid.ServerName = StandIn.ServerName
+            grid.Database = db
+            grid.UserID = "sa"
+            grid.Password = StandIn.SaPassword
+            grid.LoadMaterialReceive()
+
+            Dim t As DataTable = grid.DataSet.Tables("dtMaterialReceive_PurchaseOrder")
+            Assert.Equal(0, t.Rows.Count)
+            Assert.Equal(GetType(String), t.Columns("CompanyNameBranch").DataType)
+            Assert.Equal(GetType(Decimal), t.Columns("ReceiveExtended").DataType)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub HelpTipGrid_reads_typed_rows_as_a_reader_only_user()
         Dim db As String = StandIn.NewDatabase("grid")
         Dim n As NebulaClass = Nebula(db)
