@@ -45,6 +45,7 @@ Partial Class frmDiscrepancyDebitNote
         Me.txtBillNote = New System.Windows.Forms.TextBox
         Me.btnAdd = New System.Windows.Forms.Button
         Me.btnDelete = New System.Windows.Forms.Button
+        Me.btnPrint = New System.Windows.Forms.Button
         Me.btnExit = New System.Windows.Forms.Button
         Me.barInfo = New System.Windows.Forms.StatusBar
         Me.pnlMaterialNameNo = New System.Windows.Forms.StatusBarPanel
@@ -284,6 +285,15 @@ Partial Class frmDiscrepancyDebitNote
         Me.btnDelete.TabIndex = 3
         Me.btnDelete.Text = "&Delete"
         '
+        'btnPrint
+        '
+        Me.btnPrint.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnPrint.Location = New System.Drawing.Point(848, 508)
+        Me.btnPrint.Name = "btnPrint"
+        Me.btnPrint.Size = New System.Drawing.Size(72, 24)
+        Me.btnPrint.TabIndex = 5
+        Me.btnPrint.Text = "&Print"
+        '
         'btnExit
         '
         Me.btnExit.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -333,6 +343,7 @@ Partial Class frmDiscrepancyDebitNote
         Me.Controls.Add(Me.grdSupplierBill)
         Me.Controls.Add(Me.gbxDebitNote)
         Me.Controls.Add(Me.gbxDebitNoteItem)
+        Me.Controls.Add(Me.btnPrint)
         Me.Controls.Add(Me.btnExit)
         Me.Controls.Add(Me.barInfo)
         Me.ContextMenu = Me.FormContextMenu
@@ -371,6 +382,7 @@ Partial Class frmDiscrepancyDebitNote
     Friend WithEvents txtBillNote As System.Windows.Forms.TextBox
     Friend WithEvents btnAdd As System.Windows.Forms.Button
     Friend WithEvents btnDelete As System.Windows.Forms.Button
+    Friend WithEvents btnPrint As System.Windows.Forms.Button
     Friend WithEvents btnExit As System.Windows.Forms.Button
     Friend WithEvents barInfo As System.Windows.Forms.StatusBar
     Friend WithEvents pnlMaterialNameNo As System.Windows.Forms.StatusBarPanel

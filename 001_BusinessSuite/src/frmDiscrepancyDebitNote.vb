@@ -467,6 +467,28 @@ Public Class frmDiscrepancyDebitNote
 		End With
 	End Sub
 
+	Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+		' A viewer not shown signs the report on and passes the title and the note's selection; the note is then marked printed.
+		Dim crvReport As New RalleTro.ReportViewer
+		Dim rptNote As CrystalDecisions.CrystalReports.Engine.ReportDocument = clsMDI.載入報告("shDiscrepancyDebitNote")
+		Try
+			With crvReport
+				.ServerName = mdiBusinessSuite.SERVER_NAME
+				.Database = mdiBusinessSuite.DATABASE
+				.UserID = mdiBusinessSuite.USER_ID
+				.Password = mdiBusinessSuite.PASSWORD
+				.ReportName = rptNote
+				.Title = clsEagle.譯句子("Discrepancy Debit Note")
+				.SelectionFormula = "{SupplierBillInstruction.BillInstID}=" & CInt(fcbDebitNo.SelectedValue)
+				.CrystalReportSetting()
+			End With
+			rptNote.PrintToPrinter(1, True, 1, 999)
+			clsEagle.標材料差異索款指示已列印(CInt(fcbDebitNo.SelectedValue), True)
+		Catch ex As Exception
+			MsgBox(ex.Message)
+		End Try
+	End Sub
+
 	Private Sub btnExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit.Click
 		Close()
 	End Sub
@@ -510,6 +532,7 @@ Public Class frmDiscrepancyDebitNote
 				btnNew.Enabled = CInt(fcbSupplierWithDiscrepancy.SelectedValue) > 0 And iDigitLen > 0
 				btnUpdate.Enabled = False
 				btnRemove.Enabled = False
+				btnPrint.Enabled = False
 				gbxDebitNoteItem.Enabled = False
 			Else
 				fcbFieldWithSupplier.Enabled = False
@@ -519,6 +542,7 @@ Public Class frmDiscrepancyDebitNote
 				btnNew.Enabled = False
 				btnUpdate.Enabled = True
 				btnRemove.Enabled = True
+				btnPrint.Enabled = True
 				gbxDebitNoteItem.Enabled = True
 				btnAdd.Enabled = grdDiscrepancy.VisibleRowCount > 0 And iDiscrepancyID > 0
 				btnDelete.Enabled = iBillID > 0

@@ -45,6 +45,7 @@ Partial Class frmDiscrepancyReturn
         Me.dteWarehouseDate = New System.Windows.Forms.DateTimePicker
         Me.btnAdd = New System.Windows.Forms.Button
         Me.btnDelete = New System.Windows.Forms.Button
+        Me.btnPrint = New System.Windows.Forms.Button
         Me.btnExit = New System.Windows.Forms.Button
         Me.barInfo = New System.Windows.Forms.StatusBar
         Me.pnlMaterialNameNo = New System.Windows.Forms.StatusBarPanel
@@ -281,6 +282,15 @@ Partial Class frmDiscrepancyReturn
         Me.btnDelete.TabIndex = 3
         Me.btnDelete.Text = "&Delete"
         '
+        'btnPrint
+        '
+        Me.btnPrint.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnPrint.Location = New System.Drawing.Point(848, 508)
+        Me.btnPrint.Name = "btnPrint"
+        Me.btnPrint.Size = New System.Drawing.Size(72, 24)
+        Me.btnPrint.TabIndex = 5
+        Me.btnPrint.Text = "&Print"
+        '
         'btnExit
         '
         Me.btnExit.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -330,6 +340,7 @@ Partial Class frmDiscrepancyReturn
         Me.Controls.Add(Me.grdReturn)
         Me.Controls.Add(Me.gbxReturn)
         Me.Controls.Add(Me.gbxReturnItem)
+        Me.Controls.Add(Me.btnPrint)
         Me.Controls.Add(Me.btnExit)
         Me.Controls.Add(Me.barInfo)
         Me.ContextMenu = Me.FormContextMenu
@@ -368,6 +379,7 @@ Partial Class frmDiscrepancyReturn
     Friend WithEvents dteWarehouseDate As System.Windows.Forms.DateTimePicker
     Friend WithEvents btnAdd As System.Windows.Forms.Button
     Friend WithEvents btnDelete As System.Windows.Forms.Button
+    Friend WithEvents btnPrint As System.Windows.Forms.Button
     Friend WithEvents btnExit As System.Windows.Forms.Button
     Friend WithEvents barInfo As System.Windows.Forms.StatusBar
     Friend WithEvents pnlMaterialNameNo As System.Windows.Forms.StatusBarPanel

@@ -527,6 +527,28 @@ Public Class frmDiscrepancyReturn
 		End With
 	End Sub
 
+	Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+		' A viewer not shown signs the report on and passes the title and the note's selection; the note is then marked printed.
+		Dim crvReport As New RalleTro.ReportViewer
+		Dim rptNote As CrystalDecisions.CrystalReports.Engine.ReportDocument = clsMDI.載入報告("shDiscrepancyReturn")
+		Try
+			With crvReport
+				.ServerName = mdiBusinessSuite.SERVER_NAME
+				.Database = mdiBusinessSuite.DATABASE
+				.UserID = mdiBusinessSuite.USER_ID
+				.Password = mdiBusinessSuite.PASSWORD
+				.ReportName = rptNote
+				.Title = clsEagle.譯句子("Discrepancy Return")
+				.SelectionFormula = "{MaterialReturnInstruction.ReturnInstID}=" & fxReturnInstID()
+				.CrystalReportSetting()
+			End With
+			rptNote.PrintToPrinter(1, True, 1, 999)
+			clsEagle.標材料差異退還指示已列印(fxReturnInstID(), True)
+		Catch ex As Exception
+			MsgBox(ex.Message)
+		End Try
+	End Sub
+
 	Private Sub btnExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit.Click
 		Close()
 	End Sub
@@ -578,6 +600,7 @@ Public Class frmDiscrepancyReturn
 				btnNew.Enabled = CInt(fcbSupplierWithDiscrepancy.SelectedValue) > 0 And iDigitLen > 0
 				btnUpdate.Enabled = False
 				btnRemove.Enabled = False
+				btnPrint.Enabled = False
 				gbxReturnItem.Enabled = False
 			Else
 				fcbFieldWithSupplier.Enabled = False
@@ -587,6 +610,7 @@ Public Class frmDiscrepancyReturn
 				btnNew.Enabled = False
 				btnUpdate.Enabled = True
 				btnRemove.Enabled = True
+				btnPrint.Enabled = True
 				gbxReturnItem.Enabled = True
 				btnAdd.Enabled = grdDiscrepancy.VisibleRowCount > 0 And iDiscrepancyID > 0 And Not fxLackStock()
 				btnDelete.Enabled = iReturnItemID > 0

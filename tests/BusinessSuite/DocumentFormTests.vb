@@ -68,7 +68,7 @@ Public Class DocumentFormTests
     End Sub
 
     <Fact>
-    Public Sub ReceivingDiscrepancy_RecordedAgainstAReceipt_IsThenReturned()
+    Public Sub ReceivingDiscrepancy_RecordedAgainstAReceipt_IsThenReturnedAndPrinted()
         Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("discrepancy")
         Dim iSupplierID As Integer = fcnSupplier(clsEagle)
         Dim iPurchaseInstID As Integer = fcnPurchaseOrder(clsEagle, iSupplierID)
@@ -107,13 +107,14 @@ Public Class DocumentFormTests
         Assert.Equal("RD0001", CStr(MasterFormTests.fcnScalar("SELECT DiscrepancyNo FROM MaterialDiscrepancyInstruction")))
         Assert.False(clsEagle.查材料接收差異已處理(iLineID))
 
-        ' The return takes it.
+        ' The return takes it and is printed.
         Dim frmReturn As New frmDiscrepancyReturn
         alOpened = MasterFormTests.fcnRun(frmReturn, Sub()
                                                          With frmReturn
                                                              .fcbSupplierWithDiscrepancy.SelectedValue = iSupplierID
                                                              .btnNew.PerformClick()
                                                              .btnAdd.PerformClick()
+                                                             .btnPrint.PerformClick()
                                                          End With
                                                      End Sub)
         Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
@@ -121,6 +122,8 @@ Public Class DocumentFormTests
         Assert.True(iReturnInstID > 0)
         Assert.Equal(iLineID, CInt(clsEagle.選材料接收_依退還指示(iReturnInstID).Tables(0).Rows(0)("ReceiveID")))
         Assert.True(clsEagle.查材料接收差異已處理(iLineID))
+        clsEagle.讀材料退還指示(iReturnInstID)
+        Assert.True(clsEagle.pbReturnInstPrint)
     End Sub
 
     <Fact>
