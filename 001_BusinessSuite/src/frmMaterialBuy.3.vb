@@ -532,7 +532,7 @@ Partial Public Class frmMaterialBuy
         End If
     End Sub
 
-    Private Sub fcbSupplier_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub fcbSupplier_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fcbSupplier.SelectedIndexChanged
         If fcbSupplier.NotSystemChange And bFieldSelect = False And bReset = False And bNotInitialize = True Then
             sBuyFrom = fcbSupplier.Text
             With fcbBuyNo

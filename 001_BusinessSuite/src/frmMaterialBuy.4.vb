@@ -168,7 +168,7 @@ Partial Public Class frmMaterialBuy
 		End If
     End Sub
 
-    Private Sub fcbSupplier_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub fcbSupplier_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fcbSupplier.TextChanged
         If fcbSupplier.NotSystemChange And Not bReset And bNotInitialize Then
             sBuyFrom = fcbSupplier.Text
             If Not bFieldSelect And Not bReset Then
@@ -177,7 +177,7 @@ Partial Public Class frmMaterialBuy
         End If
     End Sub
 
-    Private Sub fcbReceptionOrganization_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub fcbReceptionOrganization_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fcbReceptionOrganization.TextChanged
         If fcbReceptionOrganization.NotSystemChange And Not bReset And bNotInitialize Then
             If Not bFieldSelect And Not bReset And Not bReadInstruction Then
                 bInstructionChanged = True
@@ -208,7 +208,7 @@ Partial Public Class frmMaterialBuy
 		End If
 	End Sub
 
-	Private Sub numBuySurcharge_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub numBuySurcharge_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numBuySurcharge.TextChanged
 		' This event is gated on NotLoadDataSet rather than NotSystemChange, unlike the combo box
 		' handlers.
 		If fcbBuyNo.NotLoadDataSet And Not bReset And Not bReadInstruction And bNotInitialize Then
@@ -222,7 +222,7 @@ Partial Public Class frmMaterialBuy
 		End If
 	End Sub
 
-	Private Sub numBuyItemNumber_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub numBuyItemNumber_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numBuyQuantity.TextChanged, numBuyCost.TextChanged, numBuyFee.TextChanged, nudBuyCharge.TextChanged, nudBuyDiscount.TextChanged, nudBuyTax.TextChanged, nudBuyGST.TextChanged
 		If bNotInitialize And Not bReset And Not bToTextSub And Not bReadInstruction Then
 			Call sbrCalculateExtendedDiscountSum()
 			' Tax, GST and discount are order-level values, so they mark the order as changed. Any
@@ -239,19 +239,19 @@ Partial Public Class frmMaterialBuy
 		End If
 	End Sub
 
-	Private Sub numBuyQuantity_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub numBuyQuantity_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numBuyQuantity.LostFocus
 		If numBuyQuantity.NotError Then
 			numBuyQuantity.Text = Format(CDec(numBuyQuantity.Text), sMaterialQuantityFormat)
 		End If
 	End Sub
 
-	Private Sub numBuyCost_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub numBuyCost_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numBuyCost.LostFocus
 		If numBuyCost.NotError Then
 			numBuyCost.Text = Format(CDec(numBuyCost.Text), sUnitCostFormat)
 		End If
 	End Sub
 
-	Private Sub numBuyFee_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub numBuyFee_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numBuyFee.LostFocus
 		If numBuyFee.NotError Then
 			numBuyFee.Text = Format(CDec(numBuyFee.Text), sCurrencyFormat)
 		End If
@@ -384,7 +384,7 @@ Partial Public Class frmMaterialBuy
         End If
     End Sub
 
-	Private Sub dteBuyDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub dteBuyDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dteBuyDate.ValueChanged
 		If bNotInitialize Then
 			batReload_grdMaterialCostBySupplierCostAsAt()
 			sbrToText_MaterialCostGrid()
