@@ -198,7 +198,7 @@ Public Class frmCurrencyForex
         With grdForex
             .FindByCurrencyID = iCurrencyID
             .LoadCurrencyForex()
-            .CurrentRowIndex = .RowCount - 1
+            If .RowCount > 0 Then .CurrentRowIndex = .RowCount - 1
         End With
         ' Set only after both grids have loaded, and before the first sbrDataGuard call, which
         ' does nothing until it is True.
@@ -347,7 +347,7 @@ Public Class frmCurrencyForex
         End If
     End Sub
 
-    Private Sub dteEffectiveDate_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dteEffectiveDate_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles dteEffectiveDate.LostFocus
         sbrDataGuard()
         sbrVariable()
     End Sub

@@ -477,7 +477,7 @@ Partial Class frmCustomerInvoice
         End If
     End Sub
 
-    Private Sub fcbCustomerWithDeliveryUnCollect_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub fcbCustomerWithDeliveryUnCollect_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fcbCustomerWithDeliveryUnCollect.TextChanged
         If fcbCustomerWithDeliveryUnCollect.NotSystemChange And bNotInitialize Then
             bInstructionChanged = True
         End If

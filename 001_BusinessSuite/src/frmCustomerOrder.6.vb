@@ -282,7 +282,7 @@ Partial Public Class frmCustomerOrder
         End If
 
     End Sub
-    Private Sub fcbDeliveryCustomer_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub fcbDeliveryCustomer_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fcbDeliveryCustomer.TextChanged
 
         If fcbDeliveryCustomer.NotSystemChange = False Then Exit Sub
         If bFieldSelect = True Then Exit Sub
@@ -293,7 +293,7 @@ Partial Public Class frmCustomerOrder
         sbrDataGuard()
         sbrVariable()
     End Sub
-    Private Sub fcbInvoiceCustomer_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub fcbInvoiceCustomer_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fcbInvoiceCustomer.TextChanged
 
         If fcbInvoiceCustomer.NotSystemChange = False Then Exit Sub
         If bFieldSelect = True Then Exit Sub

@@ -481,7 +481,7 @@ Public Class frmDeliveryOrder
         End If
     End Sub
 
-    Private Sub fcbCustomerWithOrderUnPrint_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub fcbCustomerWithOrderUnPrint_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fcbCustomerWithOrderUnPrint.TextChanged
         If fcbCustomerWithOrderUnPrint.NotSystemChange And Not bFieldSelect And bNotInitialize Then
             bInstructionChanged = True
         End If

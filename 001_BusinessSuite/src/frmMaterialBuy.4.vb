@@ -262,7 +262,7 @@ Partial Public Class frmMaterialBuy
 	''' the supplier currency at the buy-date rate. The cost is written back only if the user
 	''' confirms the conversion.
 	''' </summary>
-	Private Sub numBuyCost_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub numBuyCost_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numBuyCost.DoubleClick
 		If Not numBuyCost.ReadOnly Then
 			Dim infConvertCurrency As New frmConvertCurrency
 			With infConvertCurrency
@@ -287,7 +287,7 @@ Partial Public Class frmMaterialBuy
 	''' <summary>
 	''' Works like the cost conversion, but keeps the fee in currency format.
 	''' </summary>
-	Private Sub numBuyFee_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub numBuyFee_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numBuyFee.DoubleClick
 		If Not numBuyFee.ReadOnly Then
 			Dim infConvertCurrency As New frmConvertCurrency
 			With infConvertCurrency

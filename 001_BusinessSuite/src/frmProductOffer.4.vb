@@ -1,7 +1,7 @@
 Partial Public Class frmProductOffer
     Inherits System.Windows.Forms.Form
 
-    Private Sub fcbOfferNo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub fcbOfferNo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fcbOfferNo.KeyUp
         ' The lookup runs only when the trimmed text is exactly iOfferNoLen characters long, so
         ' partial typing never triggers a read and longer text is ignored.
         If Trim(CType(fcbOfferNo, ComboBox).Text).Length = iOfferNoLen Then

@@ -59,7 +59,7 @@ Partial Public Class frmProductSale
         End If
     End Sub
 
-    Private Sub fcbCustomer_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub fcbCustomer_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles fcbCustomer.TextChanged
         If fcbCustomer.NotSystemChange And Not bFieldSelect And bNotInitialize And Not bReset Then
             bInstructionChanged = True
         End If
@@ -222,7 +222,7 @@ Partial Public Class frmProductSale
         End If
     End Sub
 
-    Private Sub fcbSendCustomer_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub fcbSendCustomer_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles fcbSendCustomer.TextChanged
         If fcbSendCustomer.NotSystemChange And Not bFieldSelect And bNotInitialize AndAlso Not bReadInstruction Then
             bInstructionChanged = True
         End If
@@ -260,7 +260,7 @@ Partial Public Class frmProductSale
         End If
     End Sub
 
-    Private Sub numSaleSurcharge_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub numSaleSurcharge_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles numSaleSurcharge.TextChanged
         If fcbSaleNo.NotSystemChange And Not bReset And Not bReadInstruction And bNotInitialize Then
             bInstructionChanged = True
             sbrDataGuard()

@@ -309,10 +309,10 @@ Partial Public Class frmPurchaseOrder
 
     End Sub
 
-    Private Sub fcbShipOrganization_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub fcbShipOrganization_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fcbShipOrganization.TextChanged
     End Sub
 
-    Private Sub fcbBillOrganization_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub fcbBillOrganization_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fcbBillOrganization.TextChanged
     End Sub
 
     ''' <summary>
