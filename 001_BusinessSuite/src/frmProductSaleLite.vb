@@ -86,7 +86,7 @@ Partial Public Class frmProductSale
 
         With nudSaleDiscount
             ' A locked discount disables the spinner but still shows the organisation's default.
-            .Enabled = Not clsEagle.取選擇值("chkLockDiscount", ORGANIZATION_ID)
+            .Enabled = Not CBool(clsEagle.取選擇值("chkLockDiscount", ORGANIZATION_ID))
             dSaleDiscount = clsEagle.取選擇值("nudDiscount", ORGANIZATION_ID)
             .Value = dSaleDiscount
             .Increment = clsEagle.取選擇值("nudDiscountStep", ORGANIZATION_ID)
@@ -96,7 +96,7 @@ Partial Public Class frmProductSale
         With nudSaleTax
             ' Tax can be edited only when it is offered and not locked. The default value and step
             ' still load either way.
-            If clsEagle.取選擇值("chkOfferTax", ORGANIZATION_ID) And Not clsEagle.取選擇值("chkLockTax", ORGANIZATION_ID) Then
+            If CBool(clsEagle.取選擇值("chkOfferTax", ORGANIZATION_ID)) And Not CBool(clsEagle.取選擇值("chkLockTax", ORGANIZATION_ID)) Then
                 .Enabled = True
             Else
                 .Enabled = False
@@ -110,7 +110,7 @@ Partial Public Class frmProductSale
 
         With nudSaleGST
             ' GST follows the same rule as tax: editable only when offered and not locked.
-            If clsEagle.取選擇值("chkOfferGST", ORGANIZATION_ID) And Not clsEagle.取選擇值("chkLockGST", ORGANIZATION_ID) Then
+            If CBool(clsEagle.取選擇值("chkOfferGST", ORGANIZATION_ID)) And Not CBool(clsEagle.取選擇值("chkLockGST", ORGANIZATION_ID)) Then
                 .Enabled = True
             Else
                 .Enabled = False
@@ -123,7 +123,7 @@ Partial Public Class frmProductSale
         End With
 
         With numSaleSurcharge
-            .Enabled = Not clsEagle.取選擇值("chkLockSurcharge", ORGANIZATION_ID)
+            .Enabled = Not CBool(clsEagle.取選擇值("chkLockSurcharge", ORGANIZATION_ID))
             dSaleSurcharge = clsEagle.取選擇值("numSurcharge", ORGANIZATION_ID)
             .Text = Format(dSaleSurcharge, sCurrencyFormat)
         End With
@@ -136,7 +136,7 @@ Partial Public Class frmProductSale
         End With
 
         With nudSaleCharge
-            .Enabled = Not clsEagle.取選擇值("chkLockCharge", ORGANIZATION_ID)
+            .Enabled = Not CBool(clsEagle.取選擇值("chkLockCharge", ORGANIZATION_ID))
             .Value = clsEagle.取選擇值("nudCharge", ORGANIZATION_ID)
             .Increment = clsEagle.取選擇值("nudChargeStep", ORGANIZATION_ID)
             .DecimalPlaces = clsEagle.取選擇值("nudPercentDecimal", ORGANIZATION_ID)

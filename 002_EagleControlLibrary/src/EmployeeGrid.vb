@@ -280,9 +280,9 @@ Public Class EmployeeGrid
             psGivenName = ""
             psSurname = ""
             psIdentityNo = ""
-            pyDateBirth = Nothing
-            pyDateJoin = Nothing
-            pyDateLeft = Nothing
+            pyDateBirth = Today
+            pyDateJoin = Today
+            pyDateLeft = Today
             ptPlace = ""
             psPostalCode = ""
             psPhoneNo = ""

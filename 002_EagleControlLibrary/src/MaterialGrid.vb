@@ -185,7 +185,7 @@ Public Class MaterialGrid
         ' CurrentRowIndex is -1 when there is no current row. The indexes below follow the order
         ' in which ShowColumn adds the columns, which is also the SELECT order.
         iRowIndex = CurrentRowIndex
-        If iRowIndex >= 0 AndAlso Not IsDBNull(Item(iRowIndex, 0)) Then
+        If iRowIndex >= 0 AndAlso iRowIndex < dvMaterial.Count AndAlso Not IsDBNull(Item(iRowIndex, 0)) Then
             piMaterialID = CInt(Item(iRowIndex, 0))
             piItemID = CInt(Item(iRowIndex, 1))
             piLeadTime = CShort(Item(iRowIndex, 4))
