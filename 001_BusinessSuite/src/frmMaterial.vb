@@ -153,8 +153,7 @@ Public Class frmMaterial
         bDataChanged = False
         sbrDataGuard()
         sbrVariable()
-        ' An empty grid cannot take the focus on Mono (its DataGrid throws), so the name takes it.
-        If grdMaterial.VisibleRowCount > 0 Then grdMaterial.Focus() Else dcbItemName.Focus()
+        grdMaterial.Focus()
     End Sub
 
     Private Sub frmMaterial_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing

@@ -124,8 +124,7 @@ Public Class frmPosition
         bDataChanged = False
         sbrDataGuard()
         sbrVariable()
-        ' An empty grid cannot take the focus on Mono (its DataGrid throws), so the department takes it.
-        If grdPosition.VisibleRowCount > 0 Then grdPosition.Focus() Else fcbDepartmentName.Focus()
+        grdPosition.Focus()
     End Sub
 
     Private Sub frmPosition_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing

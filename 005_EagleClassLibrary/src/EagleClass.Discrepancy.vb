@@ -57,7 +57,7 @@ Partial Public Class EagleClass
                                ByVal sNo As String, ByVal yDate As Date, ByVal tRemark As String) As Integer
         Dim sTable As String = "", sID As String = "", sStem As String = ""
         sbrDisNames(eNote, sTable, sID, sStem)
-        If fcnPurExists("SELECT COUNT(*) FROM " & sTable & " WHERE OrganizationID = @OrganizationID AND " & sStem & "No = @No", _
+        If fcnExists("SELECT COUNT(*) FROM " & sTable & " WHERE OrganizationID = @OrganizationID AND " & sStem & "No = @No", _
                         "@OrganizationID", iOrganizationID, "@No", sNo) Then
             pbExist = True
             Throw New Exception(sStem & " No '" & sNo & "' already exists.")
@@ -79,7 +79,7 @@ Partial Public Class EagleClass
     Private Sub sbrDisRemove(ByVal eNote As eDisNote, ByVal iInstID As Integer)
         Dim sTable As String = "", sID As String = "", sStem As String = ""
         sbrDisNames(eNote, sTable, sID, sStem)
-        If fcnPurExists("SELECT COUNT(*) FROM MaterialReceive WHERE " & sID & " = @ID", "@ID", iInstID) Then
+        If fcnExists("SELECT COUNT(*) FROM MaterialReceive WHERE " & sID & " = @ID", "@ID", iInstID) Then
             Throw New Exception("The " & sStem.ToLower & " note still holds items; delete them first.")
         End If
         fcnExecute("DELETE FROM " & sTable & " WHERE " & sID & " = @ID", "@ID", iInstID)
@@ -91,7 +91,7 @@ Partial Public Class EagleClass
         Dim rwInst As DataRow = Nothing
         sbrDisNames(eNote, sTable, sID, sStem)
         Try
-            rwInst = fcnPurRow("SELECT * FROM " & sTable & " WHERE " & sID & " = @ID", "@ID", iInstID)
+            rwInst = fcnRow("SELECT * FROM " & sTable & " WHERE " & sID & " = @ID", "@ID", iInstID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, sTitle)
         End Try
@@ -138,9 +138,9 @@ Partial Public Class EagleClass
     ''' </summary>
     Private Sub sbrDisCheckQuantity(ByVal iReceiveInstID As Integer, ByVal iPurchaseID As Integer, ByVal iExceptReceiveID As Integer, _
                                     ByVal dDiscrepancyQuantity As Decimal)
-        Dim dReceived As Decimal = fcnPurDecimal(fcnScalar("SELECT SUM(ReceiveQuantity) FROM MaterialReceive WHERE ReceiveInstID = @ReceiveInstID AND " & _
+        Dim dReceived As Decimal = fcnDecimal(fcnScalar("SELECT SUM(ReceiveQuantity) FROM MaterialReceive WHERE ReceiveInstID = @ReceiveInstID AND " & _
                                    "PurchaseID = @PurchaseID AND DiscrepancyInstID = 0", "@ReceiveInstID", iReceiveInstID, "@PurchaseID", iPurchaseID))
-        Dim dOther As Decimal = -fcnPurDecimal(fcnScalar("SELECT SUM(ReceiveQuantity) FROM MaterialReceive WHERE ReceiveInstID = @ReceiveInstID AND " & _
+        Dim dOther As Decimal = -fcnDecimal(fcnScalar("SELECT SUM(ReceiveQuantity) FROM MaterialReceive WHERE ReceiveInstID = @ReceiveInstID AND " & _
                                 "PurchaseID = @PurchaseID AND DiscrepancyInstID > 0 AND ReceiveID <> @ReceiveID", "@ReceiveInstID", iReceiveInstID, _
                                 "@PurchaseID", iPurchaseID, "@ReceiveID", iExceptReceiveID))
         If dDiscrepancyQuantity <= 0 Then Throw New Exception("The discrepancy quantity must be above zero.")
@@ -194,8 +194,8 @@ Partial Public Class EagleClass
             piDiscrepancyInstID = 0 : pyDiscrepancyDate = Today : ptDiscrepancyRemark = ""
         Else
             piDiscrepancyInstID = iDiscrepancyInstID
-            pyDiscrepancyDate = fcnPurDate(rwInst("DiscrepancyDate"))
-            ptDiscrepancyRemark = fcnPurText(rwInst("DiscrepancyRemark"))
+            pyDiscrepancyDate = fcnDate(rwInst("DiscrepancyDate"))
+            ptDiscrepancyRemark = fcnText(rwInst("DiscrepancyRemark"))
         End If
     End Sub
 
@@ -218,7 +218,7 @@ Partial Public Class EagleClass
                               ByVal bToDispose As Boolean, ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            Dim rwReceive As DataRow = fcnPurRow("SELECT ReceiveInstID, PurchaseID, ShipToStock FROM MaterialReceive WHERE ReceiveID = @ReceiveID AND " & _
+            Dim rwReceive As DataRow = fcnRow("SELECT ReceiveInstID, PurchaseID, ShipToStock FROM MaterialReceive WHERE ReceiveID = @ReceiveID AND " & _
                                                  "DiscrepancyInstID = 0", "@ReceiveID", iReceiveID)
             If rwReceive Is Nothing Then Throw New Exception("The received item is not found.")
             sbrDisCheckQuantity(CInt(rwReceive("ReceiveInstID")), CInt(rwReceive("PurchaseID")), 0, dDiscrepancyQuantity)
@@ -239,7 +239,7 @@ Partial Public Class EagleClass
         pbSuccess = True
         Try
             If 查材料接收差異已處理(iReceiveID) Then Throw New Exception("The discrepancy item is already debited, returned, replaced or disposed.")
-            Dim rwLine As DataRow = fcnPurRow("SELECT ReceiveInstID, PurchaseID FROM MaterialReceive WHERE ReceiveID = @ReceiveID AND DiscrepancyInstID > 0", _
+            Dim rwLine As DataRow = fcnRow("SELECT ReceiveInstID, PurchaseID FROM MaterialReceive WHERE ReceiveID = @ReceiveID AND DiscrepancyInstID > 0", _
                                               "@ReceiveID", iReceiveID)
             If rwLine Is Nothing Then Throw New Exception("The discrepancy item is not found.")
             sbrDisCheckQuantity(CInt(rwLine("ReceiveInstID")), CInt(rwLine("PurchaseID")), iReceiveID, dDiscrepancyQuantity)
@@ -267,7 +267,7 @@ Partial Public Class EagleClass
     ''' <summary>True when a debit, return, replacement or dispose note has taken the discrepancy line.</summary>
     Public Function 查材料接收差異已處理(ByVal iReceiveID As Integer) As Boolean
         Try
-            pbExist = fcnPurExists("SELECT COUNT(*) FROM MaterialReceive WHERE ReceiveID = @ReceiveID AND (BillDone = 1 OR ReturnInstID > 0 OR " & _
+            pbExist = fcnExists("SELECT COUNT(*) FROM MaterialReceive WHERE ReceiveID = @ReceiveID AND (BillDone = 1 OR ReturnInstID > 0 OR " & _
                                    "ReplaceInstID > 0 OR DisposeInstID > 0)", "@ReceiveID", iReceiveID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "查材料接收差異已處理")
@@ -330,8 +330,8 @@ Partial Public Class EagleClass
             piReturnInstID = 0 : pyReturnDate = Today : ptReturnRemark = ""
         Else
             piReturnInstID = iReturnInstID
-            pyReturnDate = fcnPurDate(rwInst("ReturnDate"))
-            ptReturnRemark = fcnPurText(rwInst("ReturnRemark"))
+            pyReturnDate = fcnDate(rwInst("ReturnDate"))
+            ptReturnRemark = fcnText(rwInst("ReturnRemark"))
         End If
     End Sub
 
@@ -418,8 +418,8 @@ Partial Public Class EagleClass
             piDisposeInstID = 0 : pyDisposeDate = Today : ptDisposeRemark = ""
         Else
             piDisposeInstID = iDisposeInstID
-            pyDisposeDate = fcnPurDate(rwInst("DisposeDate"))
-            ptDisposeRemark = fcnPurText(rwInst("DisposeRemark"))
+            pyDisposeDate = fcnDate(rwInst("DisposeDate"))
+            ptDisposeRemark = fcnText(rwInst("DisposeRemark"))
         End If
     End Sub
 
@@ -477,16 +477,16 @@ Partial Public Class EagleClass
                               ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            Dim rwLine As DataRow = fcnPurRow("SELECT PurchaseID, ReceiveQuantity FROM MaterialReceive WHERE ReceiveID = @ReceiveID AND DiscrepancyInstID > 0 " & _
+            Dim rwLine As DataRow = fcnRow("SELECT PurchaseID, ReceiveQuantity FROM MaterialReceive WHERE ReceiveID = @ReceiveID AND DiscrepancyInstID > 0 " & _
                                               "AND ToReplace = 1 AND ReplaceInstID = 0", "@ReceiveID", iReceiveID)
             If rwLine Is Nothing Then Throw New Exception("The discrepancy item is not marked ToReplace or is already handled.")
-            If fcnPurExists("SELECT COUNT(*) FROM MaterialReceive WHERE ReceiveInstID = @ReplaceInstID AND PurchaseID = @PurchaseID", _
+            If fcnExists("SELECT COUNT(*) FROM MaterialReceive WHERE ReceiveInstID = @ReplaceInstID AND PurchaseID = @PurchaseID", _
                             "@ReplaceInstID", iReplaceInstID, "@PurchaseID", rwLine("PurchaseID")) Then
                 Throw New Exception("The receipt already holds this purchase item.")
             End If
             fcnInsert("INSERT INTO MaterialReceive (ReceiveInstID, PurchaseID, ReceiveQuantity, ReceiveNote, ShipToStock, BillDone) VALUES " & _
                       "(@ReplaceInstID, @PurchaseID, @Quantity, @Note, @ShipToStock, 1)", "@ReplaceInstID", iReplaceInstID, _
-                      "@PurchaseID", rwLine("PurchaseID"), "@Quantity", -fcnPurDecimal(rwLine("ReceiveQuantity")), "@Note", tReceiveNote, _
+                      "@PurchaseID", rwLine("PurchaseID"), "@Quantity", -fcnDecimal(rwLine("ReceiveQuantity")), "@Note", tReceiveNote, _
                       "@ShipToStock", bShipToStock)
             sbrDisTake("ToReplace", "ReplaceInstID", iReceiveID, iReplaceInstID)
         Catch ex As Exception
@@ -498,7 +498,7 @@ Partial Public Class EagleClass
     Public Sub 刪材料差異更換(ByVal iReceiveID As Integer, ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            Dim rwLine As DataRow = fcnPurRow("SELECT PurchaseID, ReplaceInstID FROM MaterialReceive WHERE ReceiveID = @ReceiveID AND DiscrepancyInstID > 0 " & _
+            Dim rwLine As DataRow = fcnRow("SELECT PurchaseID, ReplaceInstID FROM MaterialReceive WHERE ReceiveID = @ReceiveID AND DiscrepancyInstID > 0 " & _
                                               "AND ReplaceInstID > 0", "@ReceiveID", iReceiveID)
             If rwLine Is Nothing Then Throw New Exception("The discrepancy item has no replacement.")
             fcnExecute("DELETE FROM MaterialReceive WHERE ReceiveInstID = @ReplaceInstID AND PurchaseID = @PurchaseID AND DiscrepancyInstID = 0", _
@@ -532,7 +532,7 @@ Partial Public Class EagleClass
         pbSuccess = True
         pbExist = False
         Try
-            If fcnPurExists("SELECT COUNT(*) FROM SupplierBillInstruction WHERE OrganizationID = @OrganizationID AND DebitNo = @DebitNo", _
+            If fcnExists("SELECT COUNT(*) FROM SupplierBillInstruction WHERE OrganizationID = @OrganizationID AND DebitNo = @DebitNo", _
                             "@OrganizationID", iOrganizationID, "@DebitNo", sDebitNo) Then
                 pbExist = True
                 Throw New Exception("Debit No '" & sDebitNo & "' already exists.")
@@ -550,7 +550,7 @@ Partial Public Class EagleClass
     Public Sub 讀材料差異索款指示(ByVal iDebitInstID As Integer)
         Dim rwInst As DataRow = Nothing
         Try
-            rwInst = fcnPurRow("SELECT SupplierID, BillDate, BillRemark FROM SupplierBillInstruction WHERE BillInstID = @ID", "@ID", iDebitInstID)
+            rwInst = fcnRow("SELECT SupplierID, BillDate, BillRemark FROM SupplierBillInstruction WHERE BillInstID = @ID", "@ID", iDebitInstID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "讀材料差異索款指示")
         End Try
@@ -559,8 +559,8 @@ Partial Public Class EagleClass
             piSupplierID = 0 : pyBillDate = Today : ptDebitRemark = ""
         Else
             piSupplierID = CInt(rwInst("SupplierID"))
-            pyBillDate = fcnPurDate(rwInst("BillDate"))
-            ptDebitRemark = fcnPurText(rwInst("BillRemark"))
+            pyBillDate = fcnDate(rwInst("BillDate"))
+            ptDebitRemark = fcnText(rwInst("BillRemark"))
         End If
     End Sub
 
@@ -568,10 +568,10 @@ Partial Public Class EagleClass
     Public Sub 增材料差異索款(ByVal iDebitInstID As Integer, ByVal iReceiveID As Integer, ByVal tBillNote As String, ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            Dim rwLine As DataRow = fcnPurRow("SELECT ReceiveDiscountSum FROM vMaterialReceive_PurchaseOrder WHERE ReceiveID = @ReceiveID AND " & _
+            Dim rwLine As DataRow = fcnRow("SELECT ReceiveDiscountSum FROM vMaterialReceive_PurchaseOrder WHERE ReceiveID = @ReceiveID AND " & _
                                               "DiscrepancyInstID > 0 AND ToDebit = 1 AND BillDone = 0", "@ReceiveID", iReceiveID)
             If rwLine Is Nothing Then Throw New Exception("The discrepancy item is not marked ToDebit or is already debited.")
-            增供應商帳單_標材料接收_已帳單及處理(iDebitInstID, iReceiveID, Math.Abs(fcnPurDecimal(rwLine("ReceiveDiscountSum"))), tBillNote, ePOP.THROW_EX)
+            增供應商帳單_標材料接收_已帳單及處理(iDebitInstID, iReceiveID, Math.Abs(fcnDecimal(rwLine("ReceiveDiscountSum"))), tBillNote, ePOP.THROW_EX)
             更供應商帳單指示總額_驗已付款(iDebitInstID, 算供應商帳單指示_稅後小總額(iDebitInstID), ePOP.THROW_EX)
             驗材料接收差異已處理(iReceiveID)
         Catch ex As Exception
@@ -583,7 +583,7 @@ Partial Public Class EagleClass
     Public Sub 刪材料差異索款(ByVal iBillID As Integer, ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            Dim rwBill As DataRow = fcnPurRow("SELECT BillInstID, ReceiveID FROM SupplierBill WHERE BillID = @BillID", "@BillID", iBillID)
+            Dim rwBill As DataRow = fcnRow("SELECT BillInstID, ReceiveID FROM SupplierBill WHERE BillID = @BillID", "@BillID", iBillID)
             If rwBill Is Nothing Then Throw New Exception("The debit note item is not found.")
             刪供應商帳單_標材料接收_已帳單及處理(iBillID, ePOP.THROW_EX)
             更供應商帳單指示總額_驗已付款(CInt(rwBill("BillInstID")), 算供應商帳單指示_稅後小總額(CInt(rwBill("BillInstID"))), ePOP.THROW_EX)

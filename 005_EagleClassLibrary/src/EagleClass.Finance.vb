@@ -28,31 +28,6 @@ Partial Public Class EagleClass
     '-----------------------------------------------------------------------------------------------------
 #Region "Helpers"
 
-    Private Function fcnFinDecimal(ByVal oValue As Object) As Decimal
-        Return CDec(fcnValue(oValue, 0D))
-    End Function
-
-    ''' <summary>A boolean test of a 查… member: sets pbExist and returns it.</summary>
-    Private Function fcnFinCheck(ByVal sTitle As String, ByVal sSQL As String, ByVal ParamArray aParameter() As Object) As Boolean
-        Try
-            pbExist = CInt(fcnValue(fcnScalar(sSQL, aParameter), 0)) > 0
-        Catch ex As Exception
-            sbrPOP(ex, ePOP.BIN, sTitle)
-            pbExist = False
-        End Try
-        Return pbExist
-    End Function
-
-    ''' <summary>Runs one statement of a member that reports through pbSuccess.</summary>
-    Private Sub sbrFinExecute(ByVal ePopMessage As ePOP, ByVal sTitle As String, ByVal sSQL As String, ByVal ParamArray aParameter() As Object)
-        pbSuccess = True
-        Try
-            fcnExecute(sSQL, aParameter)
-        Catch ex As Exception
-            sbrPOP(ex, ePopMessage, sTitle)
-        End Try
-    End Sub
-
     ''' <summary>
     ''' The sum, in the given currency, of the instalment transactions that the WHERE text picks. sSide is
     ''' "To" for collections (the credit of the receiving transaction) or "From" for payments (the debit of the
@@ -66,7 +41,7 @@ Partial Public Class EagleClass
         For Each rwAmount As DataRow In fcnDataTable("SELECT t." & sAmount & " AS Amount, t.TransactDate, COALESCE(a.CurrencyID, 0) AS CurrencyID " & _
                 "FROM Instalment i INNER JOIN Transact t ON i." & sSide & "TransactID = t.TransactID LEFT JOIN Account a ON t.AccountID = a.AccountID " & _
                 "WHERE " & sWhere, aParameter).Rows
-            mSum += 算日期之貨幣兌換(CShort(rwAmount("CurrencyID")), fcnFinDecimal(rwAmount("Amount")), iCurrencyID, _
+            mSum += 算日期之貨幣兌換(CShort(rwAmount("CurrencyID")), fcnDecimal(rwAmount("Amount")), iCurrencyID, _
                                      CDate(fcnValue(rwAmount("TransactDate"), Today)))
         Next
         Return mSum
@@ -119,7 +94,7 @@ Partial Public Class EagleClass
                       ByVal iEmployeeID As Integer, ByVal yTransactDate As Date, ByVal sTransactNo As String, ByVal sTransactionDescription As String, _
                       ByVal mSystemDebit As Decimal, ByVal mSystemCredit As Decimal, ByVal mTransactDebit As Decimal, _
                       ByVal mTransactCredit As Decimal, ByVal tTransactNote As String, ByVal ePopMessage As ePOP)
-        sbrFinExecute(ePopMessage, "改交易", "UPDATE Transact SET AccountID = @AccountID, CompanyID = @CompanyID, PersonID = @PersonID, " & _
+        sbrExecute(ePopMessage, "改交易", "UPDATE Transact SET AccountID = @AccountID, CompanyID = @CompanyID, PersonID = @PersonID, " & _
             "EmployeeID = @EmployeeID, TransactDate = @TransactDate, TransactNo = @TransactNo, TransactionDescription = @Description, " & _
             "SystemDebit = @SystemDebit, SystemCredit = @SystemCredit, TransactDebit = @TransactDebit, TransactCredit = @TransactCredit, " & _
             "TransactNote = @Note WHERE TransactID = @TransactID", _
@@ -130,13 +105,13 @@ Partial Public Class EagleClass
     End Sub
 
     Public Sub 刪交易(ByVal iTransactID As Integer, ByVal ePopMessage As ePOP)
-        sbrFinExecute(ePopMessage, "刪交易", "DELETE FROM Transact WHERE TransactID = @TransactID", "@TransactID", iTransactID)
+        sbrExecute(ePopMessage, "刪交易", "DELETE FROM Transact WHERE TransactID = @TransactID", "@TransactID", iTransactID)
     End Sub
 
     ''' <summary>Cancels a cheque: its amounts become 0 and its description and note tell it was cancelled.</summary>
     Public Sub 取消支票交易(ByVal iTransactID As Integer, ByVal iEmployeeID As Integer, ByVal sTransactionDescription As String, _
                             ByVal tTransactNote As String, ByVal ePopMessage As ePOP)
-        sbrFinExecute(ePopMessage, "取消支票交易", "UPDATE Transact SET EmployeeID = @EmployeeID, TransactionDescription = @Description, " & _
+        sbrExecute(ePopMessage, "取消支票交易", "UPDATE Transact SET EmployeeID = @EmployeeID, TransactionDescription = @Description, " & _
             "TransactNote = @Note, SystemDebit = 0, SystemCredit = 0, TransactDebit = 0, TransactCredit = 0 WHERE TransactID = @TransactID", _
             "@EmployeeID", iEmployeeID, "@Description", sTransactionDescription, "@Note", tTransactNote, "@TransactID", iTransactID)
     End Sub
@@ -185,7 +160,7 @@ Partial Public Class EagleClass
     ''' <summary>The account's balance: what came in (credits) less what went out (debits).</summary>
     Public Function 算戶口結存(ByVal iAccountID As Short) As Decimal
         Try
-            Return fcnFinDecimal(fcnScalar("SELECT SUM(TransactCredit - TransactDebit) FROM Transact WHERE AccountID = @AccountID", "@AccountID", iAccountID))
+            Return fcnDecimal(fcnScalar("SELECT SUM(TransactCredit - TransactDebit) FROM Transact WHERE AccountID = @AccountID", "@AccountID", iAccountID))
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "算戶口結存")
             Return 0
@@ -195,7 +170,7 @@ Partial Public Class EagleClass
     ''' <summary>The amount of a transaction: its debit or its credit, whichever is larger.</summary>
     Public Function 算交易款額(ByVal iTransactID As Integer) As Decimal
         Try
-            Return fcnFinDecimal(fcnScalar("SELECT CASE WHEN TransactDebit > TransactCredit THEN TransactDebit ELSE TransactCredit END FROM Transact " & _
+            Return fcnDecimal(fcnScalar("SELECT CASE WHEN TransactDebit > TransactCredit THEN TransactDebit ELSE TransactCredit END FROM Transact " & _
                                            "WHERE TransactID = @TransactID", "@TransactID", iTransactID))
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "算交易款額")
@@ -210,32 +185,32 @@ Partial Public Class EagleClass
             pbExist = False
             Return False
         End If
-        Return fcnFinCheck("查交易號碼_已使用", "SELECT COUNT(*) FROM Transact WHERE (AccountID = @FromAccountID OR AccountID = @ToAccountID) " & _
+        Return fcnCheck("查交易號碼_已使用", "SELECT COUNT(*) FROM Transact WHERE (AccountID = @FromAccountID OR AccountID = @ToAccountID) " & _
                            "AND TransactNo = @TransactNo", "@FromAccountID", iFromAccountID, "@ToAccountID", iToAccountID, "@TransactNo", sTransactNo)
     End Function
 
     ''' <summary>True when another part of the program made the transaction: it pays or collects an instruction.</summary>
     Public Function 查交易_其他程式產生(ByVal iTransactID As Integer) As Boolean
-        Return fcnFinCheck("查交易_其他程式產生", "SELECT COUNT(*) FROM Instalment WHERE FromTransactID = @TransactID OR ToTransactID = @TransactID", _
+        Return fcnCheck("查交易_其他程式產生", "SELECT COUNT(*) FROM Instalment WHERE FromTransactID = @TransactID OR ToTransactID = @TransactID", _
                            "@TransactID", iTransactID)
     End Function
 
     ''' <summary>True when the transaction has a voucher or is part of a remittance or an instalment.</summary>
     Public Function 查交易_已使用(ByVal iTransactID As Integer) As Boolean
-        Return fcnFinCheck("查交易_已使用", "SELECT (SELECT COUNT(*) FROM Voucher WHERE TransactID = @TransactID) + (SELECT COUNT(*) FROM Remittance " & _
+        Return fcnCheck("查交易_已使用", "SELECT (SELECT COUNT(*) FROM Voucher WHERE TransactID = @TransactID) + (SELECT COUNT(*) FROM Remittance " & _
                            "WHERE FromTransactID = @TransactID OR ToTransactID = @TransactID) + (SELECT COUNT(*) FROM Instalment WHERE FromTransactID = " & _
                            "@TransactID OR ToTransactID = @TransactID)", "@TransactID", iTransactID)
     End Function
 
     ''' <summary>True when either transaction of a remittance has a voucher.</summary>
     Public Function 查交易_已憑單(ByVal iFromTransactID As Integer, ByVal iToTransactID As Integer) As Boolean
-        Return fcnFinCheck("查交易_已憑單", "SELECT COUNT(*) FROM Voucher WHERE TransactID = @FromTransactID OR TransactID = @ToTransactID", _
+        Return fcnCheck("查交易_已憑單", "SELECT COUNT(*) FROM Voucher WHERE TransactID = @FromTransactID OR TransactID = @ToTransactID", _
                            "@FromTransactID", iFromTransactID, "@ToTransactID", iToTransactID)
     End Function
 
     ''' <summary>True when the voucher of the transaction (or of either transaction) is printed.</summary>
     Public Function 查交易憑單_已列印(ByVal iFromTransactID As Integer, Optional ByVal iToTransactID As Integer = 0) As Boolean
-        Return fcnFinCheck("查交易憑單_已列印", "SELECT COUNT(*) FROM Voucher WHERE VoucherPrint = 1 AND (TransactID = @FromTransactID OR " & _
+        Return fcnCheck("查交易憑單_已列印", "SELECT COUNT(*) FROM Voucher WHERE VoucherPrint = 1 AND (TransactID = @FromTransactID OR " & _
                            "(TransactID = @ToTransactID AND @ToTransactID > 0))", "@FromTransactID", iFromTransactID, "@ToTransactID", iToTransactID)
     End Function
 
@@ -252,19 +227,19 @@ Partial Public Class EagleClass
 
     Public Sub 改匯款(ByVal iRemitID As Integer, ByVal iFromTransactID As Integer, ByVal iToTransactID As Integer, ByVal tRemitNote As String, _
                       ByVal ePopMessage As ePOP)
-        sbrFinExecute(ePopMessage, "改匯款", "UPDATE Remittance SET FromTransactID = @FromTransactID, ToTransactID = @ToTransactID, RemitNote = @Note " & _
+        sbrExecute(ePopMessage, "改匯款", "UPDATE Remittance SET FromTransactID = @FromTransactID, ToTransactID = @ToTransactID, RemitNote = @Note " & _
                       "WHERE RemitID = @RemitID", "@FromTransactID", iFromTransactID, "@ToTransactID", iToTransactID, "@Note", tRemitNote, "@RemitID", iRemitID)
     End Sub
 
     Public Sub 刪匯款(ByVal iRemitID As Integer, ByVal ePopMessage As ePOP)
-        sbrFinExecute(ePopMessage, "刪匯款", "DELETE FROM Remittance WHERE RemitID = @RemitID", "@RemitID", iRemitID)
+        sbrExecute(ePopMessage, "刪匯款", "DELETE FROM Remittance WHERE RemitID = @RemitID", "@RemitID", iRemitID)
     End Sub
 
     ''' <summary>Links a cheque to the transaction it pays into: the note is corrected when they are linked already.</summary>
     Public Sub 維匯款(ByVal iFromTransactID As Integer, ByVal iToTransactID As Integer, ByVal tRemitNote As String, ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            If fcnFinCheck("維匯款", "SELECT COUNT(*) FROM Remittance WHERE FromTransactID = @FromTransactID AND ToTransactID = @ToTransactID", _
+            If fcnCheck("維匯款", "SELECT COUNT(*) FROM Remittance WHERE FromTransactID = @FromTransactID AND ToTransactID = @ToTransactID", _
                            "@FromTransactID", iFromTransactID, "@ToTransactID", iToTransactID) Then
                 fcnExecute("UPDATE Remittance SET RemitNote = @Note WHERE FromTransactID = @FromTransactID AND ToTransactID = @ToTransactID", _
                            "@Note", tRemitNote, "@FromTransactID", iFromTransactID, "@ToTransactID", iToTransactID)
@@ -298,14 +273,14 @@ Partial Public Class EagleClass
     End Sub
 
     Public Sub 刪攤付(ByVal iInstalmentID As Integer, ByVal ePopMessage As ePOP)
-        sbrFinExecute(ePopMessage, "刪攤付", "DELETE FROM Instalment WHERE InstalmentID = @InstalmentID", "@InstalmentID", iInstalmentID)
+        sbrExecute(ePopMessage, "刪攤付", "DELETE FROM Instalment WHERE InstalmentID = @InstalmentID", "@InstalmentID", iInstalmentID)
     End Sub
 
     ''' <summary>True when an instalment of the instruction is in an account of another currency than the instruction's.</summary>
     Public Function 查攤付_用多種貨幣(ByVal iInstCurrencyID As Short, ByVal iPurchaseInstID As Integer, ByVal iBillInstID As Integer, _
                                       ByVal iBuyInstID As Integer, ByVal iOrderInstID As Integer, ByVal iInvoiceInstID As Integer, _
                                       ByVal iSaleInstID As Integer) As Boolean
-        Return fcnFinCheck("查攤付_用多種貨幣", "SELECT COUNT(*) FROM Instalment i INNER JOIN Transact t ON t.TransactID = i.FromTransactID OR " & _
+        Return fcnCheck("查攤付_用多種貨幣", "SELECT COUNT(*) FROM Instalment i INNER JOIN Transact t ON t.TransactID = i.FromTransactID OR " & _
             "t.TransactID = i.ToTransactID INNER JOIN Account a ON t.AccountID = a.AccountID WHERE a.CurrencyID <> @CurrencyID AND " & _
             "i.PurchaseInstID = @PurchaseInstID AND i.BillInstID = @BillInstID AND i.BuyInstID = @BuyInstID AND i.OrderInstID = @OrderInstID AND " & _
             "i.InvoiceInstID = @InvoiceInstID AND i.SaleInstID = @SaleInstID", "@CurrencyID", iInstCurrencyID, "@PurchaseInstID", iPurchaseInstID, _
@@ -423,7 +398,7 @@ Partial Public Class EagleClass
     Private Function fcnFinInvoiceSum(ByVal sTitle As String, ByVal sAmount As String, ByVal iCustomerID As Integer, ByVal iInvoiceInstID As Integer, _
                                       ByVal iOrganizationID As Short, ByVal yDueBy As Date, ByVal bCollectionDone As Boolean) As Decimal
         Try
-            Return fcnFinDecimal(fcnScalar("SELECT SUM(" & sAmount & ") FROM CustomerInvoiceInstruction WHERE " & fcnFinInvoicesDue(iCustomerID, True), _
+            Return fcnDecimal(fcnScalar("SELECT SUM(" & sAmount & ") FROM CustomerInvoiceInstruction WHERE " & fcnFinInvoicesDue(iCustomerID, True), _
                 "@InvoiceInstID", iInvoiceInstID, "@CustomerID", iCustomerID, "@OrganizationID", iOrganizationID, _
                 "@CollectionDone", bCollectionDone, "@DueBy", yDueBy.Date))
         Catch ex As Exception
@@ -436,7 +411,7 @@ Partial Public Class EagleClass
     Public Sub 更客戶發票指示總額_驗已收款(ByVal iInvoiceInstID As Integer, ByVal mInvoiceInstAmount As Decimal, ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            Dim mReceived As Decimal = fcnFinDecimal(fcnScalar("SELECT InvoiceInstReceived FROM CustomerInvoiceInstruction WHERE InvoiceInstID = @ID", _
+            Dim mReceived As Decimal = fcnDecimal(fcnScalar("SELECT InvoiceInstReceived FROM CustomerInvoiceInstruction WHERE InvoiceInstID = @ID", _
                                                                "@ID", iInvoiceInstID))
             fcnExecute("UPDATE CustomerInvoiceInstruction SET InvoiceInstAmount = @Amount, CollectionDone = @Done WHERE InvoiceInstID = @ID", _
                        "@Amount", mInvoiceInstAmount, "@Done", mReceived >= mInvoiceInstAmount And mInvoiceInstAmount > 0, "@ID", iInvoiceInstID)
@@ -450,7 +425,7 @@ Partial Public Class EagleClass
                                            ByVal yCollectionDate As Date, ByVal mInvoiceInstReceived As Decimal, ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            Dim mAmount As Decimal = fcnFinDecimal(fcnScalar("SELECT InvoiceInstAmount FROM CustomerInvoiceInstruction WHERE InvoiceInstID = @ID", _
+            Dim mAmount As Decimal = fcnDecimal(fcnScalar("SELECT InvoiceInstAmount FROM CustomerInvoiceInstruction WHERE InvoiceInstID = @ID", _
                                                              "@ID", iInvoiceInstID))
             fcnExecute("UPDATE CustomerInvoiceInstruction SET InvoiceInstReceived = @Received, CollectionDone = @Done WHERE InvoiceInstID = @ID", _
                        "@Received", mInvoiceInstReceived, "@Done", mInvoiceInstReceived >= mAmount And mAmount > 0, "@ID", iInvoiceInstID)
@@ -464,7 +439,7 @@ Partial Public Class EagleClass
                                              ByVal yPaymentDate As Date, ByVal mBillInstPaid As Decimal, ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            Dim mAmount As Decimal = fcnFinDecimal(fcnScalar("SELECT BillInstAmount FROM SupplierBillInstruction WHERE BillInstID = @ID", "@ID", iBillInstID))
+            Dim mAmount As Decimal = fcnDecimal(fcnScalar("SELECT BillInstAmount FROM SupplierBillInstruction WHERE BillInstID = @ID", "@ID", iBillInstID))
             fcnExecute("UPDATE SupplierBillInstruction SET BillInstPaid = @Paid, BillPaymentDone = @Done WHERE BillInstID = @ID", _
                        "@Paid", mBillInstPaid, "@Done", mBillInstPaid >= mAmount And mAmount > 0, "@ID", iBillInstID)
         Catch ex As Exception
@@ -512,14 +487,14 @@ Partial Public Class EagleClass
     Public Sub 改憑單(ByVal iVoucherID As Integer, ByVal iEmployeeID As Integer, ByVal yVoucherDate As Date, ByVal iVoucherPerID As Integer, _
                       ByVal sVoucherAttention As String, ByVal sVoucherTo As String, ByVal tVoucherAddress As String, ByVal tVoucherNote As String, _
                       ByVal ePopMessage As ePOP)
-        sbrFinExecute(ePopMessage, "改憑單", "UPDATE Voucher SET EmployeeID = @EmployeeID, VoucherDate = @VoucherDate, VoucherPerID = @VoucherPerID, " & _
+        sbrExecute(ePopMessage, "改憑單", "UPDATE Voucher SET EmployeeID = @EmployeeID, VoucherDate = @VoucherDate, VoucherPerID = @VoucherPerID, " & _
             "VoucherAttention = @Attention, VoucherTo = @VoucherTo, VoucherAddress = @Address, VoucherNote = @Note WHERE VoucherID = @VoucherID", _
             "@EmployeeID", iEmployeeID, "@VoucherDate", yVoucherDate.Date, "@VoucherPerID", iVoucherPerID, "@Attention", sVoucherAttention, _
             "@VoucherTo", sVoucherTo, "@Address", tVoucherAddress, "@Note", tVoucherNote, "@VoucherID", iVoucherID)
     End Sub
 
     Public Sub 刪憑單(ByVal iVoucherID As Integer, ByVal iOrganizationID As Short, ByVal bIsReceipt As Boolean, ByVal ePopMessage As ePOP)
-        sbrFinExecute(ePopMessage, "刪憑單", "DELETE FROM Voucher WHERE VoucherID = @VoucherID AND OrganizationID = @OrganizationID AND VoucherType = @VoucherType", _
+        sbrExecute(ePopMessage, "刪憑單", "DELETE FROM Voucher WHERE VoucherID = @VoucherID AND OrganizationID = @OrganizationID AND VoucherType = @VoucherType", _
                       "@VoucherID", iVoucherID, "@OrganizationID", iOrganizationID, "@VoucherType", fcnFinVoucherType(bIsReceipt))
     End Sub
 
@@ -548,7 +523,7 @@ Partial Public Class EagleClass
     End Function
 
     Public Sub 標憑單已列印(ByVal iVoucherID As Integer, ByVal bVoucherPrint As Boolean)
-        sbrFinExecute(ePOP.ALL, "標憑單已列印", "UPDATE Voucher SET VoucherPrint = @Print WHERE VoucherID = @VoucherID", _
+        sbrExecute(ePOP.ALL, "標憑單已列印", "UPDATE Voucher SET VoucherPrint = @Print WHERE VoucherID = @VoucherID", _
                       "@Print", bVoucherPrint, "@VoucherID", iVoucherID)
     End Sub
 

@@ -69,16 +69,6 @@ Partial Public Class EagleClass
     '-----------------------------------------------------------------------------------------------------
 #Region "Helpers"
 
-    ''' <summary>Runs a writing statement: pbSuccess True, or False and the failure reported per ePopMessage.</summary>
-    Private Sub sbrMasExecute(ByVal ePopMessage As ePOP, ByVal sTitle As String, ByVal sSQL As String, ByVal ParamArray aParameter() As Object)
-        pbSuccess = True
-        Try
-            fcnExecute(sSQL, aParameter)
-        Catch ex As Exception
-            sbrPOP(ex, ePopMessage, sTitle)
-        End Try
-    End Sub
-
     ''' <summary>Runs an INSERT and returns the new ID (0 on failure, reported per ePopMessage).</summary>
     Private Function fcnMasInsert(ByVal ePopMessage As ePOP, ByVal sTitle As String, ByVal sSQL As String, ByVal ParamArray aParameter() As Object) As Integer
         pbSuccess = True
@@ -95,20 +85,9 @@ Partial Public Class EagleClass
         If bUsed Then
             sbrPOP(New InvalidOperationException(sTitle & ": the record is in use and cannot be deleted."), ePopMessage, sTitle)
         Else
-            sbrMasExecute(ePopMessage, sTitle, sSQL, aParameter)
+            sbrExecute(ePopMessage, sTitle, sSQL, aParameter)
         End If
     End Sub
-
-    ''' <summary>A 查… test: True when the COUNT(*) query finds rows; it also sets pbExist.</summary>
-    Private Function fcnMasCheck(ByVal sTitle As String, ByVal sSQL As String, ByVal ParamArray aParameter() As Object) As Boolean
-        Try
-            pbExist = CInt(fcnValue(fcnScalar(sSQL, aParameter), 0)) > 0
-        Catch ex As Exception
-            pbExist = False
-            sbrPOP(ex, ePOP.BIN, sTitle)
-        End Try
-        Return pbExist
-    End Function
 
     ''' <summary>True when any of the tables holds a row whose sColumn is the value.</summary>
     Private Function fcnMasUsed(ByVal sTitle As String, ByVal sColumn As String, ByVal oValue As Object, ByVal ParamArray aTable() As String) As Boolean
@@ -117,7 +96,7 @@ Partial Public Class EagleClass
             If sSQL <> "" Then sSQL &= " + "
             sSQL &= "(SELECT COUNT(*) FROM [" & sTable & "] WHERE [" & sColumn & "] = @ID)"
         Next
-        Return fcnMasCheck(sTitle, "SELECT " & sSQL, "@ID", oValue)
+        Return fcnCheck(sTitle, "SELECT " & sSQL, "@ID", oValue)
     End Function
 
     ''' <summary>A 取… value: the first column of the first row, or the default (also on failure).</summary>
@@ -141,16 +120,8 @@ Partial Public Class EagleClass
         Return Nothing
     End Function
 
-    Private Function fcnMasText(ByVal oValue As Object) As String
-        Return CStr(fcnValue(oValue, ""))
-    End Function
-
     Private Function fcnMasImage(ByVal oValue As Object) As Byte()
         Return CType(fcnValue(oValue, Nothing), Byte())
-    End Function
-
-    Private Function fcnMasDate(ByVal oValue As Object) As Date
-        Return CDate(fcnValue(oValue, Today))
     End Function
 
     ''' <summary>
@@ -216,35 +187,35 @@ Partial Public Class EagleClass
     End Sub
 
     Public Sub 改國家名稱(ByVal iCountryID As Short, ByVal sCountryName As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改國家名稱", "UPDATE Country SET CountryName = @Name WHERE CountryID = @ID", "@Name", sCountryName, "@ID", iCountryID)
+        sbrExecute(ePopMessage, "改國家名稱", "UPDATE Country SET CountryName = @Name WHERE CountryID = @ID", "@Name", sCountryName, "@ID", iCountryID)
     End Sub
 
     Public Sub 改州名稱(ByVal iStateID As Short, ByVal sStateName As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改州名稱", "UPDATE State SET StateName = @Name WHERE StateID = @ID", "@Name", sStateName, "@ID", iStateID)
+        sbrExecute(ePopMessage, "改州名稱", "UPDATE State SET StateName = @Name WHERE StateID = @ID", "@Name", sStateName, "@ID", iStateID)
     End Sub
 
     Public Sub 改城市名稱(ByVal iCityID As Short, ByVal sCityName As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改城市名稱", "UPDATE City SET CityName = @Name WHERE CityID = @ID", "@Name", sCityName, "@ID", iCityID)
+        sbrExecute(ePopMessage, "改城市名稱", "UPDATE City SET CityName = @Name WHERE CityID = @ID", "@Name", sCityName, "@ID", iCityID)
     End Sub
 
     Public Sub 改尊稱(ByVal iSaluteID As Short, ByVal sSaluteName As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改尊稱", "UPDATE Salute SET SaluteName = @Name WHERE SaluteID = @ID", "@Name", sSaluteName, "@ID", iSaluteID)
+        sbrExecute(ePopMessage, "改尊稱", "UPDATE Salute SET SaluteName = @Name WHERE SaluteID = @ID", "@Name", sSaluteName, "@ID", iSaluteID)
     End Sub
 
     Public Sub 改姓別(ByVal iGenderID As Byte, ByVal sGenderName As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改姓別", "UPDATE Gender SET GenderName = @Name WHERE GenderID = @ID", "@Name", sGenderName, "@ID", iGenderID)
+        sbrExecute(ePopMessage, "改姓別", "UPDATE Gender SET GenderName = @Name WHERE GenderID = @ID", "@Name", sGenderName, "@ID", iGenderID)
     End Sub
 
     Public Sub 改頭銜名稱(ByVal iTitleID As Short, ByVal sTitleName As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改頭銜名稱", "UPDATE Title SET TitleName = @Name WHERE TitleID = @ID", "@Name", sTitleName, "@ID", iTitleID)
+        sbrExecute(ePopMessage, "改頭銜名稱", "UPDATE Title SET TitleName = @Name WHERE TitleID = @ID", "@Name", sTitleName, "@ID", iTitleID)
     End Sub
 
     Public Sub 改戶口類別名稱(ByVal iAccountTypeID As Short, ByVal sAccountTypeName As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改戶口類別名稱", "UPDATE AccountType SET AccountTypeName = @Name WHERE AccountTypeID = @ID", "@Name", sAccountTypeName, "@ID", iAccountTypeID)
+        sbrExecute(ePopMessage, "改戶口類別名稱", "UPDATE AccountType SET AccountTypeName = @Name WHERE AccountTypeID = @ID", "@Name", sAccountTypeName, "@ID", iAccountTypeID)
     End Sub
 
     Public Sub 改報告類別名稱(ByVal iReportTypeID As Short, ByVal sReportTypeName As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改報告類別名稱", "UPDATE ReportType SET ReportTypeName = @Name WHERE ReportTypeID = @ID", "@Name", sReportTypeName, "@ID", iReportTypeID)
+        sbrExecute(ePopMessage, "改報告類別名稱", "UPDATE ReportType SET ReportTypeName = @Name WHERE ReportTypeID = @ID", "@Name", sReportTypeName, "@ID", iReportTypeID)
     End Sub
 
     Public Sub 刪國家名稱(ByVal iCountryID As Short, ByVal ePopMessage As ePOP)
@@ -338,16 +309,16 @@ Partial Public Class EagleClass
     ''' <summary>The field's ID in piFieldID, the field added when its name is new.</summary>
     Public Sub 增領域名稱(ByVal sFieldName As String, ByVal ePopMessage As ePOP)
         piFieldID = CShort(fcnMasAddName(ePopMessage, "增領域名稱", "Field", "FieldID", "FieldName", sFieldName))
-        If pbSuccess Then sbrMasExecute(ePopMessage, "增領域名稱", "UPDATE Field SET FieldIcon = @Icon WHERE FieldID = @ID", "@Icon", New Byte() {}, "@ID", piFieldID)
+        If pbSuccess Then sbrExecute(ePopMessage, "增領域名稱", "UPDATE Field SET FieldIcon = @Icon WHERE FieldID = @ID", "@Icon", New Byte() {}, "@ID", piFieldID)
     End Sub
 
     Public Sub 改領域(ByVal iFieldID As Short, ByVal sFieldName As String, ByVal tFieldNote As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改領域", "UPDATE Field SET FieldName = @Name, FieldNote = @Note WHERE FieldID = @ID", _
+        sbrExecute(ePopMessage, "改領域", "UPDATE Field SET FieldName = @Name, FieldNote = @Note WHERE FieldID = @ID", _
                       "@Name", sFieldName, "@Note", tFieldNote, "@ID", iFieldID)
     End Sub
 
     Public Sub 改領域名稱(ByVal iFieldID As Short, ByVal sFieldName As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改領域名稱", "UPDATE Field SET FieldName = @Name WHERE FieldID = @ID", "@Name", sFieldName, "@ID", iFieldID)
+        sbrExecute(ePopMessage, "改領域名稱", "UPDATE Field SET FieldName = @Name WHERE FieldID = @ID", "@Name", sFieldName, "@ID", iFieldID)
     End Sub
 
     Public Sub 刪領域(ByVal iFieldID As Short, ByVal ePopMessage As ePOP)
@@ -364,12 +335,12 @@ Partial Public Class EagleClass
     End Sub
 
     Public Sub 改種類(ByVal iCategoryID As Short, ByVal sCategoryName As String, ByVal tCategoryNote As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改種類", "UPDATE Category SET CategoryName = @Name, CategoryNote = @Note WHERE CategoryID = @ID", _
+        sbrExecute(ePopMessage, "改種類", "UPDATE Category SET CategoryName = @Name, CategoryNote = @Note WHERE CategoryID = @ID", _
                       "@Name", sCategoryName, "@Note", tCategoryNote, "@ID", iCategoryID)
     End Sub
 
     Public Sub 改種類名稱(ByVal iCategoryID As Short, ByVal sCategoryName As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改種類名稱", "UPDATE Category SET CategoryName = @Name WHERE CategoryID = @ID", "@Name", sCategoryName, "@ID", iCategoryID)
+        sbrExecute(ePopMessage, "改種類名稱", "UPDATE Category SET CategoryName = @Name WHERE CategoryID = @ID", "@Name", sCategoryName, "@ID", iCategoryID)
     End Sub
 
     Public Sub 刪種類(ByVal iCategoryID As Short, ByVal ePopMessage As ePOP)
@@ -386,12 +357,12 @@ Partial Public Class EagleClass
     End Sub
 
     Public Sub 改部門(ByVal iDepartmentID As Short, ByVal sDepartmentName As String, ByVal tDepartmentNote As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改部門", "UPDATE Department SET DepartmentName = @Name, DepartmentNote = @Note WHERE DepartmentID = @ID", _
+        sbrExecute(ePopMessage, "改部門", "UPDATE Department SET DepartmentName = @Name, DepartmentNote = @Note WHERE DepartmentID = @ID", _
                       "@Name", sDepartmentName, "@Note", tDepartmentNote, "@ID", iDepartmentID)
     End Sub
 
     Public Sub 改部門名稱(ByVal iDepartmentID As Short, ByVal sDepartmentName As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改部門名稱", "UPDATE Department SET DepartmentName = @Name WHERE DepartmentID = @ID", "@Name", sDepartmentName, "@ID", iDepartmentID)
+        sbrExecute(ePopMessage, "改部門名稱", "UPDATE Department SET DepartmentName = @Name WHERE DepartmentID = @ID", "@Name", sDepartmentName, "@ID", iDepartmentID)
     End Sub
 
     Public Sub 刪部門(ByVal iDepartmentID As Short, ByVal ePopMessage As ePOP)
@@ -408,7 +379,7 @@ Partial Public Class EagleClass
     End Sub
 
     Public Sub 改單位(ByVal iUnitID As Short, ByVal sUnitSign As String, ByVal sUnitName As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改單位", "UPDATE Unit SET UnitSign = @Sign, UnitName = @Name WHERE UnitID = @ID", "@Sign", sUnitSign, "@Name", sUnitName, "@ID", iUnitID)
+        sbrExecute(ePopMessage, "改單位", "UPDATE Unit SET UnitSign = @Sign, UnitName = @Name WHERE UnitID = @ID", "@Sign", sUnitSign, "@Name", sUnitName, "@ID", iUnitID)
     End Sub
 
     Public Sub 刪單位(ByVal iUnitID As Short, ByVal ePopMessage As ePOP)
@@ -447,9 +418,9 @@ Partial Public Class EagleClass
         Try
             piCommunicationID = fcnInsert("INSERT INTO Communication (Place, PostalCode, CityID, StateID, CountryID, WebSite, PhoneNo, Handphone, FaxNo, Email, MailAddress, AddressFormat) " & _
                                           "VALUES (@Place, @PostalCode, @CityID, @StateID, @CountryID, @WebSite, @PhoneNo, @Handphone, @FaxNo, @Email, @MailAddress, @AddressFormat)", _
-                                          "@Place", fcnMasText(tPlace), "@PostalCode", fcnMasText(sPostalCode), "@CityID", iCityID, "@StateID", iStateID, "@CountryID", iCountryID, _
-                                          "@WebSite", fcnMasText(sWebSite), "@PhoneNo", fcnMasText(sPhoneNo), "@Handphone", fcnMasText(sHandphone), "@FaxNo", fcnMasText(sFaxNo), _
-                                          "@Email", fcnMasText(sEmail), "@MailAddress", fcnMasText(tMailAddress), "@AddressFormat", iAddressFormat)
+                                          "@Place", fcnText(tPlace), "@PostalCode", fcnText(sPostalCode), "@CityID", iCityID, "@StateID", iStateID, "@CountryID", iCountryID, _
+                                          "@WebSite", fcnText(sWebSite), "@PhoneNo", fcnText(sPhoneNo), "@Handphone", fcnText(sHandphone), "@FaxNo", fcnText(sFaxNo), _
+                                          "@Email", fcnText(sEmail), "@MailAddress", fcnText(tMailAddress), "@AddressFormat", iAddressFormat)
             sbrMasPlaceLinks(iCityID, iStateID, iCountryID, iAddressFormat)
         Catch ex As Exception
             piCommunicationID = 0
@@ -465,9 +436,9 @@ Partial Public Class EagleClass
             fcnExecute("UPDATE Communication SET Place = @Place, PostalCode = @PostalCode, CityID = @CityID, StateID = @StateID, CountryID = @CountryID, " & _
                        "WebSite = @WebSite, PhoneNo = @PhoneNo, Handphone = @Handphone, FaxNo = @FaxNo, Email = @Email, MailAddress = @MailAddress, " & _
                        "AddressFormat = @AddressFormat WHERE CommunicationID = @CommunicationID", _
-                       "@Place", fcnMasText(tPlace), "@PostalCode", fcnMasText(sPostalCode), "@CityID", iCityID, "@StateID", iStateID, "@CountryID", iCountryID, _
-                       "@WebSite", fcnMasText(sWebSite), "@PhoneNo", fcnMasText(sPhoneNo), "@Handphone", fcnMasText(sHandphone), "@FaxNo", fcnMasText(sFaxNo), _
-                       "@Email", fcnMasText(sEmail), "@MailAddress", fcnMasText(tMailAddress), "@AddressFormat", iAddressFormat, "@CommunicationID", iCommunicationID)
+                       "@Place", fcnText(tPlace), "@PostalCode", fcnText(sPostalCode), "@CityID", iCityID, "@StateID", iStateID, "@CountryID", iCountryID, _
+                       "@WebSite", fcnText(sWebSite), "@PhoneNo", fcnText(sPhoneNo), "@Handphone", fcnText(sHandphone), "@FaxNo", fcnText(sFaxNo), _
+                       "@Email", fcnText(sEmail), "@MailAddress", fcnText(tMailAddress), "@AddressFormat", iAddressFormat, "@CommunicationID", iCommunicationID)
             sbrMasPlaceLinks(iCityID, iStateID, iCountryID, iAddressFormat)
         Catch ex As Exception
             sbrPOP(ex, ePopMessage, "改通訊")
@@ -475,7 +446,7 @@ Partial Public Class EagleClass
     End Sub
 
     Public Sub 刪通訊(ByVal iCommunicationID As Integer, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "刪通訊", "DELETE FROM Communication WHERE CommunicationID = @ID", "@ID", iCommunicationID)
+        sbrExecute(ePopMessage, "刪通訊", "DELETE FROM Communication WHERE CommunicationID = @ID", "@ID", iCommunicationID)
     End Sub
 
     ''' <summary>Reads an address record into ptPlace, psPostalCode, piCityID ... piAddressFormat.</summary>
@@ -488,17 +459,17 @@ Partial Public Class EagleClass
             Exit Sub
         End If
         piCommunicationID = CInt(rw("CommunicationID"))
-        ptPlace = fcnMasText(rw("Place"))
-        psPostalCode = fcnMasText(rw("PostalCode"))
+        ptPlace = fcnText(rw("Place"))
+        psPostalCode = fcnText(rw("PostalCode"))
         piCityID = CShort(rw("CityID"))
         piStateID = CShort(rw("StateID"))
         piCountryID = CShort(rw("CountryID"))
-        psWebSite = fcnMasText(rw("WebSite"))
-        psPhoneNo = fcnMasText(rw("PhoneNo"))
-        psHandphone = fcnMasText(rw("Handphone"))
-        psFaxNo = fcnMasText(rw("FaxNo"))
-        psEmail = fcnMasText(rw("Email"))
-        ptMailAddress = fcnMasText(rw("MailAddress"))
+        psWebSite = fcnText(rw("WebSite"))
+        psPhoneNo = fcnText(rw("PhoneNo"))
+        psHandphone = fcnText(rw("Handphone"))
+        psFaxNo = fcnText(rw("FaxNo"))
+        psEmail = fcnText(rw("Email"))
+        ptMailAddress = fcnText(rw("MailAddress"))
         piAddressFormat = CByte(rw("AddressFormat"))
         pbDataRead = True
     End Sub
@@ -539,9 +510,9 @@ Partial Public Class EagleClass
         piCompanyID = fcnMasInsert(ePopMessage, "增公司", "INSERT INTO Company (CommunicationID, FieldID, CompanyCode, CompanyName, CompanyBranch, RegistrationNo, " & _
                                    "CompanyNote, DisconCompany) VALUES (@CommunicationID, @FieldID, @CompanyCode, @CompanyName, @CompanyBranch, @RegistrationNo, " & _
                                    "@CompanyNote, @DisconCompany)", _
-                                   "@CommunicationID", iCommunicationID, "@FieldID", iFieldID, "@CompanyCode", fcnMasText(sCompanyCode), _
-                                   "@CompanyName", fcnMasText(sCompanyName), "@CompanyBranch", fcnMasText(sCompanyBranch), "@RegistrationNo", fcnMasText(sRegistrationNo), _
-                                   "@CompanyNote", fcnMasText(tCompanyNote), "@DisconCompany", bDisconCompany)
+                                   "@CommunicationID", iCommunicationID, "@FieldID", iFieldID, "@CompanyCode", fcnText(sCompanyCode), _
+                                   "@CompanyName", fcnText(sCompanyName), "@CompanyBranch", fcnText(sCompanyBranch), "@RegistrationNo", fcnText(sRegistrationNo), _
+                                   "@CompanyNote", fcnText(tCompanyNote), "@DisconCompany", bDisconCompany)
     End Sub
 
     ''' <summary>
@@ -553,20 +524,20 @@ Partial Public Class EagleClass
                       ByVal bDisconCompany As Boolean, ByVal bSetDiscon As Boolean, ByVal ePopMessage As ePOP)
         Dim sDiscon As String = ""
         If bSetDiscon Then sDiscon = ", DisconCompany = @DisconCompany"
-        sbrMasExecute(ePopMessage, "改公司", "UPDATE Company SET CommunicationID = @CommunicationID, FieldID = @FieldID, CompanyCode = @CompanyCode, " & _
+        sbrExecute(ePopMessage, "改公司", "UPDATE Company SET CommunicationID = @CommunicationID, FieldID = @FieldID, CompanyCode = @CompanyCode, " & _
                       "CompanyName = @CompanyName, CompanyBranch = @CompanyBranch, RegistrationNo = @RegistrationNo, CompanyNote = @CompanyNote" & sDiscon & _
                       " WHERE CompanyID = @CompanyID", _
-                      "@CommunicationID", iCommunicationID, "@FieldID", iFieldID, "@CompanyCode", fcnMasText(sCompanyCode), _
-                      "@CompanyName", fcnMasText(sCompanyName), "@CompanyBranch", fcnMasText(sCompanyBranch), "@RegistrationNo", fcnMasText(sRegistrationNo), _
-                      "@CompanyNote", fcnMasText(tCompanyNote), "@DisconCompany", bDisconCompany, "@CompanyID", iCompanyID)
+                      "@CommunicationID", iCommunicationID, "@FieldID", iFieldID, "@CompanyCode", fcnText(sCompanyCode), _
+                      "@CompanyName", fcnText(sCompanyName), "@CompanyBranch", fcnText(sCompanyBranch), "@RegistrationNo", fcnText(sRegistrationNo), _
+                      "@CompanyNote", fcnText(tCompanyNote), "@DisconCompany", bDisconCompany, "@CompanyID", iCompanyID)
     End Sub
 
     ''' <summary>Corrects a company's name, branch and address record only.</summary>
     Public Sub 改公司_基本(ByVal iCompanyID As Integer, ByVal iCommunicationID As Integer, ByVal sCompanyName As String, ByVal sCompanyBranch As String, _
                           ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改公司_基本", "UPDATE Company SET CommunicationID = @CommunicationID, CompanyName = @CompanyName, CompanyBranch = @CompanyBranch " & _
-                      "WHERE CompanyID = @CompanyID", "@CommunicationID", iCommunicationID, "@CompanyName", fcnMasText(sCompanyName), _
-                      "@CompanyBranch", fcnMasText(sCompanyBranch), "@CompanyID", iCompanyID)
+        sbrExecute(ePopMessage, "改公司_基本", "UPDATE Company SET CommunicationID = @CommunicationID, CompanyName = @CompanyName, CompanyBranch = @CompanyBranch " & _
+                      "WHERE CompanyID = @CompanyID", "@CommunicationID", iCommunicationID, "@CompanyName", fcnText(sCompanyName), _
+                      "@CompanyBranch", fcnText(sCompanyBranch), "@CompanyID", iCompanyID)
     End Sub
 
     ''' <summary>Deletes a company and the persons-in-charge links to it; refused while other records use it.</summary>
@@ -581,7 +552,7 @@ Partial Public Class EagleClass
 
     ''' <summary>True when none of the company's banks, suppliers, customers, organizations and accounts is still active.</summary>
     Public Function 查全部銀行供應商客組織戶已中止(ByVal iCompanyID As Integer) As Boolean
-        Return Not fcnMasCheck("查全部銀行供應商客組織戶已中止", _
+        Return Not fcnCheck("查全部銀行供應商客組織戶已中止", _
                                "SELECT (SELECT COUNT(*) FROM Bank WHERE CompanyID = @ID AND DisconBank = 0) + " & _
                                "(SELECT COUNT(*) FROM Supplier WHERE CompanyID = @ID AND DisconSupplier = 0) + " & _
                                "(SELECT COUNT(*) FROM Customer WHERE CompanyID = @ID AND DisconCustomer = 0) + " & _
@@ -592,7 +563,7 @@ Partial Public Class EagleClass
     ''' <summary>The company with this name and branch (0 when none).</summary>
     Public Function 取公司證(ByVal sCompanyName As String, ByVal sCompanyBranch As String) As Integer
         Return CInt(fcnMasGet("取公司證", 0, "SELECT MIN(CompanyID) FROM Company WHERE CompanyName = @Name AND CompanyBranch = @Branch", _
-                              "@Name", fcnMasText(sCompanyName), "@Branch", fcnMasText(sCompanyBranch)))
+                              "@Name", fcnText(sCompanyName), "@Branch", fcnText(sCompanyBranch)))
     End Function
 
     Public Function 取公司銀行證(ByVal iCompanyID As Integer, ByVal iOrganizationID As Short) As Short
@@ -631,11 +602,11 @@ Partial Public Class EagleClass
         piCompanyID = CInt(rw("CompanyID"))
         piCommunicationID = CInt(rw("CommunicationID"))
         piFieldID = CShort(rw("FieldID"))
-        psCompanyCode = fcnMasText(rw("CompanyCode"))
-        psCompanyName = fcnMasText(rw("CompanyName"))
-        psCompanyBranch = fcnMasText(rw("CompanyBranch"))
-        psRegistrationNo = fcnMasText(rw("RegistrationNo"))
-        ptCompanyNote = fcnMasText(rw("CompanyNote"))
+        psCompanyCode = fcnText(rw("CompanyCode"))
+        psCompanyName = fcnText(rw("CompanyName"))
+        psCompanyBranch = fcnText(rw("CompanyBranch"))
+        psRegistrationNo = fcnText(rw("RegistrationNo"))
+        ptCompanyNote = fcnText(rw("CompanyNote"))
         pbDisconCompany = CBool(rw("DisconCompany"))
         pbDataRead = True
     End Sub
@@ -654,9 +625,9 @@ Partial Public Class EagleClass
         piPersonID = fcnMasInsert(ePopMessage, "增人物", "INSERT INTO Person (CommunicationID, SaluteID, GenderID, FullName, GivenName, Surname, IdentityNo, " & _
                                   "PersonNote, DisconPerson) VALUES (@CommunicationID, @SaluteID, @GenderID, @FullName, @GivenName, @Surname, @IdentityNo, " & _
                                   "@PersonNote, @DisconPerson)", _
-                                  "@CommunicationID", iCommunicationID, "@SaluteID", iSaluteID, "@GenderID", iGenderID, "@FullName", fcnMasText(sFullName), _
-                                  "@GivenName", fcnMasText(sGivenName), "@Surname", fcnMasText(sSurname), "@IdentityNo", fcnMasText(sIdentityNo), _
-                                  "@PersonNote", fcnMasText(tPersonNote), "@DisconPerson", bDisconPerson)
+                                  "@CommunicationID", iCommunicationID, "@SaluteID", iSaluteID, "@GenderID", iGenderID, "@FullName", fcnText(sFullName), _
+                                  "@GivenName", fcnText(sGivenName), "@Surname", fcnText(sSurname), "@IdentityNo", fcnText(sIdentityNo), _
+                                  "@PersonNote", fcnText(tPersonNote), "@DisconPerson", bDisconPerson)
     End Sub
 
     ''' <summary>Corrects a person; the discontinued flag is written only with bSetDiscon (the employee editor leaves it).</summary>
@@ -665,12 +636,12 @@ Partial Public Class EagleClass
                       ByVal tPersonNote As String, ByVal bDisconPerson As Boolean, ByVal bSetDiscon As Boolean, ByVal ePopMessage As ePOP)
         Dim sDiscon As String = ""
         If bSetDiscon Then sDiscon = ", DisconPerson = @DisconPerson"
-        sbrMasExecute(ePopMessage, "改人物", "UPDATE Person SET CommunicationID = @CommunicationID, SaluteID = @SaluteID, GenderID = @GenderID, " & _
+        sbrExecute(ePopMessage, "改人物", "UPDATE Person SET CommunicationID = @CommunicationID, SaluteID = @SaluteID, GenderID = @GenderID, " & _
                       "FullName = @FullName, GivenName = @GivenName, Surname = @Surname, IdentityNo = @IdentityNo, PersonNote = @PersonNote" & sDiscon & _
                       " WHERE PersonID = @PersonID", _
-                      "@CommunicationID", iCommunicationID, "@SaluteID", iSaluteID, "@GenderID", iGenderID, "@FullName", fcnMasText(sFullName), _
-                      "@GivenName", fcnMasText(sGivenName), "@Surname", fcnMasText(sSurname), "@IdentityNo", fcnMasText(sIdentityNo), _
-                      "@PersonNote", fcnMasText(tPersonNote), "@DisconPerson", bDisconPerson, "@PersonID", iPersonID)
+                      "@CommunicationID", iCommunicationID, "@SaluteID", iSaluteID, "@GenderID", iGenderID, "@FullName", fcnText(sFullName), _
+                      "@GivenName", fcnText(sGivenName), "@Surname", fcnText(sSurname), "@IdentityNo", fcnText(sIdentityNo), _
+                      "@PersonNote", fcnText(tPersonNote), "@DisconPerson", bDisconPerson, "@PersonID", iPersonID)
     End Sub
 
     ''' <summary>Reads a person into piPersonID, piCommunicationID, piSaluteID, piGenderID, psFullName ... pbDisconPerson.</summary>
@@ -689,11 +660,11 @@ Partial Public Class EagleClass
         piCommunicationID = CInt(rw("CommunicationID"))
         piSaluteID = CShort(rw("SaluteID"))
         piGenderID = CByte(rw("GenderID"))
-        psFullName = fcnMasText(rw("FullName"))
-        psGivenName = fcnMasText(rw("GivenName"))
-        psSurname = fcnMasText(rw("Surname"))
-        psIdentityNo = fcnMasText(rw("IdentityNo"))
-        ptPersonNote = fcnMasText(rw("PersonNote"))
+        psFullName = fcnText(rw("FullName"))
+        psGivenName = fcnText(rw("GivenName"))
+        psSurname = fcnText(rw("Surname"))
+        psIdentityNo = fcnText(rw("IdentityNo"))
+        ptPersonNote = fcnText(rw("PersonNote"))
         pbDisconPerson = CBool(rw("DisconPerson"))
         pbDataRead = True
     End Sub
@@ -714,20 +685,20 @@ Partial Public Class EagleClass
         piInchargeID = fcnMasInsert(ePopMessage, "增負責人", "INSERT INTO Incharge (PersonID, CompanyID, DepartmentID, TitleID, InchargeNote, DisconIncharge) " & _
                                     "VALUES (@PersonID, @CompanyID, @DepartmentID, @TitleID, @Note, @Discon)", _
                                     "@PersonID", iPersonID, "@CompanyID", iCompanyID, "@DepartmentID", iDepartmentID, "@TitleID", iTitleID, _
-                                    "@Note", fcnMasText(tInchargeNote), "@Discon", bDisconIncharge)
+                                    "@Note", fcnText(tInchargeNote), "@Discon", bDisconIncharge)
     End Sub
 
     Public Sub 改負責人(ByVal iInchargeID As Integer, ByVal iPersonID As Integer, ByVal iCompanyID As Integer, ByVal iDepartmentID As Short, _
                         ByVal iTitleID As Short, ByVal tInchargeNote As String, ByVal bDisconIncharge As Boolean, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改負責人", "UPDATE Incharge SET PersonID = @PersonID, CompanyID = @CompanyID, DepartmentID = @DepartmentID, TitleID = @TitleID, " & _
+        sbrExecute(ePopMessage, "改負責人", "UPDATE Incharge SET PersonID = @PersonID, CompanyID = @CompanyID, DepartmentID = @DepartmentID, TitleID = @TitleID, " & _
                       "InchargeNote = @Note, DisconIncharge = @Discon WHERE InchargeID = @ID", _
                       "@PersonID", iPersonID, "@CompanyID", iCompanyID, "@DepartmentID", iDepartmentID, "@TitleID", iTitleID, _
-                      "@Note", fcnMasText(tInchargeNote), "@Discon", bDisconIncharge, "@ID", iInchargeID)
+                      "@Note", fcnText(tInchargeNote), "@Discon", bDisconIncharge, "@ID", iInchargeID)
     End Sub
 
     ''' <summary>Takes the person off the company; the person stays.</summary>
     Public Sub 刪負責人(ByVal iInchargeID As Integer, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "刪負責人", "DELETE FROM Incharge WHERE InchargeID = @ID", "@ID", iInchargeID)
+        sbrExecute(ePopMessage, "刪負責人", "DELETE FROM Incharge WHERE InchargeID = @ID", "@ID", iInchargeID)
     End Sub
 
     ''' <summary>Reads a person in charge into piDepartmentID, piTitleID, ptInchargeNote and pbDisconIncharge.</summary>
@@ -741,7 +712,7 @@ Partial Public Class EagleClass
         piInchargeID = CInt(rw("InchargeID"))
         piDepartmentID = CShort(rw("DepartmentID"))
         piTitleID = CShort(rw("TitleID"))
-        ptInchargeNote = fcnMasText(rw("InchargeNote"))
+        ptInchargeNote = fcnText(rw("InchargeNote"))
         pbDisconIncharge = CBool(rw("DisconIncharge"))
         pbDataRead = True
     End Sub
@@ -754,8 +725,8 @@ Partial Public Class EagleClass
                       ByVal yDateJoin As Date, ByVal yDateLeft As Date, ByVal sEmergencyContact As String, ByVal sContactPerson As String, _
                       ByVal tEmployeeNote As String, ByVal bDisconEmployee As Boolean, ByVal gEmployeePhoto As Byte(), ByVal gSignature As Byte(), _
                       ByVal ePopMessage As ePOP)
-        pbExist = fcnMasCheck("增員工", "SELECT COUNT(*) FROM Employee WHERE OrganizationID = @OrganizationID AND EmployeeNo = @EmployeeNo AND EmployeeNo <> ''", _
-                              "@OrganizationID", iOrganizationID, "@EmployeeNo", fcnMasText(sEmployeeNo))
+        pbExist = fcnCheck("增員工", "SELECT COUNT(*) FROM Employee WHERE OrganizationID = @OrganizationID AND EmployeeNo = @EmployeeNo AND EmployeeNo <> ''", _
+                              "@OrganizationID", iOrganizationID, "@EmployeeNo", fcnText(sEmployeeNo))
         If pbExist Then
             pbSuccess = False
             piEmployeeID = 0
@@ -764,9 +735,9 @@ Partial Public Class EagleClass
         piEmployeeID = fcnMasInsert(ePopMessage, "增員工", "INSERT INTO Employee (PersonID, OrganizationID, EmployeeNo, DateBirth, DateJoin, DateLeft, EmergencyContact, " & _
                                     "ContactPerson, EmployeeNote, DisconEmployee, EmployeePhoto, Signature) VALUES (@PersonID, @OrganizationID, @EmployeeNo, @DateBirth, " & _
                                     "@DateJoin, @DateLeft, @EmergencyContact, @ContactPerson, @EmployeeNote, @DisconEmployee, @EmployeePhoto, @Signature)", _
-                                    "@PersonID", iPersonID, "@OrganizationID", iOrganizationID, "@EmployeeNo", fcnMasText(sEmployeeNo), "@DateBirth", yDateBirth, _
-                                    "@DateJoin", yDateJoin, "@DateLeft", yDateLeft, "@EmergencyContact", fcnMasText(sEmergencyContact), _
-                                    "@ContactPerson", fcnMasText(sContactPerson), "@EmployeeNote", fcnMasText(tEmployeeNote), "@DisconEmployee", bDisconEmployee, _
+                                    "@PersonID", iPersonID, "@OrganizationID", iOrganizationID, "@EmployeeNo", fcnText(sEmployeeNo), "@DateBirth", yDateBirth, _
+                                    "@DateJoin", yDateJoin, "@DateLeft", yDateLeft, "@EmergencyContact", fcnText(sEmergencyContact), _
+                                    "@ContactPerson", fcnText(sContactPerson), "@EmployeeNote", fcnText(tEmployeeNote), "@DisconEmployee", bDisconEmployee, _
                                     "@EmployeePhoto", gEmployeePhoto, "@Signature", gSignature)
     End Sub
 
@@ -774,17 +745,17 @@ Partial Public Class EagleClass
                       ByVal yDateJoin As Date, ByVal yDateLeft As Date, ByVal sEmergencyContact As String, ByVal sContactPerson As String, _
                       ByVal tEmployeeNote As String, ByVal bDisconEmployee As Boolean, ByVal gEmployeePhoto As Byte(), ByVal gSignature As Byte(), _
                       ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改員工", "UPDATE Employee SET PersonID = @PersonID, OrganizationID = @OrganizationID, DateBirth = @DateBirth, DateJoin = @DateJoin, " & _
+        sbrExecute(ePopMessage, "改員工", "UPDATE Employee SET PersonID = @PersonID, OrganizationID = @OrganizationID, DateBirth = @DateBirth, DateJoin = @DateJoin, " & _
                       "DateLeft = @DateLeft, EmergencyContact = @EmergencyContact, ContactPerson = @ContactPerson, EmployeeNote = @EmployeeNote, " & _
                       "DisconEmployee = @DisconEmployee, EmployeePhoto = @EmployeePhoto, Signature = @Signature WHERE EmployeeID = @EmployeeID", _
                       "@PersonID", iPersonID, "@OrganizationID", iOrganizationID, "@DateBirth", yDateBirth, "@DateJoin", yDateJoin, "@DateLeft", yDateLeft, _
-                      "@EmergencyContact", fcnMasText(sEmergencyContact), "@ContactPerson", fcnMasText(sContactPerson), "@EmployeeNote", fcnMasText(tEmployeeNote), _
+                      "@EmergencyContact", fcnText(sEmergencyContact), "@ContactPerson", fcnText(sContactPerson), "@EmployeeNote", fcnText(tEmployeeNote), _
                       "@DisconEmployee", bDisconEmployee, "@EmployeePhoto", gEmployeePhoto, "@Signature", gSignature, "@EmployeeID", iEmployeeID)
     End Sub
 
     ''' <summary>Ends the employee's current positions on the date the employee left: they become old positions valid till then.</summary>
     Public Sub 改變員工職位_失效日(ByVal iEmployeeID As Integer, ByVal yDateLeft As Date, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改變員工職位_失效日", "UPDATE JobPosition SET PositionWETill = @DateLeft, OldPosition = 1 WHERE EmployeeID = @EmployeeID AND OldPosition = 0", _
+        sbrExecute(ePopMessage, "改變員工職位_失效日", "UPDATE JobPosition SET PositionWETill = @DateLeft, OldPosition = 1 WHERE EmployeeID = @EmployeeID AND OldPosition = 0", _
                       "@DateLeft", yDateLeft, "@EmployeeID", iEmployeeID)
     End Sub
 
@@ -798,9 +769,9 @@ Partial Public Class EagleClass
         End If
         piDepartmentID = CShort(rw("DepartmentID"))
         piTitleID = CShort(rw("TitleID"))
-        pyPositionWEFrom = fcnMasDate(rw("PositionWEFrom"))
-        pyPositionWETill = fcnMasDate(rw("PositionWETill"))
-        ptPositionNote = fcnMasText(rw("PositionNote"))
+        pyPositionWEFrom = fcnDate(rw("PositionWEFrom"))
+        pyPositionWETill = fcnDate(rw("PositionWETill"))
+        ptPositionNote = fcnText(rw("PositionNote"))
         pbOldPosition = CBool(rw("OldPosition"))
         pbDataRead = True
     End Sub
@@ -811,28 +782,28 @@ Partial Public Class EagleClass
     ''' </summary>
     Public Sub 增職位(ByVal iEmployeeID As Integer, ByVal iDepartmentID As Short, ByVal iTitleID As Short, ByVal yPositionWEFrom As Date, _
                       ByVal tPositionNote As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "增職位", "UPDATE JobPosition SET OldPosition = 1, PositionWETill = @From WHERE EmployeeID = @EmployeeID AND OldPosition = 0; " & _
+        sbrExecute(ePopMessage, "增職位", "UPDATE JobPosition SET OldPosition = 1, PositionWETill = @From WHERE EmployeeID = @EmployeeID AND OldPosition = 0; " & _
                       "INSERT INTO JobPosition (EmployeeID, DepartmentID, TitleID, PositionWEFrom, PositionNote, OldPosition) " & _
                       "VALUES (@EmployeeID, @DepartmentID, @TitleID, @From, @Note, 0)", _
                       "@From", yPositionWEFrom.Date, "@EmployeeID", iEmployeeID, "@DepartmentID", iDepartmentID, "@TitleID", iTitleID, _
-                      "@Note", fcnMasText(tPositionNote))
+                      "@Note", fcnText(tPositionNote))
     End Sub
 
     ''' <summary>Corrects a position and its start; the position before it then ends on that day.</summary>
     Public Sub 改職位(ByVal iPositionID As Integer, ByVal iDepartmentID As Short, ByVal iTitleID As Short, ByVal yPositionWEFrom As Date, _
                       ByVal tPositionNote As String, ByVal ePopMessage As ePOP)
         Dim iEmployeeID As Integer = CInt(fcnMasGet("改職位", 0, "SELECT EmployeeID FROM JobPosition WHERE PositionID = @ID", "@ID", iPositionID))
-        sbrMasExecute(ePopMessage, "改職位", "UPDATE JobPosition SET PositionWETill = @From WHERE PositionID = " & _
+        sbrExecute(ePopMessage, "改職位", "UPDATE JobPosition SET PositionWETill = @From WHERE PositionID = " & _
                       "(SELECT MAX(PositionID) FROM JobPosition WHERE EmployeeID = @EmployeeID AND PositionID < @ID); " & _
                       "UPDATE JobPosition SET DepartmentID = @DepartmentID, TitleID = @TitleID, PositionWEFrom = @From, PositionNote = @Note WHERE PositionID = @ID", _
                       "@From", yPositionWEFrom.Date, "@EmployeeID", iEmployeeID, "@ID", iPositionID, "@DepartmentID", iDepartmentID, _
-                      "@TitleID", iTitleID, "@Note", fcnMasText(tPositionNote))
+                      "@TitleID", iTitleID, "@Note", fcnText(tPositionNote))
     End Sub
 
     ''' <summary>Deletes a position; when it was the current one, the employee's latest remaining position is current again.</summary>
     Public Sub 刪職位(ByVal iPositionID As Integer, ByVal ePopMessage As ePOP)
         Dim iEmployeeID As Integer = CInt(fcnMasGet("刪職位", 0, "SELECT EmployeeID FROM JobPosition WHERE PositionID = @ID", "@ID", iPositionID))
-        sbrMasExecute(ePopMessage, "刪職位", "DELETE FROM JobPosition WHERE PositionID = @ID; " & _
+        sbrExecute(ePopMessage, "刪職位", "DELETE FROM JobPosition WHERE PositionID = @ID; " & _
                       "UPDATE JobPosition SET OldPosition = 0, PositionWETill = NULL WHERE PositionID = (SELECT MAX(PositionID) FROM JobPosition WHERE EmployeeID = @EmployeeID) " & _
                       "AND (SELECT COUNT(*) FROM JobPosition WHERE EmployeeID = @EmployeeID AND OldPosition = 0) = 0", _
                       "@ID", iPositionID, "@EmployeeID", iEmployeeID)
@@ -853,11 +824,11 @@ Partial Public Class EagleClass
             Exit Sub
         End If
         piEmployeeID = CInt(rw("EmployeeID"))
-        psEmployeeNo = fcnMasText(rw("EmployeeNo"))
-        pyDateBirth = fcnMasDate(rw("DateBirth"))
-        pyDateJoin = fcnMasDate(rw("DateJoin"))
-        psEmergencyContact = fcnMasText(rw("EmergencyContact"))
-        psContactPerson = fcnMasText(rw("ContactPerson"))
+        psEmployeeNo = fcnText(rw("EmployeeNo"))
+        pyDateBirth = fcnDate(rw("DateBirth"))
+        pyDateJoin = fcnDate(rw("DateJoin"))
+        psEmergencyContact = fcnText(rw("EmergencyContact"))
+        psContactPerson = fcnText(rw("ContactPerson"))
         pgEmployeePhoto = fcnMasImage(rw("EmployeePhoto"))
         pgSignature = fcnMasImage(rw("Signature"))
         sbrMasReadPerson(fcnMasRow("讀員工", "SELECT * FROM Person WHERE PersonID = @ID", "@ID", rw("PersonID")))
@@ -874,7 +845,7 @@ Partial Public Class EagleClass
 
     ''' <summary>True while the employee holds a current position.</summary>
     Public Function 查員工仍活躍(ByVal iEmployeeID As Integer) As Boolean
-        Return fcnMasCheck("查員工仍活躍", "SELECT COUNT(*) FROM JobPosition WHERE EmployeeID = @ID AND OldPosition = 0", "@ID", iEmployeeID)
+        Return fcnCheck("查員工仍活躍", "SELECT COUNT(*) FROM JobPosition WHERE EmployeeID = @ID AND OldPosition = 0", "@ID", iEmployeeID)
     End Function
 
     ''' <summary>The person's employee ID in the organization (0 when none).</summary>
@@ -897,7 +868,7 @@ Partial Public Class EagleClass
     End Function
 
     Public Sub 改員工簽名(ByVal iEmployeeID As Integer, ByVal gSignature As Byte(), ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改員工簽名", "UPDATE Employee SET Signature = @Signature WHERE EmployeeID = @ID", "@Signature", gSignature, "@ID", iEmployeeID)
+        sbrExecute(ePopMessage, "改員工簽名", "UPDATE Employee SET Signature = @Signature WHERE EmployeeID = @ID", "@Signature", gSignature, "@ID", iEmployeeID)
     End Sub
 
 #End Region
@@ -910,17 +881,17 @@ Partial Public Class EagleClass
     ''' <summary>Makes the company a bank of the organization; the ID is left in piBankID.</summary>
     Public Sub 增銀行(ByVal iCompanyID As Integer, ByVal iOrganizationID As Short, ByVal tBankNote As String, ByVal bDisconBank As Boolean, ByVal ePopMessage As ePOP)
         piBankID = CShort(fcnMasInsert(ePopMessage, "增銀行", "INSERT INTO Bank (CompanyID, OrganizationID, BankNote, DisconBank) VALUES (@CompanyID, @OrganizationID, @Note, @Discon)", _
-                                       "@CompanyID", iCompanyID, "@OrganizationID", iOrganizationID, "@Note", fcnMasText(tBankNote), "@Discon", bDisconBank))
+                                       "@CompanyID", iCompanyID, "@OrganizationID", iOrganizationID, "@Note", fcnText(tBankNote), "@Discon", bDisconBank))
     End Sub
 
     Public Sub 改銀行(ByVal iBankID As Short, ByVal iCompanyID As Integer, ByVal iOrganizationID As Short, ByVal tBankNote As String, ByVal bDisconBank As Boolean, _
                       ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改銀行", "UPDATE Bank SET CompanyID = @CompanyID, OrganizationID = @OrganizationID, BankNote = @Note, DisconBank = @Discon WHERE BankID = @ID", _
-                      "@CompanyID", iCompanyID, "@OrganizationID", iOrganizationID, "@Note", fcnMasText(tBankNote), "@Discon", bDisconBank, "@ID", iBankID)
+        sbrExecute(ePopMessage, "改銀行", "UPDATE Bank SET CompanyID = @CompanyID, OrganizationID = @OrganizationID, BankNote = @Note, DisconBank = @Discon WHERE BankID = @ID", _
+                      "@CompanyID", iCompanyID, "@OrganizationID", iOrganizationID, "@Note", fcnText(tBankNote), "@Discon", bDisconBank, "@ID", iBankID)
     End Sub
 
     Public Sub 改銀行_基本(ByVal iBankID As Short, ByVal iCompanyID As Integer, ByVal iOrganizationID As Short, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改銀行_基本", "UPDATE Bank SET CompanyID = @CompanyID, OrganizationID = @OrganizationID WHERE BankID = @ID", _
+        sbrExecute(ePopMessage, "改銀行_基本", "UPDATE Bank SET CompanyID = @CompanyID, OrganizationID = @OrganizationID WHERE BankID = @ID", _
                       "@CompanyID", iCompanyID, "@OrganizationID", iOrganizationID, "@ID", iBankID)
     End Sub
 
@@ -931,13 +902,13 @@ Partial Public Class EagleClass
 
     ''' <summary>True when the organization keeps accounts at the bank.</summary>
     Public Function 查銀行已使用(ByVal iBankID As Short) As Boolean
-        Return fcnMasCheck("查銀行已使用", "SELECT COUNT(*) FROM Account a INNER JOIN Bank b ON a.CompanyID = b.CompanyID AND a.OrganizationID = b.OrganizationID " & _
+        Return fcnCheck("查銀行已使用", "SELECT COUNT(*) FROM Account a INNER JOIN Bank b ON a.CompanyID = b.CompanyID AND a.OrganizationID = b.OrganizationID " & _
                            "WHERE b.BankID = @ID", "@ID", iBankID)
     End Function
 
     ''' <summary>True while an account the organization keeps at the bank is still in use.</summary>
     Public Function 查銀行仍活躍(ByVal iBankID As Short) As Boolean
-        Return fcnMasCheck("查銀行仍活躍", "SELECT COUNT(*) FROM Account a INNER JOIN Bank b ON a.CompanyID = b.CompanyID AND a.OrganizationID = b.OrganizationID " & _
+        Return fcnCheck("查銀行仍活躍", "SELECT COUNT(*) FROM Account a INNER JOIN Bank b ON a.CompanyID = b.CompanyID AND a.OrganizationID = b.OrganizationID " & _
                            "WHERE b.BankID = @ID AND a.DisconAccount = 0", "@ID", iBankID)
     End Function
 
@@ -947,19 +918,19 @@ Partial Public Class EagleClass
         piSupplierID = fcnMasInsert(ePopMessage, "增供應商", "INSERT INTO Supplier (CompanyID, CurrencyID, OrganizationID, PaymentID, SupplierNote, DisconSupplier) " & _
                                     "VALUES (@CompanyID, @CurrencyID, @OrganizationID, @PaymentID, @Note, @Discon)", _
                                     "@CompanyID", iCompanyID, "@CurrencyID", iCurrencyID, "@OrganizationID", iOrganizationID, "@PaymentID", iPaymentID, _
-                                    "@Note", fcnMasText(tSupplierNote), "@Discon", bDisconSupplier)
+                                    "@Note", fcnText(tSupplierNote), "@Discon", bDisconSupplier)
     End Sub
 
     Public Sub 改供應商(ByVal iSupplierID As Integer, ByVal iCompanyID As Integer, ByVal iCurrencyID As Short, ByVal iOrganizationID As Short, ByVal iPaymentID As Short, _
                         ByVal tSupplierNote As String, ByVal bDisconSupplier As Boolean, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改供應商", "UPDATE Supplier SET CompanyID = @CompanyID, CurrencyID = @CurrencyID, OrganizationID = @OrganizationID, PaymentID = @PaymentID, " & _
+        sbrExecute(ePopMessage, "改供應商", "UPDATE Supplier SET CompanyID = @CompanyID, CurrencyID = @CurrencyID, OrganizationID = @OrganizationID, PaymentID = @PaymentID, " & _
                       "SupplierNote = @Note, DisconSupplier = @Discon WHERE SupplierID = @ID", _
                       "@CompanyID", iCompanyID, "@CurrencyID", iCurrencyID, "@OrganizationID", iOrganizationID, "@PaymentID", iPaymentID, _
-                      "@Note", fcnMasText(tSupplierNote), "@Discon", bDisconSupplier, "@ID", iSupplierID)
+                      "@Note", fcnText(tSupplierNote), "@Discon", bDisconSupplier, "@ID", iSupplierID)
     End Sub
 
     Public Sub 改供應商_基本(ByVal iSupplierID As Integer, ByVal iCompanyID As Integer, ByVal iCurrencyID As Short, ByVal iOrganizationID As Short, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改供應商_基本", "UPDATE Supplier SET CompanyID = @CompanyID, CurrencyID = @CurrencyID, OrganizationID = @OrganizationID WHERE SupplierID = @ID", _
+        sbrExecute(ePopMessage, "改供應商_基本", "UPDATE Supplier SET CompanyID = @CompanyID, CurrencyID = @CurrencyID, OrganizationID = @OrganizationID WHERE SupplierID = @ID", _
                       "@CompanyID", iCompanyID, "@CurrencyID", iCurrencyID, "@OrganizationID", iOrganizationID, "@ID", iSupplierID)
     End Sub
 
@@ -980,7 +951,7 @@ Partial Public Class EagleClass
 
     ''' <summary>True while the supplier has a quotation in force or a purchase order not cleared.</summary>
     Public Function 查供應商仍活躍(ByVal iSupplierID As Integer) As Boolean
-        Return fcnMasCheck("查供應商仍活躍", "SELECT (SELECT COUNT(*) FROM Quotation WHERE SupplierID = @ID AND QuoteExpired = 0) + " & _
+        Return fcnCheck("查供應商仍活躍", "SELECT (SELECT COUNT(*) FROM Quotation WHERE SupplierID = @ID AND QuoteExpired = 0) + " & _
                            "(SELECT COUNT(*) FROM PurchaseOrderInstruction WHERE SupplierID = @ID AND PurchaseInstClear = 0)", "@ID", iSupplierID)
     End Function
 
@@ -1014,19 +985,19 @@ Partial Public Class EagleClass
         piCustomerID = fcnMasInsert(ePopMessage, "增客戶", "INSERT INTO Customer (CompanyID, CurrencyID, OrganizationID, PaymentID, CustomerNote, DisconCustomer) " & _
                                     "VALUES (@CompanyID, @CurrencyID, @OrganizationID, @PaymentID, @Note, @Discon)", _
                                     "@CompanyID", iCompanyID, "@CurrencyID", iCurrencyID, "@OrganizationID", iOrganizationID, "@PaymentID", iPaymentID, _
-                                    "@Note", fcnMasText(tCustomerNote), "@Discon", bDisconCustomer)
+                                    "@Note", fcnText(tCustomerNote), "@Discon", bDisconCustomer)
     End Sub
 
     Public Sub 改客戶(ByVal iCustomerID As Integer, ByVal iCompanyID As Integer, ByVal iCurrencyID As Short, ByVal iOrganizationID As Short, ByVal iPaymentID As Short, _
                       ByVal tCustomerNote As String, ByVal bDisconCustomer As Boolean, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改客戶", "UPDATE Customer SET CompanyID = @CompanyID, CurrencyID = @CurrencyID, OrganizationID = @OrganizationID, PaymentID = @PaymentID, " & _
+        sbrExecute(ePopMessage, "改客戶", "UPDATE Customer SET CompanyID = @CompanyID, CurrencyID = @CurrencyID, OrganizationID = @OrganizationID, PaymentID = @PaymentID, " & _
                       "CustomerNote = @Note, DisconCustomer = @Discon WHERE CustomerID = @ID", _
                       "@CompanyID", iCompanyID, "@CurrencyID", iCurrencyID, "@OrganizationID", iOrganizationID, "@PaymentID", iPaymentID, _
-                      "@Note", fcnMasText(tCustomerNote), "@Discon", bDisconCustomer, "@ID", iCustomerID)
+                      "@Note", fcnText(tCustomerNote), "@Discon", bDisconCustomer, "@ID", iCustomerID)
     End Sub
 
     Public Sub 改客戶_基本(ByVal iCustomerID As Integer, ByVal iCompanyID As Integer, ByVal iCurrencyID As Short, ByVal iOrganizationID As Short, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改客戶_基本", "UPDATE Customer SET CompanyID = @CompanyID, CurrencyID = @CurrencyID, OrganizationID = @OrganizationID WHERE CustomerID = @ID", _
+        sbrExecute(ePopMessage, "改客戶_基本", "UPDATE Customer SET CompanyID = @CompanyID, CurrencyID = @CurrencyID, OrganizationID = @OrganizationID WHERE CustomerID = @ID", _
                       "@CompanyID", iCompanyID, "@CurrencyID", iCurrencyID, "@OrganizationID", iOrganizationID, "@ID", iCustomerID)
     End Sub
 
@@ -1043,7 +1014,7 @@ Partial Public Class EagleClass
 
     ''' <summary>True while the customer has an offer in force or a customer order not cleared.</summary>
     Public Function 查客戶仍活躍(ByVal iCustomerID As Integer) As Boolean
-        Return fcnMasCheck("查客戶仍活躍", "SELECT (SELECT COUNT(*) FROM Offer WHERE CustomerID = @ID AND OfferExpired = 0) + " & _
+        Return fcnCheck("查客戶仍活躍", "SELECT (SELECT COUNT(*) FROM Offer WHERE CustomerID = @ID AND OfferExpired = 0) + " & _
                            "(SELECT COUNT(*) FROM CustomerOrderInstruction WHERE CustomerID = @ID AND OrderInstClear = 0)", "@ID", iCustomerID)
     End Function
 
@@ -1088,22 +1059,22 @@ Partial Public Class EagleClass
                                           "AccountName, AccountNo, Repay, RepayNote, AccountNote, ChequeBook) VALUES (@AccountTypeID, @CompanyID, @CurrencyID, @ReportID, " & _
                                           "@DocumentID, @OrganizationID, @AccountCode, @AccountName, @AccountNo, @Repay, @RepayNote, @AccountNote, @ChequeBook)", _
                                           "@AccountTypeID", iAccountTypeID, "@CompanyID", iCompanyID, "@CurrencyID", iCurrencyID, "@ReportID", iReportID, _
-                                          "@DocumentID", iDocumentID, "@OrganizationID", iOrganizationID, "@AccountCode", fcnMasText(sAccountCode), _
-                                          "@AccountName", fcnMasText(sAccountName), "@AccountNo", fcnMasText(sAccountNo), "@Repay", fcnMasText(sRepay), _
-                                          "@RepayNote", fcnMasText(tRepayNote), "@AccountNote", fcnMasText(tAccountNote), "@ChequeBook", bChequeBook))
+                                          "@DocumentID", iDocumentID, "@OrganizationID", iOrganizationID, "@AccountCode", fcnText(sAccountCode), _
+                                          "@AccountName", fcnText(sAccountName), "@AccountNo", fcnText(sAccountNo), "@Repay", fcnText(sRepay), _
+                                          "@RepayNote", fcnText(tRepayNote), "@AccountNote", fcnText(tAccountNote), "@ChequeBook", bChequeBook))
     End Sub
 
     Public Sub 改戶口(ByVal iAccountID As Short, ByVal iAccountTypeID As Short, ByVal iCompanyID As Integer, ByVal iCurrencyID As Short, ByVal iReportID As Short, _
                       ByVal iDocumentID As Short, ByVal iOrganizationID As Short, ByVal sAccountCode As String, ByVal sAccountName As String, ByVal sAccountNo As String, _
                       ByVal sRepay As String, ByVal tRepayNote As String, ByVal tAccountNote As String, ByVal bChequeBook As Boolean, ByVal bDisconAccount As Boolean, _
                       ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改戶口", "UPDATE Account SET AccountTypeID = @AccountTypeID, CompanyID = @CompanyID, CurrencyID = @CurrencyID, ReportID = @ReportID, " & _
+        sbrExecute(ePopMessage, "改戶口", "UPDATE Account SET AccountTypeID = @AccountTypeID, CompanyID = @CompanyID, CurrencyID = @CurrencyID, ReportID = @ReportID, " & _
                       "DocumentID = @DocumentID, OrganizationID = @OrganizationID, AccountCode = @AccountCode, AccountName = @AccountName, AccountNo = @AccountNo, " & _
                       "Repay = @Repay, RepayNote = @RepayNote, AccountNote = @AccountNote, ChequeBook = @ChequeBook, DisconAccount = @DisconAccount WHERE AccountID = @ID", _
                       "@AccountTypeID", iAccountTypeID, "@CompanyID", iCompanyID, "@CurrencyID", iCurrencyID, "@ReportID", iReportID, _
-                      "@DocumentID", iDocumentID, "@OrganizationID", iOrganizationID, "@AccountCode", fcnMasText(sAccountCode), _
-                      "@AccountName", fcnMasText(sAccountName), "@AccountNo", fcnMasText(sAccountNo), "@Repay", fcnMasText(sRepay), _
-                      "@RepayNote", fcnMasText(tRepayNote), "@AccountNote", fcnMasText(tAccountNote), "@ChequeBook", bChequeBook, _
+                      "@DocumentID", iDocumentID, "@OrganizationID", iOrganizationID, "@AccountCode", fcnText(sAccountCode), _
+                      "@AccountName", fcnText(sAccountName), "@AccountNo", fcnText(sAccountNo), "@Repay", fcnText(sRepay), _
+                      "@RepayNote", fcnText(tRepayNote), "@AccountNote", fcnText(tAccountNote), "@ChequeBook", bChequeBook, _
                       "@DisconAccount", bDisconAccount, "@ID", iAccountID)
     End Sub
 
@@ -1126,17 +1097,17 @@ Partial Public Class EagleClass
         piCurrencyID = CShort(rw("CurrencyID"))
         piReportID = CShort(rw("ReportID"))
         piDocumentID = CShort(rw("DocumentID"))
-        psAccountCode = fcnMasText(rw("AccountCode"))
-        psAccountNo = fcnMasText(rw("AccountNo"))
-        psRepay = fcnMasText(rw("Repay"))
-        ptRepayNote = fcnMasText(rw("RepayNote"))
+        psAccountCode = fcnText(rw("AccountCode"))
+        psAccountNo = fcnText(rw("AccountNo"))
+        psRepay = fcnText(rw("Repay"))
+        ptRepayNote = fcnText(rw("RepayNote"))
         pbChequeBook = CBool(rw("ChequeBook"))
         pbDataRead = True
     End Sub
 
     ''' <summary>True when transactions are booked on or from the account.</summary>
     Public Function 查戶口已使用(ByVal iAccountID As Short) As Boolean
-        Return fcnMasCheck("查戶口已使用", "SELECT COUNT(*) FROM Transact WHERE AccountID = @ID OR FromAccountID = @ID", "@ID", iAccountID)
+        Return fcnCheck("查戶口已使用", "SELECT COUNT(*) FROM Transact WHERE AccountID = @ID OR FromAccountID = @ID", "@ID", iAccountID)
     End Function
 
     ''' <summary>True while the account's transactions leave a balance.</summary>
@@ -1155,7 +1126,7 @@ Partial Public Class EagleClass
     Public Function 取戶口證(ByVal iCompanyID As Integer, ByVal iOrganizationID As Short, ByVal sAccountName As String, ByVal sAccountNo As String) As Short
         Return CShort(fcnMasGet("取戶口證", 0, "SELECT MIN(AccountID) FROM Account WHERE CompanyID = @CompanyID AND OrganizationID = @OrganizationID " & _
                                 "AND AccountName = @Name AND AccountNo = @No", "@CompanyID", iCompanyID, "@OrganizationID", iOrganizationID, _
-                                "@Name", fcnMasText(sAccountName), "@No", fcnMasText(sAccountNo)))
+                                "@Name", fcnText(sAccountName), "@No", fcnText(sAccountNo)))
     End Function
 
     Public Function 取戶口公司證(ByVal iAccountID As Short) As Integer
@@ -1170,14 +1141,14 @@ Partial Public Class EagleClass
     ''' <summary>Adds a pre-printed document of a report; the ID is left in piDocumentID.</summary>
     Public Sub 增文件(ByVal iReportID As Short, ByVal sDocumentName As String, ByVal gImageFront As Byte(), ByVal gImageBack As Byte(), ByVal ePopMessage As ePOP)
         piDocumentID = CShort(fcnMasInsert(ePopMessage, "增文件", "INSERT INTO Document (ReportID, DocumentName, DocumentImageFront, DocumentImageBack) " & _
-                                           "VALUES (@ReportID, @Name, @Front, @Back)", "@ReportID", iReportID, "@Name", fcnMasText(sDocumentName), _
+                                           "VALUES (@ReportID, @Name, @Front, @Back)", "@ReportID", iReportID, "@Name", fcnText(sDocumentName), _
                                            "@Front", gImageFront, "@Back", gImageBack))
     End Sub
 
     Public Sub 改文件(ByVal iDocumentID As Short, ByVal iReportID As Short, ByVal sDocumentName As String, ByVal gImageFront As Byte(), ByVal gImageBack As Byte(), _
                       ByVal bDisconDocument As Boolean, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改文件", "UPDATE Document SET ReportID = @ReportID, DocumentName = @Name, DocumentImageFront = @Front, DocumentImageBack = @Back, " & _
-                      "DisconDocument = @Discon WHERE DocumentID = @ID", "@ReportID", iReportID, "@Name", fcnMasText(sDocumentName), _
+        sbrExecute(ePopMessage, "改文件", "UPDATE Document SET ReportID = @ReportID, DocumentName = @Name, DocumentImageFront = @Front, DocumentImageBack = @Back, " & _
+                      "DisconDocument = @Discon WHERE DocumentID = @ID", "@ReportID", iReportID, "@Name", fcnText(sDocumentName), _
                       "@Front", gImageFront, "@Back", gImageBack, "@Discon", bDisconDocument, "@ID", iDocumentID)
     End Sub
 
@@ -1207,7 +1178,7 @@ Partial Public Class EagleClass
 
     ''' <summary>True while an account not discontinued prints on the document.</summary>
     Public Function 查文件仍活躍(ByVal iDocumentID As Short) As Boolean
-        Return fcnMasCheck("查文件仍活躍", "SELECT COUNT(*) FROM Account WHERE DocumentID = @ID AND DisconAccount = 0", "@ID", iDocumentID)
+        Return fcnCheck("查文件仍活躍", "SELECT COUNT(*) FROM Account WHERE DocumentID = @ID AND DisconAccount = 0", "@ID", iDocumentID)
     End Function
 
 #End Region
@@ -1228,7 +1199,7 @@ Partial Public Class EagleClass
     Private Function fcnMasOrganizationPairs(ByVal tNote As String, ByVal tContact As String, ByVal gLogo As Byte(), ByVal gArtisticName As Byte(), _
                                              ByVal gAccreditor As Byte(), ByVal gCertificationBody As Byte(), ByVal gTradeMark As Byte(), ByVal aSize() As Integer, _
                                              ByVal ParamArray aExtra() As Object) As Object()
-        Dim alPair As New ArrayList(New Object() {"@Note", fcnMasText(tNote), "@Contact", fcnMasText(tContact), "@Logo", gLogo, "@ArtisticName", gArtisticName, _
+        Dim alPair As New ArrayList(New Object() {"@Note", fcnText(tNote), "@Contact", fcnText(tContact), "@Logo", gLogo, "@ArtisticName", gArtisticName, _
                                                   "@Accreditor", gAccreditor, "@CertificationBody", gCertificationBody, "@TradeMark", gTradeMark})
         Dim aSizeName() As String = {"@LogoWidth", "@LogoHeight", "@ArtisticNameWidth", "@ArtisticNameHeight", "@AccreditorWidth", "@AccreditorHeight", _
                                      "@CertificationBodyWidth", "@CertificationBodyHeight", "@TradeMarkWidth", "@TradeMarkHeight"}
@@ -1265,7 +1236,7 @@ Partial Public Class EagleClass
                       ByVal iLogoWidth As Integer, ByVal iLogoHeight As Integer, ByVal iArtisticNameWidth As Integer, ByVal iArtisticNameHeight As Integer, _
                       ByVal iAccreditorWidth As Integer, ByVal iAccreditorHeight As Integer, ByVal iCertificationBodyWidth As Integer, _
                       ByVal iCertificationBodyHeight As Integer, ByVal iTradeMarkWidth As Integer, ByVal iTradeMarkHeight As Integer, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改組織", fcnMasOrganizationUpdate() & ", CompanyID = @CompanyID, CurrencyID = @CurrencyID, DisconOrganization = @Discon " & _
+        sbrExecute(ePopMessage, "改組織", fcnMasOrganizationUpdate() & ", CompanyID = @CompanyID, CurrencyID = @CurrencyID, DisconOrganization = @Discon " & _
                       "WHERE OrganizationID = @OrganizationID", _
                       fcnMasOrganizationPairs(tOrganizationNote, tLocationContact, gLogo, gArtisticName, gAccreditor, gCertificationBody, gTradeMark, _
                                               New Integer() {iLogoWidth, iLogoHeight, iArtisticNameWidth, iArtisticNameHeight, iAccreditorWidth, iAccreditorHeight, _
@@ -1316,7 +1287,7 @@ Partial Public Class EagleClass
 
     ''' <summary>True while the organization has employees, banks, suppliers, customers or accounts not discontinued.</summary>
     Public Function 查組織仍活躍(ByVal iOrganizationID As Short) As Boolean
-        Return fcnMasCheck("查組織仍活躍", "SELECT (SELECT COUNT(*) FROM Employee WHERE OrganizationID = @ID AND DisconEmployee = 0) + " & _
+        Return fcnCheck("查組織仍活躍", "SELECT (SELECT COUNT(*) FROM Employee WHERE OrganizationID = @ID AND DisconEmployee = 0) + " & _
                            "(SELECT COUNT(*) FROM Bank WHERE OrganizationID = @ID AND DisconBank = 0) + " & _
                            "(SELECT COUNT(*) FROM Supplier WHERE OrganizationID = @ID AND DisconSupplier = 0) + " & _
                            "(SELECT COUNT(*) FROM Customer WHERE OrganizationID = @ID AND DisconCustomer = 0) + " & _
@@ -1335,15 +1306,15 @@ Partial Public Class EagleClass
                       ByVal cPaymentCharge As Decimal, ByVal tPaymentNote As String, ByVal ePopMessage As ePOP)
         piPaymentID = CShort(fcnMasInsert(ePopMessage, "增付款", "INSERT INTO Payment (OrganizationID, PaymentMode, PaymentTerm, PaymentFee, PaymentCharge, PaymentNote) " & _
                                           "VALUES (@OrganizationID, @Mode, @Term, @Fee, @Charge, @Note)", "@OrganizationID", iOrganizationID, _
-                                          "@Mode", fcnMasText(sPaymentMode), "@Term", iPaymentTerm, "@Fee", mPaymentFee, "@Charge", cPaymentCharge, _
-                                          "@Note", fcnMasText(tPaymentNote)))
+                                          "@Mode", fcnText(sPaymentMode), "@Term", iPaymentTerm, "@Fee", mPaymentFee, "@Charge", cPaymentCharge, _
+                                          "@Note", fcnText(tPaymentNote)))
     End Sub
 
     Public Sub 改付款(ByVal iPaymentID As Short, ByVal iOrganizationID As Short, ByVal sPaymentMode As String, ByVal iPaymentTerm As Short, ByVal mPaymentFee As Decimal, _
                       ByVal cPaymentCharge As Decimal, ByVal tPaymentNote As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改付款", "UPDATE Payment SET OrganizationID = @OrganizationID, PaymentMode = @Mode, PaymentTerm = @Term, PaymentFee = @Fee, " & _
-                      "PaymentCharge = @Charge, PaymentNote = @Note WHERE PaymentID = @ID", "@OrganizationID", iOrganizationID, "@Mode", fcnMasText(sPaymentMode), _
-                      "@Term", iPaymentTerm, "@Fee", mPaymentFee, "@Charge", cPaymentCharge, "@Note", fcnMasText(tPaymentNote), "@ID", iPaymentID)
+        sbrExecute(ePopMessage, "改付款", "UPDATE Payment SET OrganizationID = @OrganizationID, PaymentMode = @Mode, PaymentTerm = @Term, PaymentFee = @Fee, " & _
+                      "PaymentCharge = @Charge, PaymentNote = @Note WHERE PaymentID = @ID", "@OrganizationID", iOrganizationID, "@Mode", fcnText(sPaymentMode), _
+                      "@Term", iPaymentTerm, "@Fee", mPaymentFee, "@Charge", cPaymentCharge, "@Note", fcnText(tPaymentNote), "@ID", iPaymentID)
     End Sub
 
     Public Sub 刪付款(ByVal iPaymentID As Short, ByVal ePopMessage As ePOP)
@@ -1372,7 +1343,7 @@ Partial Public Class EagleClass
 
     ''' <summary>True when the organization's records already use payment methods that are not its own (the head office's).</summary>
     Public Function 查非標準付款已使用(ByVal iOrganizationID As Short) As Boolean
-        Return fcnMasCheck("查非標準付款已使用", fcnMasOtherMethodSQL("Payment", "PaymentID", "Supplier", "Customer", "Quotation", "PurchaseOrderInstruction", _
+        Return fcnCheck("查非標準付款已使用", fcnMasOtherMethodSQL("Payment", "PaymentID", "Supplier", "Customer", "Quotation", "PurchaseOrderInstruction", _
                                                                      "SupplierBillInstruction", "MaterialBuyInstruction", "Offer", "CustomerOrderInstruction", _
                                                                      "CustomerInvoiceInstruction", "ProductSaleInstruction"), "@ID", iOrganizationID)
     End Function
@@ -1393,14 +1364,14 @@ Partial Public Class EagleClass
                       ByVal ePopMessage As ePOP)
         piShipID = CShort(fcnMasInsert(ePopMessage, "增運送", "INSERT INTO Ship (OrganizationID, ShipMethod, ShipFee, ShipCharge, ShipNote) " & _
                                        "VALUES (@OrganizationID, @Method, @Fee, @Charge, @Note)", "@OrganizationID", iOrganizationID, _
-                                       "@Method", fcnMasText(sShipMethod), "@Fee", mShipFee, "@Charge", cShipCharge, "@Note", fcnMasText(tShipNote)))
+                                       "@Method", fcnText(sShipMethod), "@Fee", mShipFee, "@Charge", cShipCharge, "@Note", fcnText(tShipNote)))
     End Sub
 
     Public Sub 改運送(ByVal iShipID As Short, ByVal iOrganizationID As Short, ByVal sShipMethod As String, ByVal mShipFee As Decimal, ByVal cShipCharge As Decimal, _
                       ByVal tShipNote As String, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改運送", "UPDATE Ship SET OrganizationID = @OrganizationID, ShipMethod = @Method, ShipFee = @Fee, ShipCharge = @Charge, " & _
-                      "ShipNote = @Note WHERE ShipID = @ID", "@OrganizationID", iOrganizationID, "@Method", fcnMasText(sShipMethod), "@Fee", mShipFee, _
-                      "@Charge", cShipCharge, "@Note", fcnMasText(tShipNote), "@ID", iShipID)
+        sbrExecute(ePopMessage, "改運送", "UPDATE Ship SET OrganizationID = @OrganizationID, ShipMethod = @Method, ShipFee = @Fee, ShipCharge = @Charge, " & _
+                      "ShipNote = @Note WHERE ShipID = @ID", "@OrganizationID", iOrganizationID, "@Method", fcnText(sShipMethod), "@Fee", mShipFee, _
+                      "@Charge", cShipCharge, "@Note", fcnText(tShipNote), "@ID", iShipID)
     End Sub
 
     Public Sub 刪運送(ByVal iShipID As Short, ByVal ePopMessage As ePOP)
@@ -1427,7 +1398,7 @@ Partial Public Class EagleClass
     End Function
 
     Public Function 查非標準運送已使用(ByVal iOrganizationID As Short) As Boolean
-        Return fcnMasCheck("查非標準運送已使用", fcnMasOtherMethodSQL("Ship", "ShipID", "Quotation", "PurchaseOrderInstruction", "MaterialBuyInstruction", "Offer", _
+        Return fcnCheck("查非標準運送已使用", fcnMasOtherMethodSQL("Ship", "ShipID", "Quotation", "PurchaseOrderInstruction", "MaterialBuyInstruction", "Offer", _
                                                                      "CustomerOrderInstruction", "DeliveryOrderInstruction", "ProductSaleInstruction"), "@ID", iOrganizationID)
     End Function
 
@@ -1442,13 +1413,13 @@ Partial Public Class EagleClass
     Public Sub 增項目_基本(ByVal iUnitID As Short, ByVal sItemCode As String, ByVal sItemName As String, ByVal sItemNo As String, ByVal bIntangibleItem As Boolean, _
                           ByVal ePopMessage As ePOP)
         piItemID = fcnMasInsert(ePopMessage, "增項目_基本", "INSERT INTO Item (UnitID, ItemCode, ItemName, ItemNo, IntangibleItem) VALUES (@UnitID, @Code, @Name, @No, @Intangible)", _
-                                "@UnitID", iUnitID, "@Code", fcnMasText(sItemCode), "@Name", fcnMasText(sItemName), "@No", fcnMasText(sItemNo), "@Intangible", bIntangibleItem)
+                                "@UnitID", iUnitID, "@Code", fcnText(sItemCode), "@Name", fcnText(sItemName), "@No", fcnText(sItemNo), "@Intangible", bIntangibleItem)
     End Sub
 
     Public Sub 改項目_基本(ByVal iItemID As Integer, ByVal iUnitID As Short, ByVal sItemName As String, ByVal sItemNo As String, ByVal bIntangibleItem As Boolean, _
                           ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改項目_基本", "UPDATE Item SET UnitID = @UnitID, ItemName = @Name, ItemNo = @No, IntangibleItem = @Intangible WHERE ItemID = @ID", _
-                      "@UnitID", iUnitID, "@Name", fcnMasText(sItemName), "@No", fcnMasText(sItemNo), "@Intangible", bIntangibleItem, "@ID", iItemID)
+        sbrExecute(ePopMessage, "改項目_基本", "UPDATE Item SET UnitID = @UnitID, ItemName = @Name, ItemNo = @No, IntangibleItem = @Intangible WHERE ItemID = @ID", _
+                      "@UnitID", iUnitID, "@Name", fcnText(sItemName), "@No", fcnText(sItemNo), "@Intangible", bIntangibleItem, "@ID", iItemID)
     End Sub
 
     ''' <summary>Adds an item with its category; the ID is left in piItemID.</summary>
@@ -1456,14 +1427,14 @@ Partial Public Class EagleClass
                       ByVal bIntangibleItem As Boolean, ByVal ePopMessage As ePOP)
         piItemID = fcnMasInsert(ePopMessage, "增項目", "INSERT INTO Item (UnitID, CategoryID, ItemCode, ItemName, ItemNo, IntangibleItem) " & _
                                 "VALUES (@UnitID, @CategoryID, @Code, @Name, @No, @Intangible)", "@UnitID", iUnitID, "@CategoryID", iCategoryID, _
-                                "@Code", fcnMasText(sItemCode), "@Name", fcnMasText(sItemName), "@No", fcnMasText(sItemNo), "@Intangible", bIntangibleItem)
+                                "@Code", fcnText(sItemCode), "@Name", fcnText(sItemName), "@No", fcnText(sItemNo), "@Intangible", bIntangibleItem)
     End Sub
 
     Public Sub 改項目(ByVal iItemID As Integer, ByVal iUnitID As Short, ByVal iCategoryID As Short, ByVal sItemCode As String, ByVal sItemName As String, _
                       ByVal sItemNo As String, ByVal bIntangibleItem As Boolean, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改項目", "UPDATE Item SET UnitID = @UnitID, CategoryID = @CategoryID, ItemCode = @Code, ItemName = @Name, ItemNo = @No, " & _
-                      "IntangibleItem = @Intangible WHERE ItemID = @ID", "@UnitID", iUnitID, "@CategoryID", iCategoryID, "@Code", fcnMasText(sItemCode), _
-                      "@Name", fcnMasText(sItemName), "@No", fcnMasText(sItemNo), "@Intangible", bIntangibleItem, "@ID", iItemID)
+        sbrExecute(ePopMessage, "改項目", "UPDATE Item SET UnitID = @UnitID, CategoryID = @CategoryID, ItemCode = @Code, ItemName = @Name, ItemNo = @No, " & _
+                      "IntangibleItem = @Intangible WHERE ItemID = @ID", "@UnitID", iUnitID, "@CategoryID", iCategoryID, "@Code", fcnText(sItemCode), _
+                      "@Name", fcnText(sItemName), "@No", fcnText(sItemNo), "@Intangible", bIntangibleItem, "@ID", iItemID)
     End Sub
 
     ''' <summary>Deletes an item; refused while it is a material or product of any organization.</summary>
@@ -1487,16 +1458,16 @@ Partial Public Class EagleClass
         piItemID = CInt(rw("ItemID"))
         piUnitID = CShort(rw("UnitID"))
         piCategoryID = CShort(rw("CategoryID"))
-        psItemCode = fcnMasText(rw("ItemCode"))
-        psItemName = fcnMasText(rw("ItemName"))
-        psItemNo = fcnMasText(rw("ItemNo"))
+        psItemCode = fcnText(rw("ItemCode"))
+        psItemName = fcnText(rw("ItemName"))
+        psItemNo = fcnText(rw("ItemNo"))
         pbIntangibleItem = CBool(rw("IntangibleItem"))
         pbDataRead = True
     End Sub
 
     ''' <summary>The item with this name and number (0 when none).</summary>
     Public Function 取項目證(ByVal sItemName As String, ByVal sItemNo As String) As Integer
-        Return CInt(fcnMasGet("取項目證", 0, "SELECT MIN(ItemID) FROM Item WHERE ItemName = @Name AND ItemNo = @No", "@Name", fcnMasText(sItemName), "@No", fcnMasText(sItemNo)))
+        Return CInt(fcnMasGet("取項目證", 0, "SELECT MIN(ItemID) FROM Item WHERE ItemName = @Name AND ItemNo = @No", "@Name", fcnText(sItemName), "@No", fcnText(sItemNo)))
     End Function
 
     Public Function 取項目材料證(ByVal iItemID As Integer, ByVal iOrganizationID As Short) As Integer
@@ -1520,7 +1491,7 @@ Partial Public Class EagleClass
                       ByVal bDisconMaterial As Boolean, ByVal ePopMessage As ePOP)
         piMaterialID = fcnMasInsert(ePopMessage, "增材料", "INSERT INTO Material (ItemID, OrganizationID, MaterialLevel, MaterialNote, DisconMaterial) " & _
                                     "VALUES (@ItemID, @OrganizationID, @Level, @Note, @Discon)", "@ItemID", iItemID, "@OrganizationID", iOrganizationID, _
-                                    "@Level", dMaterialLevel, "@Note", fcnMasText(tMaterialNote), "@Discon", bDisconMaterial)
+                                    "@Level", dMaterialLevel, "@Note", fcnText(tMaterialNote), "@Discon", bDisconMaterial)
     End Sub
 
     ''' <summary>Makes the item a product of the organization; the ID is left in piProductID.</summary>
@@ -1528,21 +1499,21 @@ Partial Public Class EagleClass
                       ByVal bDisconProduct As Boolean, ByVal ePopMessage As ePOP)
         piProductID = fcnMasInsert(ePopMessage, "增產品", "INSERT INTO Product (ItemID, OrganizationID, ProductLevel, ProductNote, DisconProduct) " & _
                                    "VALUES (@ItemID, @OrganizationID, @Level, @Note, @Discon)", "@ItemID", iItemID, "@OrganizationID", iOrganizationID, _
-                                   "@Level", dProductLevel, "@Note", fcnMasText(tProductNote), "@Discon", bDisconProduct)
+                                   "@Level", dProductLevel, "@Note", fcnText(tProductNote), "@Discon", bDisconProduct)
     End Sub
 
     Public Sub 改材料(ByVal iMaterialID As Integer, ByVal iItemID As Integer, ByVal iOrganizationID As Short, ByVal dMaterialLevel As Decimal, _
                       ByVal tMaterialNote As String, ByVal bDisconMaterial As Boolean, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改材料", "UPDATE Material SET ItemID = @ItemID, OrganizationID = @OrganizationID, MaterialLevel = @Level, " & _
+        sbrExecute(ePopMessage, "改材料", "UPDATE Material SET ItemID = @ItemID, OrganizationID = @OrganizationID, MaterialLevel = @Level, " & _
                       "MaterialNote = @Note, DisconMaterial = @Discon WHERE MaterialID = @ID", "@ItemID", iItemID, "@OrganizationID", iOrganizationID, _
-                      "@Level", dMaterialLevel, "@Note", fcnMasText(tMaterialNote), "@Discon", bDisconMaterial, "@ID", iMaterialID)
+                      "@Level", dMaterialLevel, "@Note", fcnText(tMaterialNote), "@Discon", bDisconMaterial, "@ID", iMaterialID)
     End Sub
 
     Public Sub 改產品(ByVal iProductID As Integer, ByVal iItemID As Integer, ByVal iOrganizationID As Short, ByVal dProductLevel As Decimal, _
                       ByVal tProductNote As String, ByVal bDisconProduct As Boolean, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改產品", "UPDATE Product SET ItemID = @ItemID, OrganizationID = @OrganizationID, ProductLevel = @Level, " & _
+        sbrExecute(ePopMessage, "改產品", "UPDATE Product SET ItemID = @ItemID, OrganizationID = @OrganizationID, ProductLevel = @Level, " & _
                       "ProductNote = @Note, DisconProduct = @Discon WHERE ProductID = @ID", "@ItemID", iItemID, "@OrganizationID", iOrganizationID, _
-                      "@Level", dProductLevel, "@Note", fcnMasText(tProductNote), "@Discon", bDisconProduct, "@ID", iProductID)
+                      "@Level", dProductLevel, "@Note", fcnText(tProductNote), "@Discon", bDisconProduct, "@ID", iProductID)
     End Sub
 
     ''' <summary>Reads a material into pdMaterialLevel, ptMaterialNote and pbDisconMaterial.</summary>
@@ -1554,7 +1525,7 @@ Partial Public Class EagleClass
             Exit Sub
         End If
         pdMaterialLevel = CDec(rw("MaterialLevel"))
-        ptMaterialNote = fcnMasText(rw("MaterialNote"))
+        ptMaterialNote = fcnText(rw("MaterialNote"))
         pbDisconMaterial = CBool(rw("DisconMaterial"))
         pbDataRead = True
     End Sub
@@ -1568,7 +1539,7 @@ Partial Public Class EagleClass
             Exit Sub
         End If
         pdProductLevel = CDec(rw("ProductLevel"))
-        ptProductNote = fcnMasText(rw("ProductNote"))
+        ptProductNote = fcnText(rw("ProductNote"))
         pbDisconProduct = CBool(rw("DisconProduct"))
         pbDataRead = True
     End Sub
@@ -1601,12 +1572,12 @@ Partial Public Class EagleClass
 
     ''' <summary>Takes the material out of every product's bill of material.</summary>
     Public Sub 刪去材料成分(ByVal iMaterialID As Integer, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "刪去材料成分", "DELETE FROM ProductContent WHERE MaterialID = @ID", "@ID", iMaterialID)
+        sbrExecute(ePopMessage, "刪去材料成分", "DELETE FROM ProductContent WHERE MaterialID = @ID", "@ID", iMaterialID)
     End Sub
 
     ''' <summary>Empties the product's bill of material.</summary>
     Public Sub 刪去產品成分(ByVal iProductID As Integer, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "刪去產品成分", "DELETE FROM ProductContent WHERE ProductID = @ID", "@ID", iProductID)
+        sbrExecute(ePopMessage, "刪去產品成分", "DELETE FROM ProductContent WHERE ProductID = @ID", "@ID", iProductID)
     End Sub
 
     ''' <summary>Puts a material into the product's bill of material (volume per unit of product).</summary>
@@ -1617,12 +1588,12 @@ Partial Public Class EagleClass
 
     Public Sub 改產品成分(ByVal iProductContentID As Integer, ByVal iProductID As Integer, ByVal iMaterialID As Integer, ByVal dMaterialVolume As Decimal, _
                           ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改產品成分", "UPDATE ProductContent SET ProductID = @ProductID, MaterialID = @MaterialID, MaterialVolume = @Volume " & _
+        sbrExecute(ePopMessage, "改產品成分", "UPDATE ProductContent SET ProductID = @ProductID, MaterialID = @MaterialID, MaterialVolume = @Volume " & _
                       "WHERE ProductContentID = @ID", "@ProductID", iProductID, "@MaterialID", iMaterialID, "@Volume", dMaterialVolume, "@ID", iProductContentID)
     End Sub
 
     Public Sub 刪產品成分(ByVal iProductContentID As Integer, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "刪產品成分", "DELETE FROM ProductContent WHERE ProductContentID = @ID", "@ID", iProductContentID)
+        sbrExecute(ePopMessage, "刪產品成分", "DELETE FROM ProductContent WHERE ProductContentID = @ID", "@ID", iProductContentID)
     End Sub
 
     ''' <summary>An item line's subtotal before tax: quantity × unit cost or price with its charge, plus the line fee and the surcharge.</summary>
@@ -1646,9 +1617,9 @@ Partial Public Class EagleClass
 
     Public Sub 更貨幣(ByVal iCurrencyID As Short, ByVal iCountryID As Short, ByVal sSymbol As String, ByVal sCurrencyName As String, ByVal sSmallerUnit As String, _
                       ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "更貨幣", "UPDATE Currency SET CountryID = @CountryID, Symbol = @Symbol, CurrencyName = @Name, SmallerUnit = @SmallerUnit " & _
-                      "WHERE CurrencyID = @ID", "@CountryID", iCountryID, "@Symbol", fcnMasText(sSymbol), "@Name", fcnMasText(sCurrencyName), _
-                      "@SmallerUnit", fcnMasText(sSmallerUnit), "@ID", iCurrencyID)
+        sbrExecute(ePopMessage, "更貨幣", "UPDATE Currency SET CountryID = @CountryID, Symbol = @Symbol, CurrencyName = @Name, SmallerUnit = @SmallerUnit " & _
+                      "WHERE CurrencyID = @ID", "@CountryID", iCountryID, "@Symbol", fcnText(sSymbol), "@Name", fcnText(sCurrencyName), _
+                      "@SmallerUnit", fcnText(sSmallerUnit), "@ID", iCurrencyID)
     End Sub
 
     ''' <summary>True when organizations, suppliers, customers, accounts, costs, prices, buys or sales use the currency.</summary>
@@ -1673,21 +1644,21 @@ Partial Public Class EagleClass
     ''' before.
     ''' </summary>
     Public Sub 換兌換(ByVal iCurrencyID As Short, ByVal mExchangeRate As Decimal, ByVal yRateWEFrom As Date, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "換兌換", "UPDATE Forex SET OldRate = 1, RateWETill = @Till WHERE CurrencyID = @CurrencyID AND OldRate = 0; " & _
+        sbrExecute(ePopMessage, "換兌換", "UPDATE Forex SET OldRate = 1, RateWETill = @Till WHERE CurrencyID = @CurrencyID AND OldRate = 0; " & _
                       "INSERT INTO Forex (CurrencyID, ExchangeRate, RateWEFrom, OldRate) VALUES (@CurrencyID, @Rate, @From, 0)", _
                       "@Till", yRateWEFrom.Date.AddDays(-1), "@CurrencyID", iCurrencyID, "@Rate", mExchangeRate, "@From", yRateWEFrom.Date)
     End Sub
 
     ''' <summary>Corrects a rate and its date; the old rate before it then runs till the day before.</summary>
     Public Sub 改兌換(ByVal iRateID As Integer, ByVal iCurrencyID As Short, ByVal mExchangeRate As Decimal, ByVal yRateWEFrom As Date, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "改兌換", "UPDATE Forex SET RateWETill = @Till WHERE RateID = (SELECT MAX(RateID) FROM Forex WHERE CurrencyID = @CurrencyID AND RateID < @ID); " & _
+        sbrExecute(ePopMessage, "改兌換", "UPDATE Forex SET RateWETill = @Till WHERE RateID = (SELECT MAX(RateID) FROM Forex WHERE CurrencyID = @CurrencyID AND RateID < @ID); " & _
                       "UPDATE Forex SET ExchangeRate = @Rate, RateWEFrom = @From WHERE RateID = @ID", _
                       "@Till", yRateWEFrom.Date.AddDays(-1), "@CurrencyID", iCurrencyID, "@ID", iRateID, "@Rate", mExchangeRate, "@From", yRateWEFrom.Date)
     End Sub
 
     ''' <summary>Deletes a rate; when it was the current one, the latest old rate is in force again.</summary>
     Public Sub 刪兌換(ByVal iRateID As Integer, ByVal iCurrencyID As Short, ByVal ePopMessage As ePOP)
-        sbrMasExecute(ePopMessage, "刪兌換", "DELETE FROM Forex WHERE RateID = @ID; " & _
+        sbrExecute(ePopMessage, "刪兌換", "DELETE FROM Forex WHERE RateID = @ID; " & _
                       "UPDATE Forex SET OldRate = 0, RateWETill = NULL WHERE RateID = (SELECT MAX(RateID) FROM Forex WHERE CurrencyID = @CurrencyID) " & _
                       "AND (SELECT COUNT(*) FROM Forex WHERE CurrencyID = @CurrencyID AND OldRate = 0) = 0", _
                       "@ID", iRateID, "@CurrencyID", iCurrencyID)
@@ -1713,7 +1684,7 @@ Partial Public Class EagleClass
                                         ByVal bShowDiscon As Boolean) As DataSet
         Return fcnMasDataSet(ePopMessage, sTitle, sTableName, "SELECT DISTINCT c.CompanyID, c.CompanyName + ' ' + c.CompanyBranch AS Name, m.Email FROM " & sFrom & _
                              " INNER JOIN Communication m ON c.CommunicationID = m.CommunicationID WHERE c.CompanyID > 0" & fcnMasCompanyFilter(sDisconColumn, bShowDiscon) & _
-                             " ORDER BY c.CompanyID", "@FieldID", iFieldID, "@CountryID", iCountryID, "@OrganizationID", iOrganizationID, "@Name", fcnMasText(sCompanyNameBranch))
+                             " ORDER BY c.CompanyID", "@FieldID", iFieldID, "@CountryID", iCountryID, "@OrganizationID", iOrganizationID, "@Name", fcnText(sCompanyNameBranch))
     End Function
 
     ''' <summary>The e-mail addresses of the organization's banks (table dtBankEmail: CompanyID, Name, Email).</summary>
@@ -1771,7 +1742,7 @@ Partial Public Class EagleClass
         Return fcnMasDataSet(ePopMessage, "選員工電郵", "dtEmployeeEmail", "SELECT DISTINCT p.PersonID, p.FullName AS Name, m.Email FROM Employee e " & _
                              "INNER JOIN Person p ON e.PersonID = p.PersonID INNER JOIN Communication m ON p.CommunicationID = m.CommunicationID " & _
                              "WHERE e.OrganizationID = @OrganizationID AND (@CountryID = 0 OR m.CountryID = @CountryID) AND p.FullName LIKE '%' + @Name + '%'" & _
-                             sDiscon & " ORDER BY p.PersonID", "@OrganizationID", iOrganizationID, "@CountryID", iCountryID, "@Name", fcnMasText(sFullName))
+                             sDiscon & " ORDER BY p.PersonID", "@OrganizationID", iOrganizationID, "@CountryID", iCountryID, "@Name", fcnText(sFullName))
     End Function
 
     ''' <summary>
@@ -1786,7 +1757,7 @@ Partial Public Class EagleClass
                              "WHERE (BankOrgID = @OrganizationID OR SupplierOrgID = @OrganizationID OR CustomerOrgID = @OrganizationID OR EmployeeOrgID = @OrganizationID " & _
                              "OR (BankOrgID IS NULL AND SupplierOrgID IS NULL AND CustomerOrgID IS NULL AND EmployeeOrgID IS NULL)) " & _
                              "AND (@CountryID = 0 OR CountryID = @CountryID) AND FullName LIKE '%' + @Name + '%'" & sDiscon & sCompanyGroupFilter & " ORDER BY PersonID", _
-                             "@OrganizationID", iOrganizationID, "@CountryID", iCountryID, "@Name", fcnMasText(sFullName))
+                             "@OrganizationID", iOrganizationID, "@CountryID", iCountryID, "@Name", fcnText(sFullName))
     End Function
 
 #End Region
@@ -1798,25 +1769,25 @@ Partial Public Class EagleClass
 
     ''' <summary>True while a current price of the organization carries a product fee.</summary>
     Public Function 查費用仍活躍(ByVal iOrganizationID As Short) As Boolean
-        Return fcnMasCheck("查費用仍活躍", "SELECT COUNT(*) FROM UnitPrice WHERE OrganizationID = @ID AND OldPrice = 0 AND ProductFee <> 0", "@ID", iOrganizationID)
+        Return fcnCheck("查費用仍活躍", "SELECT COUNT(*) FROM UnitPrice WHERE OrganizationID = @ID AND OldPrice = 0 AND ProductFee <> 0", "@ID", iOrganizationID)
     End Function
 
     Public Function 查收費仍活躍(ByVal iOrganizationID As Short) As Boolean
-        Return fcnMasCheck("查收費仍活躍", "SELECT COUNT(*) FROM UnitPrice WHERE OrganizationID = @ID AND OldPrice = 0 AND ProductCharge <> 0", "@ID", iOrganizationID)
+        Return fcnCheck("查收費仍活躍", "SELECT COUNT(*) FROM UnitPrice WHERE OrganizationID = @ID AND OldPrice = 0 AND ProductCharge <> 0", "@ID", iOrganizationID)
     End Function
 
     ''' <summary>True while an offer of the organization in force carries tax.</summary>
     Public Function 查稅收仍活躍(ByVal iOrganizationID As Short) As Boolean
-        Return fcnMasCheck("查稅收仍活躍", "SELECT COUNT(*) FROM Offer WHERE OrganizationID = @ID AND OfferExpired = 0 AND OfferTax <> 0", "@ID", iOrganizationID)
+        Return fcnCheck("查稅收仍活躍", "SELECT COUNT(*) FROM Offer WHERE OrganizationID = @ID AND OfferExpired = 0 AND OfferTax <> 0", "@ID", iOrganizationID)
     End Function
 
     Public Function 查公税仍活躍(ByVal iOrganizationID As Short) As Boolean
-        Return fcnMasCheck("查公税仍活躍", "SELECT COUNT(*) FROM Offer WHERE OrganizationID = @ID AND OfferExpired = 0 AND OfferGST <> 0", "@ID", iOrganizationID)
+        Return fcnCheck("查公税仍活躍", "SELECT COUNT(*) FROM Offer WHERE OrganizationID = @ID AND OfferExpired = 0 AND OfferGST <> 0", "@ID", iOrganizationID)
     End Function
 
     ''' <summary>True while a customer order of the organization not cleared carries a discount.</summary>
     Public Function 查折扣仍活躍(ByVal iOrganizationID As Short) As Boolean
-        Return fcnMasCheck("查折扣仍活躍", "SELECT COUNT(*) FROM CustomerOrderInstruction WHERE OrganizationID = @ID AND OrderInstClear = 0 AND OrderDiscount <> 0", _
+        Return fcnCheck("查折扣仍活躍", "SELECT COUNT(*) FROM CustomerOrderInstruction WHERE OrganizationID = @ID AND OrderInstClear = 0 AND OrderDiscount <> 0", _
                            "@ID", iOrganizationID)
     End Function
 

@@ -53,18 +53,6 @@ Partial Public Class EagleClass
     '-----------------------------------------------------------------------------------------------------
 #Region "Helpers"
 
-    ''' <summary>The first row of a SELECT, or Nothing.</summary>
-    Private Function fcnPurRow(ByVal sSQL As String, ByVal ParamArray aParameter() As Object) As DataRow
-        Dim dtTable As DataTable = fcnDataTable(sSQL, aParameter)
-        If dtTable.Rows.Count = 0 Then Return Nothing
-        Return dtTable.Rows(0)
-    End Function
-
-    ''' <summary>True when a SELECT COUNT(*) counts more than zero.</summary>
-    Private Function fcnPurExists(ByVal sSQL As String, ByVal ParamArray aParameter() As Object) As Boolean
-        Return CInt(fcnValue(fcnScalar(sSQL, aParameter), 0)) > 0
-    End Function
-
     ''' <summary>A DataSet holding one table of the given name.</summary>
     Private Function fcnPurDataSet(ByVal sTableName As String, ByVal sSQL As String, ByVal ParamArray aParameter() As Object) As DataSet
         Dim dsSet As New DataSet
@@ -72,18 +60,6 @@ Partial Public Class EagleClass
         dtTable.TableName = sTableName
         dsSet.Tables.Add(dtTable)
         Return dsSet
-    End Function
-
-    Private Function fcnPurDecimal(ByVal oValue As Object) As Decimal
-        Return CDec(fcnValue(oValue, 0D))
-    End Function
-
-    Private Function fcnPurDate(ByVal oValue As Object) As Date
-        Return CDate(fcnValue(oValue, Today))
-    End Function
-
-    Private Function fcnPurText(ByVal oValue As Object) As String
-        Return CStr(fcnValue(oValue, ""))
     End Function
 
 #End Region
@@ -120,14 +96,14 @@ Partial Public Class EagleClass
         sbrPurStockNames(bProduct, sTable, sKey, sItem, sDate, sIn, sOut, sBalance, sReference, sNote)
 
         Dim dLastBalance As Decimal = 0
-        Dim rwLast As DataRow = fcnPurRow("SELECT " & sKey & ", " & sDate & ", " & sBalance & " FROM " & sTable & _
+        Dim rwLast As DataRow = fcnRow("SELECT " & sKey & ", " & sDate & ", " & sBalance & " FROM " & sTable & _
                                           " WHERE " & sItem & " = @ItemID AND OrganizationID = @OrganizationID AND OldRecord = 0", _
                                           "@ItemID", iItemID, "@OrganizationID", iOrganizationID)
         If Not rwLast Is Nothing Then
-            If bDateMustSequent And yDate.Date < fcnPurDate(rwLast(sDate)).Date Then
-                Throw New Exception("The stock date may not be earlier than the last stock date " & fcnPurDate(rwLast(sDate)).ToShortDateString & ".")
+            If bDateMustSequent And yDate.Date < fcnDate(rwLast(sDate)).Date Then
+                Throw New Exception("The stock date may not be earlier than the last stock date " & fcnDate(rwLast(sDate)).ToShortDateString & ".")
             End If
-            dLastBalance = fcnPurDecimal(rwLast(sBalance))
+            dLastBalance = fcnDecimal(rwLast(sBalance))
             fcnExecute("UPDATE " & sTable & " SET OldRecord = 1 WHERE " & sKey & " = @ID", "@ID", rwLast(sKey))
         End If
         fcnInsert("INSERT INTO " & sTable & " (" & sItem & ", EmployeeID, OrganizationID, " & sDate & ", " & sIn & ", " & sOut & ", " & _
@@ -143,13 +119,13 @@ Partial Public Class EagleClass
         Dim sOut As String = "", sBalance As String = "", sReference As String = "", sNote As String = ""
         sbrPurStockNames(bProduct, sTable, sKey, sItem, sDate, sIn, sOut, sBalance, sReference, sNote)
         If Not bPrevious Then
-            Return fcnPurRow("SELECT * FROM " & sTable & " WHERE " & sItem & " = @ItemID AND OrganizationID = @OrganizationID AND OldRecord = 0", _
+            Return fcnRow("SELECT * FROM " & sTable & " WHERE " & sItem & " = @ItemID AND OrganizationID = @OrganizationID AND OldRecord = 0", _
                              "@ItemID", iItemID, "@OrganizationID", iOrganizationID)
         End If
         Dim oPreviousID As Object = fcnScalar("SELECT MAX(" & sKey & ") FROM " & sTable & " WHERE " & sItem & " = @ItemID AND " & _
                                               "OrganizationID = @OrganizationID AND OldRecord = 1", "@ItemID", iItemID, "@OrganizationID", iOrganizationID)
         If oPreviousID Is Nothing Then Return Nothing
-        Return fcnPurRow("SELECT * FROM " & sTable & " WHERE " & sKey & " = @ID", "@ID", oPreviousID)
+        Return fcnRow("SELECT * FROM " & sTable & " WHERE " & sKey & " = @ID", "@ID", oPreviousID)
     End Function
 
     ''' <summary>Books a material movement (in or out) and carries the stock balance on.</summary>
@@ -173,7 +149,7 @@ Partial Public Class EagleClass
                           ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            Dim dLastBalance As Decimal = fcnPurDecimal(fcnScalar("SELECT MaterialBalance FROM Warehouse WHERE WarehouseID = " & _
+            Dim dLastBalance As Decimal = fcnDecimal(fcnScalar("SELECT MaterialBalance FROM Warehouse WHERE WarehouseID = " & _
                 "(SELECT MAX(WarehouseID) FROM Warehouse WHERE MaterialID = @MaterialID AND OrganizationID = @OrganizationID AND WarehouseID < @WarehouseID)", _
                 "@MaterialID", iMaterialID, "@OrganizationID", iOrganizationID, "@WarehouseID", iWarehouseID))
             fcnExecute("UPDATE Warehouse SET EmployeeID = @EmployeeID, WarehouseDate = @Date, MaterialIn = @In, MaterialOut = @Out, " & _
@@ -204,7 +180,7 @@ Partial Public Class EagleClass
         Try
             Dim rwLast As DataRow = fcnPurStockRow(False, iMaterialID, iOrganizationID, False)
             If rwLast Is Nothing Then Return 0
-            Return fcnPurDecimal(rwLast("MaterialBalance"))
+            Return fcnDecimal(rwLast("MaterialBalance"))
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "取材料庫存")
             Return 0
@@ -216,7 +192,7 @@ Partial Public Class EagleClass
         Try
             Dim rwLast As DataRow = fcnPurStockRow(False, iMaterialID, iOrganizationID, False)
             If rwLast Is Nothing Then Return #1/1/2000#
-            Return fcnPurDate(rwLast("WarehouseDate")).Date
+            Return fcnDate(rwLast("WarehouseDate")).Date
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "取材料倉庫_最後庫存日")
             Return #1/1/2000#
@@ -228,7 +204,7 @@ Partial Public Class EagleClass
         Try
             Dim rwPrevious As DataRow = fcnPurStockRow(False, iMaterialID, iOrganizationID, True)
             If rwPrevious Is Nothing Then Return #1/1/2000#
-            Return fcnPurDate(rwPrevious("WarehouseDate")).Date
+            Return fcnDate(rwPrevious("WarehouseDate")).Date
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "取材料倉庫_上最後庫存日")
             Return #1/1/2000#
@@ -237,7 +213,7 @@ Partial Public Class EagleClass
 
     Public Function 查材料倉庫有紀錄(ByVal iMaterialID As Integer) As Boolean
         Try
-            pbExist = fcnPurExists("SELECT COUNT(*) FROM Warehouse WHERE MaterialID = @MaterialID", "@MaterialID", iMaterialID)
+            pbExist = fcnExists("SELECT COUNT(*) FROM Warehouse WHERE MaterialID = @MaterialID", "@MaterialID", iMaterialID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "查材料倉庫有紀錄")
             pbExist = False
@@ -264,7 +240,7 @@ Partial Public Class EagleClass
         Try
             Dim rwLast As DataRow = fcnPurStockRow(True, iProductID, iOrganizationID, False)
             If rwLast Is Nothing Then Return #1/1/2000#
-            Return fcnPurDate(rwLast("ProductStoreDate")).Date
+            Return fcnDate(rwLast("ProductStoreDate")).Date
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "取產品貨倉_最後存貨日")
             Return #1/1/2000#
@@ -278,7 +254,7 @@ Partial Public Class EagleClass
                           ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            Dim dLastBalance As Decimal = fcnPurDecimal(fcnScalar("SELECT ProductBalance FROM ProductStore WHERE ProductStoreID = " & _
+            Dim dLastBalance As Decimal = fcnDecimal(fcnScalar("SELECT ProductBalance FROM ProductStore WHERE ProductStoreID = " & _
                 "(SELECT MAX(ProductStoreID) FROM ProductStore WHERE ProductID = @ProductID AND OrganizationID = @OrganizationID AND ProductStoreID < @ProductStoreID)", _
                 "@ProductID", iProductID, "@OrganizationID", iOrganizationID, "@ProductStoreID", iProductStoreID))
             fcnExecute("UPDATE ProductStore SET EmployeeID = @EmployeeID, ProductStoreDate = @Date, ProductIn = @In, ProductOut = @Out, " & _
@@ -309,7 +285,7 @@ Partial Public Class EagleClass
         Try
             Dim rwPrevious As DataRow = fcnPurStockRow(True, iProductID, iOrganizationID, True)
             If rwPrevious Is Nothing Then Return #1/1/2000#
-            Return fcnPurDate(rwPrevious("ProductStoreDate")).Date
+            Return fcnDate(rwPrevious("ProductStoreDate")).Date
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "取產品貨倉_上最後存貨日")
             Return #1/1/2000#
@@ -318,7 +294,7 @@ Partial Public Class EagleClass
 
     Public Function 查產品貨倉有紀錄(ByVal iProductID As Integer) As Boolean
         Try
-            pbExist = fcnPurExists("SELECT COUNT(*) FROM ProductStore WHERE ProductID = @ProductID", "@ProductID", iProductID)
+            pbExist = fcnExists("SELECT COUNT(*) FROM ProductStore WHERE ProductID = @ProductID", "@ProductID", iProductID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "查產品貨倉有紀錄")
             pbExist = False
@@ -344,7 +320,7 @@ Partial Public Class EagleClass
         pbSuccess = True
         pbExist = False
         Try
-            If fcnPurExists("SELECT COUNT(*) FROM PurchaseOrderInstruction WHERE PurchaseNo = @PurchaseNo", "@PurchaseNo", sPurchaseNo) Then
+            If fcnExists("SELECT COUNT(*) FROM PurchaseOrderInstruction WHERE PurchaseNo = @PurchaseNo", "@PurchaseNo", sPurchaseNo) Then
                 pbExist = True
                 Throw New Exception("Purchase Order No '" & sPurchaseNo & "' already exists.")
             End If
@@ -415,7 +391,7 @@ Partial Public Class EagleClass
     ''' <summary>The order's total after discount and tax: the sum of its lines' discount sums.</summary>
     Public Function 算採購訂單指示稅後總額(ByVal iPurchaseInstID As Integer) As Decimal
         Try
-            Return fcnPurDecimal(fcnScalar("SELECT SUM(PurchaseDiscountSum) FROM vPurchaseOrder_Cost_Warehouse WHERE PurchaseInstID = @PurchaseInstID", _
+            Return fcnDecimal(fcnScalar("SELECT SUM(PurchaseDiscountSum) FROM vPurchaseOrder_Cost_Warehouse WHERE PurchaseInstID = @PurchaseInstID", _
                                            "@PurchaseInstID", iPurchaseInstID))
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "算採購訂單指示稅後總額")
@@ -427,7 +403,7 @@ Partial Public Class EagleClass
     Public Sub 讀採購訂單指示(ByVal iPurchaseInstID As Integer)
         Dim rwInst As DataRow = Nothing
         Try
-            rwInst = fcnPurRow("SELECT * FROM PurchaseOrderInstruction WHERE PurchaseInstID = @PurchaseInstID", "@PurchaseInstID", iPurchaseInstID)
+            rwInst = fcnRow("SELECT * FROM PurchaseOrderInstruction WHERE PurchaseInstID = @PurchaseInstID", "@PurchaseInstID", iPurchaseInstID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "讀採購訂單指示")
         End Try
@@ -445,22 +421,22 @@ Partial Public Class EagleClass
         piPurchasePerID = CInt(rwInst("PurchasePerID"))
         piShipID = CShort(rwInst("ShipID"))
         piPaymentID = CShort(rwInst("PaymentID"))
-        pyPurchaseDate = fcnPurDate(rwInst("PurchaseDate"))
-        pmPurchaseInstAmount = fcnPurDecimal(rwInst("PurchaseInstAmount"))
+        pyPurchaseDate = fcnDate(rwInst("PurchaseDate"))
+        pmPurchaseInstAmount = fcnDecimal(rwInst("PurchaseInstAmount"))
         pmPurchaseInstDeposit = fcnPurPurchaseDeposit(piPurchaseInstID, piSupplierID)
-        pcPurchaseDiscount = fcnPurDecimal(rwInst("PurchaseDiscount"))
-        psPurchaseAttention = fcnPurText(rwInst("PurchaseAttention"))
+        pcPurchaseDiscount = fcnDecimal(rwInst("PurchaseDiscount"))
+        psPurchaseAttention = fcnText(rwInst("PurchaseAttention"))
         piShipOrgID = CShort(rwInst("ShipOrgID"))
         piShipPerID = CInt(rwInst("ShipPerID"))
-        psShipAttention = fcnPurText(rwInst("ShipAttention"))
-        psShipTo = fcnPurText(rwInst("ShipTo"))
-        ptShipAddress = fcnPurText(rwInst("ShipAddress"))
+        psShipAttention = fcnText(rwInst("ShipAttention"))
+        psShipTo = fcnText(rwInst("ShipTo"))
+        ptShipAddress = fcnText(rwInst("ShipAddress"))
         piBillOrgID = CShort(rwInst("BillOrgID"))
         piBillPerID = CInt(rwInst("BillPerID"))
-        psBillAttention = fcnPurText(rwInst("BillAttention"))
-        psBillTo = fcnPurText(rwInst("BillTo"))
-        ptBillAddress = fcnPurText(rwInst("BillAddress"))
-        ptPurchaseRemark = fcnPurText(rwInst("PurchaseRemark"))
+        psBillAttention = fcnText(rwInst("BillAttention"))
+        psBillTo = fcnText(rwInst("BillTo"))
+        ptBillAddress = fcnText(rwInst("BillAddress"))
+        ptPurchaseRemark = fcnText(rwInst("PurchaseRemark"))
         pbBillAfterInstClear = CBool(rwInst("BillAfterInstClear"))
         pbPurchaseInstPrint = CBool(rwInst("PurchaseInstPrint"))
         pbPurchaseInstClear = CBool(rwInst("PurchaseInstClear"))
@@ -477,7 +453,7 @@ Partial Public Class EagleClass
             For Each rwPaid As DataRow In fcnDataTable("SELECT t.TransactDebit, t.TransactDate, COALESCE(a.CurrencyID, 0) AS CurrencyID FROM Instalment i " & _
                     "INNER JOIN Transact t ON i.FromTransactID = t.TransactID LEFT JOIN Account a ON t.AccountID = a.AccountID " & _
                     "WHERE i.PurchaseInstID = @PurchaseInstID AND i.BillInstID = 0", "@PurchaseInstID", iPurchaseInstID).Rows
-                mDeposit += CDec(算日期之貨幣兌換(CShort(rwPaid("CurrencyID")), fcnPurDecimal(rwPaid("TransactDebit")), iCurrencyID, fcnPurDate(rwPaid("TransactDate"))))
+                mDeposit += CDec(算日期之貨幣兌換(CShort(rwPaid("CurrencyID")), fcnDecimal(rwPaid("TransactDebit")), iCurrencyID, fcnDate(rwPaid("TransactDate"))))
             Next
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "讀採購訂單指示")
@@ -510,7 +486,7 @@ Partial Public Class EagleClass
     ''' <summary>True when any line of the order has been received.</summary>
     Public Function 查採購訂單指示已開始接收(ByVal iPurchaseInstID As Integer) As Boolean
         Try
-            pbExist = fcnPurExists("SELECT COUNT(*) FROM MaterialReceive INNER JOIN PurchaseOrder ON MaterialReceive.PurchaseID = PurchaseOrder.PurchaseID " & _
+            pbExist = fcnExists("SELECT COUNT(*) FROM MaterialReceive INNER JOIN PurchaseOrder ON MaterialReceive.PurchaseID = PurchaseOrder.PurchaseID " & _
                                    "WHERE PurchaseOrder.PurchaseInstID = @PurchaseInstID", "@PurchaseInstID", iPurchaseInstID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "查採購訂單指示已開始接收")
@@ -563,7 +539,7 @@ Partial Public Class EagleClass
     Public Sub 刪採購訂單(ByVal iPurchaseID As Integer, ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            If fcnPurExists("SELECT COUNT(*) FROM MaterialReceive WHERE PurchaseID = @PurchaseID", "@PurchaseID", iPurchaseID) Then
+            If fcnExists("SELECT COUNT(*) FROM MaterialReceive WHERE PurchaseID = @PurchaseID", "@PurchaseID", iPurchaseID) Then
                 Throw New Exception("The purchase item has been received and cannot be deleted.")
             End If
             fcnExecute("DELETE FROM PurchaseOrder WHERE PurchaseID = @PurchaseID", "@PurchaseID", iPurchaseID)
@@ -607,10 +583,10 @@ Partial Public Class EagleClass
     Public Sub 驗採購訂單已收清(ByVal iPurchaseID As Integer, ByVal cMaterialTolerance As Decimal)
         Try
             sbrPurCountClearQuantity(iPurchaseID)
-            Dim rwPurchase As DataRow = fcnPurRow("SELECT PurchaseQuantity, ClearQuantity FROM PurchaseOrder WHERE PurchaseID = @PurchaseID", _
+            Dim rwPurchase As DataRow = fcnRow("SELECT PurchaseQuantity, ClearQuantity FROM PurchaseOrder WHERE PurchaseID = @PurchaseID", _
                                                   "@PurchaseID", iPurchaseID)
             If rwPurchase Is Nothing Then Exit Sub
-            Dim bClear As Boolean = fcnPurDecimal(rwPurchase("ClearQuantity")) >= fcnPurDecimal(rwPurchase("PurchaseQuantity")) * (1 - cMaterialTolerance)
+            Dim bClear As Boolean = fcnDecimal(rwPurchase("ClearQuantity")) >= fcnDecimal(rwPurchase("PurchaseQuantity")) * (1 - cMaterialTolerance)
             fcnExecute("UPDATE PurchaseOrder SET PurchaseClear = @Clear WHERE PurchaseID = @PurchaseID", "@Clear", bClear, "@PurchaseID", iPurchaseID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.ALL, "驗採購訂單已收清")
@@ -632,7 +608,7 @@ Partial Public Class EagleClass
 
     ''' <summary>Stores on an order line the quantity its receipt lines hold.</summary>
     Private Sub sbrPurCountClearQuantity(ByVal iPurchaseID As Integer)
-        Dim dReceived As Decimal = fcnPurDecimal(fcnScalar("SELECT SUM(ReceiveQuantity) FROM MaterialReceive WHERE PurchaseID = @PurchaseID", _
+        Dim dReceived As Decimal = fcnDecimal(fcnScalar("SELECT SUM(ReceiveQuantity) FROM MaterialReceive WHERE PurchaseID = @PurchaseID", _
                                                            "@PurchaseID", iPurchaseID))
         fcnExecute("UPDATE PurchaseOrder SET ClearQuantity = @Clear WHERE PurchaseID = @PurchaseID", "@Clear", dReceived, "@PurchaseID", iPurchaseID)
     End Sub
@@ -650,7 +626,7 @@ Partial Public Class EagleClass
         pbSuccess = True
         pbExist = False
         Try
-            If fcnPurExists("SELECT COUNT(*) FROM MaterialReceiveInstruction WHERE OrganizationID = @OrganizationID AND ReceiveNo = @ReceiveNo", _
+            If fcnExists("SELECT COUNT(*) FROM MaterialReceiveInstruction WHERE OrganizationID = @OrganizationID AND ReceiveNo = @ReceiveNo", _
                             "@OrganizationID", iOrganizationID, "@ReceiveNo", sReceiveNo) Then
                 pbExist = True
                 Throw New Exception("Supplier DO No '" & sReceiveNo & "' already exists.")
@@ -688,7 +664,7 @@ Partial Public Class EagleClass
     Public Sub 讀材料接收指示(ByVal iReceiveInstID As Integer)
         Dim rwInst As DataRow = Nothing
         Try
-            rwInst = fcnPurRow("SELECT * FROM MaterialReceiveInstruction WHERE ReceiveInstID = @ReceiveInstID", "@ReceiveInstID", iReceiveInstID)
+            rwInst = fcnRow("SELECT * FROM MaterialReceiveInstruction WHERE ReceiveInstID = @ReceiveInstID", "@ReceiveInstID", iReceiveInstID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "讀材料接收指示")
         End Try
@@ -698,8 +674,8 @@ Partial Public Class EagleClass
         Else
             piReceiveInstID = CInt(rwInst("ReceiveInstID"))
             piSupplierID = CInt(rwInst("SupplierID"))
-            pyReceiveDate = fcnPurDate(rwInst("ReceiveDate"))
-            ptReceiveRemark = fcnPurText(rwInst("ReceiveRemark"))
+            pyReceiveDate = fcnDate(rwInst("ReceiveDate"))
+            ptReceiveRemark = fcnText(rwInst("ReceiveRemark"))
         End If
     End Sub
 
@@ -758,7 +734,7 @@ Partial Public Class EagleClass
     ''' <summary>True when the receipt holds any line of the purchase order.</summary>
     Public Function 查材料接收指示有採購訂單指示(ByVal iReceiveInstID As Integer, ByVal iPurchaseInstID As Integer) As Boolean
         Try
-            pbExist = fcnPurExists("SELECT COUNT(*) FROM MaterialReceive INNER JOIN PurchaseOrder ON MaterialReceive.PurchaseID = PurchaseOrder.PurchaseID " & _
+            pbExist = fcnExists("SELECT COUNT(*) FROM MaterialReceive INNER JOIN PurchaseOrder ON MaterialReceive.PurchaseID = PurchaseOrder.PurchaseID " & _
                                    "WHERE MaterialReceive.ReceiveInstID = @ReceiveInstID AND PurchaseOrder.PurchaseInstID = @PurchaseInstID", _
                                    "@ReceiveInstID", iReceiveInstID, "@PurchaseInstID", iPurchaseInstID)
         Catch ex As Exception
@@ -771,7 +747,7 @@ Partial Public Class EagleClass
     ''' <summary>True when the receipt holds a discrepancy line for the order line.</summary>
     Public Function 查材料接收含接收差異(ByVal iReceiveInstID As Integer, ByVal iPurchaseID As Integer) As Boolean
         Try
-            pbExist = fcnPurExists("SELECT COUNT(*) FROM MaterialReceive WHERE ReceiveInstID = @ReceiveInstID AND PurchaseID = @PurchaseID " & _
+            pbExist = fcnExists("SELECT COUNT(*) FROM MaterialReceive WHERE ReceiveInstID = @ReceiveInstID AND PurchaseID = @PurchaseID " & _
                                    "AND DiscrepancyInstID > 0", "@ReceiveInstID", iReceiveInstID, "@PurchaseID", iPurchaseID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "查材料接收含接收差異")
@@ -783,7 +759,7 @@ Partial Public Class EagleClass
     ''' <summary>True when the receipt holds any discrepancy line.</summary>
     Public Function 查材料接收指示含接收差異(ByVal iReceiveInstID As Integer) As Boolean
         Try
-            pbExist = fcnPurExists("SELECT COUNT(*) FROM MaterialReceive WHERE ReceiveInstID = @ReceiveInstID AND DiscrepancyInstID > 0", _
+            pbExist = fcnExists("SELECT COUNT(*) FROM MaterialReceive WHERE ReceiveInstID = @ReceiveInstID AND DiscrepancyInstID > 0", _
                                    "@ReceiveInstID", iReceiveInstID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "查材料接收指示含接收差異")
@@ -795,7 +771,7 @@ Partial Public Class EagleClass
     ''' <summary>True when any line of the receipt is on a supplier bill.</summary>
     Public Function 查材料接收指示_已開始帳單(ByVal iReceiveInstID As Integer) As Boolean
         Try
-            pbExist = fcnPurExists("SELECT COUNT(*) FROM MaterialReceive WHERE ReceiveInstID = @ReceiveInstID AND BillDone = 1", _
+            pbExist = fcnExists("SELECT COUNT(*) FROM MaterialReceive WHERE ReceiveInstID = @ReceiveInstID AND BillDone = 1", _
                                    "@ReceiveInstID", iReceiveInstID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "查材料接收指示_已開始帳單")
@@ -821,7 +797,7 @@ Partial Public Class EagleClass
     ''' <summary>True when each row's material (MaterialID, Quantity) has at least that quantity in stock.</summary>
     Private Function fcnPurAllHaveStock(ByVal dtStocked As DataTable, ByVal iOrganizationID As Short) As Boolean
         For Each rwStocked As DataRow In dtStocked.Rows
-            If 取材料庫存(CInt(rwStocked("MaterialID")), iOrganizationID) < fcnPurDecimal(rwStocked("Quantity")) Then Return False
+            If 取材料庫存(CInt(rwStocked("MaterialID")), iOrganizationID) < fcnDecimal(rwStocked("Quantity")) Then Return False
         Next
         Return True
     End Function
@@ -840,7 +816,7 @@ Partial Public Class EagleClass
         pbSuccess = True
         pbExist = False
         Try
-            If fcnPurExists("SELECT COUNT(*) FROM Quotation WHERE OrganizationID = @OrganizationID AND QuoteNo = @QuoteNo", _
+            If fcnExists("SELECT COUNT(*) FROM Quotation WHERE OrganizationID = @OrganizationID AND QuoteNo = @QuoteNo", _
                             "@OrganizationID", iOrganizationID, "@QuoteNo", sQuoteNo) Then
                 pbExist = True
                 Throw New Exception("Quotation No '" & sQuoteNo & "' already exists.")
@@ -883,7 +859,7 @@ Partial Public Class EagleClass
     Public Sub 讀材料報價(ByVal iQuoteID As Integer)
         Dim rwQuote As DataRow = Nothing
         Try
-            rwQuote = fcnPurRow("SELECT * FROM Quotation WHERE QuoteID = @QuoteID", "@QuoteID", iQuoteID)
+            rwQuote = fcnRow("SELECT * FROM Quotation WHERE QuoteID = @QuoteID", "@QuoteID", iQuoteID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "讀材料報價")
         End Try
@@ -896,11 +872,11 @@ Partial Public Class EagleClass
             piSupplierID = CInt(rwQuote("SupplierID"))
             piPaymentID = CShort(rwQuote("PaymentID"))
             piShipID = CShort(rwQuote("ShipID"))
-            pyQuoteDate = fcnPurDate(rwQuote("QuoteDate"))
+            pyQuoteDate = fcnDate(rwQuote("QuoteDate"))
             piQuoteValid = CShort(rwQuote("QuoteValid"))
-            pcQuoteTax = fcnPurDecimal(rwQuote("QuoteTax"))
-            pcQuoteGST = fcnPurDecimal(rwQuote("QuoteGST"))
-            ptQuoteRemark = fcnPurText(rwQuote("QuoteRemark"))
+            pcQuoteTax = fcnDecimal(rwQuote("QuoteTax"))
+            pcQuoteGST = fcnDecimal(rwQuote("QuoteGST"))
+            ptQuoteRemark = fcnText(rwQuote("QuoteRemark"))
             pbQuoteExpired = CBool(rwQuote("QuoteExpired"))
             pbOldQuote = CBool(rwQuote("OldQuote"))
         End If
@@ -920,7 +896,7 @@ Partial Public Class EagleClass
     ''' <summary>True when a cost of the quotation is on a purchase order.</summary>
     Public Function 查材料報價已使用(ByVal iQuoteID As Integer) As Boolean
         Try
-            pbExist = fcnPurExists("SELECT COUNT(*) FROM PurchaseOrder INNER JOIN UnitCost ON PurchaseOrder.CostID = UnitCost.CostID " & _
+            pbExist = fcnExists("SELECT COUNT(*) FROM PurchaseOrder INNER JOIN UnitCost ON PurchaseOrder.CostID = UnitCost.CostID " & _
                                    "WHERE UnitCost.QuoteID = @QuoteID", "@QuoteID", iQuoteID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "查材料報價已使用")
@@ -932,7 +908,7 @@ Partial Public Class EagleClass
     ''' <summary>True when the cost is on a purchase order.</summary>
     Public Function 查材料成本已使用(ByVal iCostID As Integer) As Boolean
         Try
-            pbExist = fcnPurExists("SELECT COUNT(*) FROM PurchaseOrder WHERE CostID = @CostID", "@CostID", iCostID)
+            pbExist = fcnExists("SELECT COUNT(*) FROM PurchaseOrder WHERE CostID = @CostID", "@CostID", iCostID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "查材料成本已使用")
             pbExist = False
@@ -947,16 +923,16 @@ Partial Public Class EagleClass
 
     ''' <summary>The last day of a quotation's validity, 12/31/2078 when it has none.</summary>
     Private Function fcnPurQuoteValidTill(ByVal iQuoteID As Integer) As Date
-        Dim rwQuote As DataRow = fcnPurRow("SELECT QuoteDate, QuoteValid FROM Quotation WHERE QuoteID = @QuoteID", "@QuoteID", iQuoteID)
+        Dim rwQuote As DataRow = fcnRow("SELECT QuoteDate, QuoteValid FROM Quotation WHERE QuoteID = @QuoteID", "@QuoteID", iQuoteID)
         If rwQuote Is Nothing OrElse CInt(rwQuote("QuoteValid")) <= 0 Then Return #12/31/2078#
-        Return fcnPurDate(rwQuote("QuoteDate")).Date.AddDays(CInt(rwQuote("QuoteValid")) - 1)
+        Return fcnDate(rwQuote("QuoteDate")).Date.AddDays(CInt(rwQuote("QuoteValid")) - 1)
     End Function
 
     ''' <summary>Marks every quotation whose validity has run out as expired, and the others as not.</summary>
     Public Sub 驗材料報價過期()
         Try
             For Each rwQuote As DataRow In fcnDataTable("SELECT QuoteID, QuoteDate, QuoteValid, QuoteExpired FROM Quotation").Rows
-                Dim bExpired As Boolean = fcnPurQuoteExpired(fcnPurDate(rwQuote("QuoteDate")), CInt(rwQuote("QuoteValid")))
+                Dim bExpired As Boolean = fcnPurQuoteExpired(fcnDate(rwQuote("QuoteDate")), CInt(rwQuote("QuoteValid")))
                 If bExpired <> CBool(rwQuote("QuoteExpired")) Then
                     fcnExecute("UPDATE Quotation SET QuoteExpired = @Expired WHERE QuoteID = @QuoteID", "@Expired", bExpired, "@QuoteID", rwQuote("QuoteID"))
                 End If
@@ -997,8 +973,8 @@ Partial Public Class EagleClass
             Dim rwCurrent As DataRow = dtCost.Rows(iLast)
             If Not bDeleted And iLast > 0 Then
                 Dim rwReplaced As DataRow = dtCost.Rows(iLast - 1)
-                Dim yEnd As Date = fcnPurDate(rwCurrent("CostWEFrom")).Date.AddDays(-1)
-                If fcnPurDate(rwReplaced("CostWETill")) > yEnd Then
+                Dim yEnd As Date = fcnDate(rwCurrent("CostWEFrom")).Date.AddDays(-1)
+                If fcnDate(rwReplaced("CostWETill")) > yEnd Then
                     fcnExecute("UPDATE UnitCost SET CostWETill = @Till WHERE CostID = @CostID", "@Till", yEnd, "@CostID", rwReplaced("CostID"))
                 End If
             ElseIf bDeleted Then
@@ -1096,7 +1072,7 @@ Partial Public Class EagleClass
             Dim dtFrom As DataTable = fcnDataTable("SELECT * FROM UnitCost WHERE QuoteID = @QuoteID ORDER BY CostID", "@QuoteID", iFromQuoteID)
             For Each rwCost As DataRow In dtFrom.Rows
                 Dim iMaterialID As Integer = CInt(rwCost("MaterialID"))
-                If Not fcnPurExists("SELECT COUNT(*) FROM UnitCost WHERE QuoteID = @QuoteID AND MaterialID = @MaterialID", _
+                If Not fcnExists("SELECT COUNT(*) FROM UnitCost WHERE QuoteID = @QuoteID AND MaterialID = @MaterialID", _
                                     "@QuoteID", iToQuoteID, "@MaterialID", iMaterialID) Then
                     sbrPurCopyCost(iToQuoteID, iMaterialID, iSupplierID, iOrganizationID, iCurrencyID, rwCost, yCostWEFrom, yCostWETill, mExchangeRate)
                     驗供應商材料報價已舊(iMaterialID, iSupplierID, iOrganizationID, False)
@@ -1114,10 +1090,10 @@ Partial Public Class EagleClass
                   "MaterialTolerance, ShipIn, CostWEFrom, CostWETill, CostNote, OldCost) VALUES (@QuoteID, @MaterialID, @SupplierID, @OrganizationID, " & _
                   "@CurrencyID, @Cost, @Fee, @Charge, @MOQ, @Tolerance, @ShipIn, @WEFrom, @WETill, @Note, 0)", _
                   "@QuoteID", iQuoteID, "@MaterialID", iMaterialID, "@SupplierID", iSupplierID, "@OrganizationID", iOrganizationID, _
-                  "@CurrencyID", iCurrencyID, "@Cost", fcnPurDecimal(rwCost("Cost")) * mExchangeRate, _
-                  "@Fee", fcnPurDecimal(rwCost("MaterialFee")) * mExchangeRate, "@Charge", rwCost("MaterialCharge"), "@MOQ", rwCost("MaterialMOQ"), _
+                  "@CurrencyID", iCurrencyID, "@Cost", fcnDecimal(rwCost("Cost")) * mExchangeRate, _
+                  "@Fee", fcnDecimal(rwCost("MaterialFee")) * mExchangeRate, "@Charge", rwCost("MaterialCharge"), "@MOQ", rwCost("MaterialMOQ"), _
                   "@Tolerance", rwCost("MaterialTolerance"), "@ShipIn", rwCost("ShipIn"), "@WEFrom", yCostWEFrom.Date, "@WETill", yCostWETill.Date, _
-                  "@Note", fcnPurText(rwCost("CostNote")))
+                  "@Note", fcnText(rwCost("CostNote")))
     End Sub
 
     ''' <summary>The costs of a material in a currency in effect on a date (CurrencyID 0: any currency).</summary>
@@ -1131,7 +1107,7 @@ Partial Public Class EagleClass
     ''' <summary>The average of a material's costs in the currency that are in effect on the date, 0 with none.</summary>
     Public Function 算平均成本(ByVal iMaterialID As Integer, ByVal iCurrencyID As Short, ByVal iOrganizationID As Short, ByVal yAsAt As Date) As Decimal
         Try
-            Return fcnPurDecimal(fcnPurCostsInEffect("AVG(Cost)", iMaterialID, iCurrencyID, iOrganizationID, yAsAt))
+            Return fcnDecimal(fcnPurCostsInEffect("AVG(Cost)", iMaterialID, iCurrencyID, iOrganizationID, yAsAt))
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "算平均成本")
             Return 0
@@ -1185,7 +1161,7 @@ Partial Public Class EagleClass
     ''' <summary>The minimum order quantity of the supplier's cost of the material in effect on the date, 0 with none.</summary>
     Public Function 取材料最少購買數(ByVal iSupplierID As Integer, ByVal iMaterialID As Integer, ByVal yAsAt As Date) As Decimal
         Try
-            Return fcnPurDecimal(fcnScalar("SELECT MAX(MaterialMOQ) FROM UnitCost WHERE SupplierID = @SupplierID AND MaterialID = @MaterialID " & _
+            Return fcnDecimal(fcnScalar("SELECT MAX(MaterialMOQ) FROM UnitCost WHERE SupplierID = @SupplierID AND MaterialID = @MaterialID " & _
                                            "AND CostWEFrom <= @AsAt AND CostWETill >= @AsAt", "@SupplierID", iSupplierID, _
                                            "@MaterialID", iMaterialID, "@AsAt", yAsAt.Date))
         Catch ex As Exception
@@ -1208,7 +1184,7 @@ Partial Public Class EagleClass
         pbSuccess = True
         pbExist = False
         Try
-            If fcnPurExists("SELECT COUNT(*) FROM SupplierBillInstruction WHERE OrganizationID = @OrganizationID AND BillNo = @BillNo", _
+            If fcnExists("SELECT COUNT(*) FROM SupplierBillInstruction WHERE OrganizationID = @OrganizationID AND BillNo = @BillNo", _
                             "@OrganizationID", iOrganizationID, "@BillNo", sBillNo) Then
                 pbExist = True
                 Throw New Exception("Supplier Bill No '" & sBillNo & "' already exists.")
@@ -1248,7 +1224,7 @@ Partial Public Class EagleClass
     Public Sub 讀供應商帳單指示(ByVal iBillInstID As Integer)
         Dim rwInst As DataRow = Nothing
         Try
-            rwInst = fcnPurRow("SELECT * FROM SupplierBillInstruction WHERE BillInstID = @BillInstID", "@BillInstID", iBillInstID)
+            rwInst = fcnRow("SELECT * FROM SupplierBillInstruction WHERE BillInstID = @BillInstID", "@BillInstID", iBillInstID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "讀供應商帳單指示")
         End Try
@@ -1260,10 +1236,10 @@ Partial Public Class EagleClass
             piBillInstID = CInt(rwInst("BillInstID"))
             piSupplierID = CInt(rwInst("SupplierID"))
             piPaymentID = CShort(rwInst("PaymentID"))
-            pyBillDate = fcnPurDate(rwInst("BillDate"))
-            pyPaymentDate = fcnPurDate(rwInst("PaymentDate"))
-            pmBillInstAmount = fcnPurDecimal(rwInst("BillInstAmount"))
-            pmBillInstPaid = fcnPurDecimal(rwInst("BillInstPaid"))
+            pyBillDate = fcnDate(rwInst("BillDate"))
+            pyPaymentDate = fcnDate(rwInst("PaymentDate"))
+            pmBillInstAmount = fcnDecimal(rwInst("BillInstAmount"))
+            pmBillInstPaid = fcnDecimal(rwInst("BillInstPaid"))
             pbDebitInstPrint = CBool(rwInst("DebitInstPrint"))
         End If
     End Sub
@@ -1272,7 +1248,7 @@ Partial Public Class EagleClass
     Public Sub 更供應商帳單指示總額_驗已付款(ByVal iBillInstID As Integer, ByVal mBillInstAmount As Decimal, ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            Dim mPaid As Decimal = fcnPurDecimal(fcnScalar("SELECT BillInstPaid FROM SupplierBillInstruction WHERE BillInstID = @BillInstID", _
+            Dim mPaid As Decimal = fcnDecimal(fcnScalar("SELECT BillInstPaid FROM SupplierBillInstruction WHERE BillInstID = @BillInstID", _
                                                            "@BillInstID", iBillInstID))
             fcnExecute("UPDATE SupplierBillInstruction SET BillInstAmount = @Amount, BillPaymentDone = @Done WHERE BillInstID = @BillInstID", _
                        "@Amount", mBillInstAmount, "@Done", mPaid >= mBillInstAmount And mBillInstAmount > 0, "@BillInstID", iBillInstID)
@@ -1284,7 +1260,7 @@ Partial Public Class EagleClass
     ''' <summary>The bill's total after discount and tax: the sum of its lines.</summary>
     Public Function 算供應商帳單指示_稅後小總額(ByVal iBillInstID As Integer) As Decimal
         Try
-            Return fcnPurDecimal(fcnScalar("SELECT SUM(BillDiscountSum) FROM SupplierBill WHERE BillInstID = @BillInstID", "@BillInstID", iBillInstID))
+            Return fcnDecimal(fcnScalar("SELECT SUM(BillDiscountSum) FROM SupplierBill WHERE BillInstID = @BillInstID", "@BillInstID", iBillInstID))
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "算供應商帳單指示_稅後小總額")
             Return 0
@@ -1309,7 +1285,7 @@ Partial Public Class EagleClass
         Try
             For Each rwReceive As DataRow In fcnDataTable("SELECT ReceiveID, ReceiveDiscountSum FROM vMaterialReceive_PurchaseOrder WHERE " & _
                     "ReceiveInstID = @ReceiveInstID AND BillDone = 0 AND DiscrepancyInstID = 0 ORDER BY ReceiveID", "@ReceiveInstID", iReceiveInstID).Rows
-                sbrPurBillReceive(iBillInstID, CInt(rwReceive("ReceiveID")), fcnPurDecimal(rwReceive("ReceiveDiscountSum")), tBillNote)
+                sbrPurBillReceive(iBillInstID, CInt(rwReceive("ReceiveID")), fcnDecimal(rwReceive("ReceiveDiscountSum")), tBillNote)
             Next
         Catch ex As Exception
             sbrPOP(ex, ePopMessage, "增加供應商帳單_依材料接收指示_標材料接收_已帳單及處理")
@@ -1323,7 +1299,7 @@ Partial Public Class EagleClass
         Try
             For Each rwReceive As DataRow In fcnDataTable("SELECT ReceiveID, ReceiveDiscountSum FROM vMaterialReceive_PurchaseOrder WHERE " & _
                     "PurchaseInstID = @PurchaseInstID AND BillDone = 0 AND DiscrepancyInstID = 0 ORDER BY ReceiveID", "@PurchaseInstID", iPurchaseInstID).Rows
-                sbrPurBillReceive(iBillInstID, CInt(rwReceive("ReceiveID")), fcnPurDecimal(rwReceive("ReceiveDiscountSum")), tBillNote)
+                sbrPurBillReceive(iBillInstID, CInt(rwReceive("ReceiveID")), fcnDecimal(rwReceive("ReceiveDiscountSum")), tBillNote)
             Next
         Catch ex As Exception
             sbrPOP(ex, ePopMessage, "增加供應商帳單_依採購訂單指示_標材料接收_已帳單及處理")
@@ -1416,8 +1392,8 @@ Partial Public Class EagleClass
             For Each rwPaid As DataRow In fcnDataTable("SELECT t.TransactDebit, t.TransactDate, COALESCE(a.CurrencyID, 0) AS CurrencyID FROM Instalment i " & _
                     "INNER JOIN Transact t ON i.FromTransactID = t.TransactID LEFT JOIN Account a ON t.AccountID = a.AccountID " & _
                     "WHERE i.BillInstID = @BillInstID", "@BillInstID", iBillInstID).Rows
-                mPaid += CDec(算日期之貨幣兌換(CShort(rwPaid("CurrencyID")), fcnPurDecimal(rwPaid("TransactDebit")), iInstCurrencyID, _
-                                               fcnPurDate(rwPaid("TransactDate"))))
+                mPaid += CDec(算日期之貨幣兌換(CShort(rwPaid("CurrencyID")), fcnDecimal(rwPaid("TransactDebit")), iInstCurrencyID, _
+                                               fcnDate(rwPaid("TransactDate"))))
             Next
             Return mPaid
         Catch ex As Exception
@@ -1468,7 +1444,7 @@ Partial Public Class EagleClass
         pbSuccess = True
         pbExist = False
         Try
-            If fcnPurExists("SELECT COUNT(*) FROM MaterialBuyInstruction WHERE OrganizationID = @OrganizationID AND BuyNo = @BuyNo", _
+            If fcnExists("SELECT COUNT(*) FROM MaterialBuyInstruction WHERE OrganizationID = @OrganizationID AND BuyNo = @BuyNo", _
                             "@OrganizationID", iOrganizationID, "@BuyNo", sBuyNo) Then
                 pbExist = True
                 Throw New Exception("Material Buying No '" & sBuyNo & "' already exists.")
@@ -1523,7 +1499,7 @@ Partial Public Class EagleClass
     Public Sub 讀材料購買指示(ByVal iBuyInstID As Integer)
         Dim rwInst As DataRow = Nothing
         Try
-            rwInst = fcnPurRow("SELECT * FROM MaterialBuyInstruction WHERE BuyInstID = @BuyInstID", "@BuyInstID", iBuyInstID)
+            rwInst = fcnRow("SELECT * FROM MaterialBuyInstruction WHERE BuyInstID = @BuyInstID", "@BuyInstID", iBuyInstID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "讀材料購買指示")
         End Try
@@ -1540,22 +1516,22 @@ Partial Public Class EagleClass
         piCurrencyID = CShort(rwInst("CurrencyID"))
         piShipID = CShort(rwInst("ShipID"))
         piPaymentID = CShort(rwInst("PaymentID"))
-        pyBuyDate = fcnPurDate(rwInst("BuyDate"))
-        psPaymentNo = fcnPurText(rwInst("PaymentNo"))
-        pcBuyTax = fcnPurDecimal(rwInst("BuyTax"))
-        pcBuyGST = fcnPurDecimal(rwInst("BuyGST"))
-        pmBuySurcharge = fcnPurDecimal(rwInst("BuySurcharge"))
-        pcBuyDiscount = fcnPurDecimal(rwInst("BuyDiscount"))
-        psBuyFrom = fcnPurText(rwInst("BuyFrom"))
+        pyBuyDate = fcnDate(rwInst("BuyDate"))
+        psPaymentNo = fcnText(rwInst("PaymentNo"))
+        pcBuyTax = fcnDecimal(rwInst("BuyTax"))
+        pcBuyGST = fcnDecimal(rwInst("BuyGST"))
+        pmBuySurcharge = fcnDecimal(rwInst("BuySurcharge"))
+        pcBuyDiscount = fcnDecimal(rwInst("BuyDiscount"))
+        psBuyFrom = fcnText(rwInst("BuyFrom"))
         pbUseQuoteCost = CBool(rwInst("UseQuoteCost"))
         piReceptionOrgID = CShort(rwInst("ReceptionOrgID"))
-        psReceptionOrganization = fcnPurText(rwInst("ReceptionOrganization"))
+        psReceptionOrganization = fcnText(rwInst("ReceptionOrganization"))
         piReceptionPerID = CInt(rwInst("ReceptionPerID"))
-        psReceptionAttention = fcnPurText(rwInst("ReceptionAttention"))
-        ptReceptionAddress = fcnPurText(rwInst("ReceptionAddress"))
-        pmBuyInstAmount = fcnPurDecimal(rwInst("BuyInstAmount"))
-        pmBuyInstPaid = fcnPurDecimal(rwInst("BuyInstPaid"))
-        ptBuyRemark = fcnPurText(rwInst("BuyRemark"))
+        psReceptionAttention = fcnText(rwInst("ReceptionAttention"))
+        ptReceptionAddress = fcnText(rwInst("ReceptionAddress"))
+        pmBuyInstAmount = fcnDecimal(rwInst("BuyInstAmount"))
+        pmBuyInstPaid = fcnDecimal(rwInst("BuyInstPaid"))
+        ptBuyRemark = fcnText(rwInst("BuyRemark"))
         pbBuyPaymentDone = CBool(rwInst("BuyPaymentDone"))
     End Sub
 
@@ -1609,14 +1585,14 @@ Partial Public Class EagleClass
     ''' <summary>The sum of the lines after the buying's discount, duty and VAT.</summary>
     Public Function 算材料購買指示稅後小計(ByVal iBuyInstID As Integer) As Decimal
         Try
-            Dim rwInst As DataRow = fcnPurRow("SELECT BuyTax, BuyGST, BuyDiscount FROM MaterialBuyInstruction WHERE BuyInstID = @BuyInstID", _
+            Dim rwInst As DataRow = fcnRow("SELECT BuyTax, BuyGST, BuyDiscount FROM MaterialBuyInstruction WHERE BuyInstID = @BuyInstID", _
                                               "@BuyInstID", iBuyInstID)
             If rwInst Is Nothing Then Return 0
             Dim mSubtotal As Decimal = 0
             For Each rwBuy As DataRow In fcnDataTable("SELECT * FROM MaterialBuy WHERE BuyInstID = @BuyInstID", "@BuyInstID", iBuyInstID).Rows
-                mSubtotal += CDec(算稅後項目折扣小計(fcnPurDecimal(rwBuy("BuyCost")), fcnPurDecimal(rwBuy("BuyFee")), fcnPurDecimal(rwBuy("BuyCharge")), _
-                                                    fcnPurDecimal(rwBuy("BuyQuantity")), fcnPurDecimal(rwInst("BuyDiscount")), _
-                                                    fcnPurDecimal(rwInst("BuyTax")), fcnPurDecimal(rwInst("BuyGST")), 0))
+                mSubtotal += CDec(算稅後項目折扣小計(fcnDecimal(rwBuy("BuyCost")), fcnDecimal(rwBuy("BuyFee")), fcnDecimal(rwBuy("BuyCharge")), _
+                                                    fcnDecimal(rwBuy("BuyQuantity")), fcnDecimal(rwInst("BuyDiscount")), _
+                                                    fcnDecimal(rwInst("BuyTax")), fcnDecimal(rwInst("BuyGST")), 0))
             Next
             Return mSubtotal
         Catch ex As Exception
@@ -1628,7 +1604,7 @@ Partial Public Class EagleClass
     ''' <summary>The buying's grand total: its after-tax subtotal plus the surcharge.</summary>
     Public Function 算材料購買指示稅後總額(ByVal iBuyInstID As Integer) As Decimal
         Try
-            Return 算材料購買指示稅後小計(iBuyInstID) + fcnPurDecimal(fcnScalar("SELECT BuySurcharge FROM MaterialBuyInstruction WHERE BuyInstID = @BuyInstID", _
+            Return 算材料購買指示稅後小計(iBuyInstID) + fcnDecimal(fcnScalar("SELECT BuySurcharge FROM MaterialBuyInstruction WHERE BuyInstID = @BuyInstID", _
                                                                                "@BuyInstID", iBuyInstID))
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "算材料購買指示稅後總額")
@@ -1640,7 +1616,7 @@ Partial Public Class EagleClass
     Public Sub 更材料購買指示總額_驗已付錢(ByVal iBuyInstID As Integer, ByVal mBuyInstAmount As Decimal, ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            Dim mPaid As Decimal = fcnPurDecimal(fcnScalar("SELECT BuyInstPaid FROM MaterialBuyInstruction WHERE BuyInstID = @BuyInstID", _
+            Dim mPaid As Decimal = fcnDecimal(fcnScalar("SELECT BuyInstPaid FROM MaterialBuyInstruction WHERE BuyInstID = @BuyInstID", _
                                                            "@BuyInstID", iBuyInstID))
             fcnExecute("UPDATE MaterialBuyInstruction SET BuyInstAmount = @Amount, BuyPaymentDone = @Done WHERE BuyInstID = @BuyInstID", _
                        "@Amount", mBuyInstAmount, "@Done", mPaid >= mBuyInstAmount And mBuyInstAmount > 0, "@BuyInstID", iBuyInstID)
@@ -1653,7 +1629,7 @@ Partial Public Class EagleClass
     Public Sub 更材料購買指示付錢_驗已付錢(ByVal iBuyInstID As Integer, ByVal sPaymentNo As String, ByVal mBuyInstPaid As Decimal, ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            Dim mAmount As Decimal = fcnPurDecimal(fcnScalar("SELECT BuyInstAmount FROM MaterialBuyInstruction WHERE BuyInstID = @BuyInstID", _
+            Dim mAmount As Decimal = fcnDecimal(fcnScalar("SELECT BuyInstAmount FROM MaterialBuyInstruction WHERE BuyInstID = @BuyInstID", _
                                                              "@BuyInstID", iBuyInstID))
             fcnExecute("UPDATE MaterialBuyInstruction SET PaymentNo = @PaymentNo, BuyInstPaid = @Paid, BuyPaymentDone = @Done WHERE BuyInstID = @BuyInstID", _
                        "@PaymentNo", sPaymentNo, "@Paid", mBuyInstPaid, "@Done", mBuyInstPaid >= mAmount And mAmount > 0, "@BuyInstID", iBuyInstID)
@@ -1713,7 +1689,7 @@ Partial Public Class EagleClass
     Public Sub 讀材料退還指示(ByVal iReturnInstID As Integer)
         Dim rwInst As DataRow = Nothing
         Try
-            rwInst = fcnPurRow("SELECT * FROM MaterialReturnInstruction WHERE ReturnInstID = @ReturnInstID", "@ReturnInstID", iReturnInstID)
+            rwInst = fcnRow("SELECT * FROM MaterialReturnInstruction WHERE ReturnInstID = @ReturnInstID", "@ReturnInstID", iReturnInstID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "讀材料退還指示")
         End Try
@@ -1748,7 +1724,7 @@ Partial Public Class EagleClass
             Dim mCost As Decimal = 0
             For Each rwContent As DataRow In fcnDataTable("SELECT MaterialID, MaterialVolume FROM ProductContent WHERE ProductID = @ProductID", _
                                                           "@ProductID", iProductID).Rows
-                mCost += fcnPurDecimal(rwContent("MaterialVolume")) * 算平均成本(CInt(rwContent("MaterialID")), iCurrencyID, iOrganizationID, Today)
+                mCost += fcnDecimal(rwContent("MaterialVolume")) * 算平均成本(CInt(rwContent("MaterialID")), iCurrencyID, iOrganizationID, Today)
             Next
             Return mCost
         Catch ex As Exception

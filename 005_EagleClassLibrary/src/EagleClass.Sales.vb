@@ -50,18 +50,6 @@ Partial Public Class EagleClass
     '-----------------------------------------------------------------------------------------------------
 #Region "Helpers"
 
-    ''' <summary>The first row of a SELECT, or Nothing.</summary>
-    Private Function fcnSalRow(ByVal sSQL As String, ByVal ParamArray aParameter() As Object) As DataRow
-        Dim dtTable As DataTable = fcnDataTable(sSQL, aParameter)
-        If dtTable.Rows.Count = 0 Then Return Nothing
-        Return dtTable.Rows(0)
-    End Function
-
-    ''' <summary>True when a SELECT COUNT(*) counts more than zero.</summary>
-    Private Function fcnSalExists(ByVal sSQL As String, ByVal ParamArray aParameter() As Object) As Boolean
-        Return CInt(fcnValue(fcnScalar(sSQL, aParameter), 0)) > 0
-    End Function
-
     ''' <summary>A DataSet holding one table of the given name (empty when the SELECT fails).</summary>
     Private Function fcnSalDataSet(ByVal sTableName As String, ByVal sTitle As String, ByVal ePopMessage As ePOP, _
                                    ByVal sSQL As String, ByVal ParamArray aParameter() As Object) As DataSet
@@ -75,18 +63,6 @@ Partial Public Class EagleClass
             dsSet.Tables.Add(sTableName)
         End Try
         Return dsSet
-    End Function
-
-    Private Function fcnSalDecimal(ByVal oValue As Object) As Decimal
-        Return CDec(fcnValue(oValue, 0D))
-    End Function
-
-    Private Function fcnSalDate(ByVal oValue As Object) As Date
-        Return CDate(fcnValue(oValue, Today))
-    End Function
-
-    Private Function fcnSalText(ByVal oValue As Object) As String
-        Return CStr(fcnValue(oValue, ""))
     End Function
 
     Private Function fcnSalInteger(ByVal oValue As Object) As Integer
@@ -108,27 +84,6 @@ Partial Public Class EagleClass
             Return 0
         End Try
     End Function
-
-    ''' <summary>A boolean test of a 查… member: sets pbExist and returns it.</summary>
-    Private Function fcnSalCheck(ByVal sTitle As String, ByVal sSQL As String, ByVal ParamArray aParameter() As Object) As Boolean
-        Try
-            pbExist = fcnSalExists(sSQL, aParameter)
-        Catch ex As Exception
-            sbrPOP(ex, ePOP.BIN, sTitle)
-            pbExist = False
-        End Try
-        Return pbExist
-    End Function
-
-    ''' <summary>Runs one UPDATE or DELETE of a member that reports through pbSuccess.</summary>
-    Private Sub sbrSalExecute(ByVal ePopMessage As ePOP, ByVal sTitle As String, ByVal sSQL As String, ByVal ParamArray aParameter() As Object)
-        pbSuccess = True
-        Try
-            fcnExecute(sSQL, aParameter)
-        Catch ex As Exception
-            sbrPOP(ex, ePopMessage, sTitle)
-        End Try
-    End Sub
 
     ''' <summary>
     ''' SQL of an order line's amount: quantity times price with its charge, plus the fee
@@ -154,7 +109,7 @@ Partial Public Class EagleClass
         pbSuccess = True
         pbExist = False
         Try
-            If fcnSalExists("SELECT COUNT(*) FROM Offer WHERE OfferNo = @OfferNo AND OrganizationID = @OrganizationID", _
+            If fcnExists("SELECT COUNT(*) FROM Offer WHERE OfferNo = @OfferNo AND OrganizationID = @OrganizationID", _
                             "@OfferNo", sOfferNo, "@OrganizationID", iOrganizationID) Then
                 pbExist = True
                 Throw New Exception("Offer No '" & sOfferNo & "' already exists.")
@@ -173,7 +128,7 @@ Partial Public Class EagleClass
     Public Sub 更產品出價(ByVal iOfferID As Integer, ByVal iOfferPerID As Integer, ByVal iPaymentID As Short, ByVal iShipID As Short, _
                           ByVal iEmployeeID As Integer, ByVal yOfferDate As Date, ByVal iOfferValid As Short, ByVal sOfferAttention As String, _
                           ByVal cOfferTax As Decimal, ByVal cOfferGST As Decimal, ByVal tOfferRemark As String, ByVal ePopMessage As ePOP)
-        sbrSalExecute(ePopMessage, "更產品出價", "UPDATE Offer SET OfferPerID = @OfferPerID, PaymentID = @PaymentID, ShipID = @ShipID, " & _
+        sbrExecute(ePopMessage, "更產品出價", "UPDATE Offer SET OfferPerID = @OfferPerID, PaymentID = @PaymentID, ShipID = @ShipID, " & _
             "EmployeeID = @EmployeeID, OfferDate = @OfferDate, OfferValid = @OfferValid, OfferAttention = @OfferAttention, OfferTax = @Tax, " & _
             "OfferGST = @GST, OfferRemark = @Remark WHERE OfferID = @OfferID", _
             "@OfferPerID", iOfferPerID, "@PaymentID", iPaymentID, "@ShipID", iShipID, "@EmployeeID", iEmployeeID, "@OfferDate", yOfferDate.Date, _
@@ -196,7 +151,7 @@ Partial Public Class EagleClass
     Public Sub 讀產品出價(ByVal iOfferID As Integer)
         Dim rwOffer As DataRow = Nothing
         Try
-            rwOffer = fcnSalRow("SELECT * FROM Offer WHERE OfferID = @OfferID", "@OfferID", iOfferID)
+            rwOffer = fcnRow("SELECT * FROM Offer WHERE OfferID = @OfferID", "@OfferID", iOfferID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "讀產品出價")
         End Try
@@ -210,11 +165,11 @@ Partial Public Class EagleClass
             piOfferPerID = CInt(rwOffer("OfferPerID"))
             piShipID = CShort(rwOffer("ShipID"))
             piOfferValid = CShort(rwOffer("OfferValid"))
-            pyOfferDate = fcnSalDate(rwOffer("OfferDate"))
-            pcOfferTax = fcnSalDecimal(rwOffer("OfferTax"))
-            pcOfferGST = fcnSalDecimal(rwOffer("OfferGST"))
-            psOfferAttention = fcnSalText(rwOffer("OfferAttention"))
-            ptOfferRemark = fcnSalText(rwOffer("OfferRemark"))
+            pyOfferDate = fcnDate(rwOffer("OfferDate"))
+            pcOfferTax = fcnDecimal(rwOffer("OfferTax"))
+            pcOfferGST = fcnDecimal(rwOffer("OfferGST"))
+            psOfferAttention = fcnText(rwOffer("OfferAttention"))
+            ptOfferRemark = fcnText(rwOffer("OfferRemark"))
             pbOfferExpired = CBool(rwOffer("OfferExpired"))
             pbOldOffer = CBool(rwOffer("OldOffer"))
             sbrSalReadParty(CInt(rwOffer("CustomerID")), CShort(rwOffer("PaymentID")))
@@ -232,18 +187,18 @@ Partial Public Class EagleClass
 
     ''' <summary>True when the customer has an offer.</summary>
     Public Function 查客戶已出價(ByVal iCustomerID As Integer) As Boolean
-        Return fcnSalCheck("查客戶已出價", "SELECT COUNT(*) FROM Offer WHERE CustomerID = @CustomerID", "@CustomerID", iCustomerID)
+        Return fcnCheck("查客戶已出價", "SELECT COUNT(*) FROM Offer WHERE CustomerID = @CustomerID", "@CustomerID", iCustomerID)
     End Function
 
     ''' <summary>True when a price of the offer is on a customer order.</summary>
     Public Function 查產品出價已使用(ByVal iOfferID As Integer) As Boolean
-        Return fcnSalCheck("查產品出價已使用", "SELECT COUNT(*) FROM CustomerOrder INNER JOIN UnitPrice ON CustomerOrder.PriceID = UnitPrice.PriceID " & _
+        Return fcnCheck("查產品出價已使用", "SELECT COUNT(*) FROM CustomerOrder INNER JOIN UnitPrice ON CustomerOrder.PriceID = UnitPrice.PriceID " & _
                            "WHERE UnitPrice.OfferID = @OfferID", "@OfferID", iOfferID)
     End Function
 
     ''' <summary>True when the price is on a customer order.</summary>
     Public Function 查產品價格已使用(ByVal iPriceID As Integer) As Boolean
-        Return fcnSalCheck("查產品價格已使用", "SELECT COUNT(*) FROM CustomerOrder WHERE PriceID = @PriceID", "@PriceID", iPriceID)
+        Return fcnCheck("查產品價格已使用", "SELECT COUNT(*) FROM CustomerOrder WHERE PriceID = @PriceID", "@PriceID", iPriceID)
     End Function
 
     ''' <summary>True when an offer's validity (OfferValid days from its date) has run out.</summary>
@@ -253,16 +208,16 @@ Partial Public Class EagleClass
 
     ''' <summary>The last day of an offer's validity, 12/31/2078 when it has none.</summary>
     Private Function fcnSalOfferValidTill(ByVal iOfferID As Integer) As Date
-        Dim rwOffer As DataRow = fcnSalRow("SELECT OfferDate, OfferValid FROM Offer WHERE OfferID = @OfferID", "@OfferID", iOfferID)
+        Dim rwOffer As DataRow = fcnRow("SELECT OfferDate, OfferValid FROM Offer WHERE OfferID = @OfferID", "@OfferID", iOfferID)
         If rwOffer Is Nothing OrElse CInt(rwOffer("OfferValid")) <= 0 Then Return #12/31/2078#
-        Return fcnSalDate(rwOffer("OfferDate")).Date.AddDays(CInt(rwOffer("OfferValid")) - 1)
+        Return fcnDate(rwOffer("OfferDate")).Date.AddDays(CInt(rwOffer("OfferValid")) - 1)
     End Function
 
     ''' <summary>Marks every offer whose validity has run out as expired, and the others as not.</summary>
     Public Sub 標過期產品出價()
         Try
             For Each rwOffer As DataRow In fcnDataTable("SELECT OfferID, OfferDate, OfferValid, OfferExpired FROM Offer").Rows
-                Dim bExpired As Boolean = fcnSalOfferExpired(fcnSalDate(rwOffer("OfferDate")), CInt(rwOffer("OfferValid")))
+                Dim bExpired As Boolean = fcnSalOfferExpired(fcnDate(rwOffer("OfferDate")), CInt(rwOffer("OfferValid")))
                 If bExpired <> CBool(rwOffer("OfferExpired")) Then
                     fcnExecute("UPDATE Offer SET OfferExpired = @Expired WHERE OfferID = @OfferID", "@Expired", bExpired, "@OfferID", rwOffer("OfferID"))
                 End If
@@ -302,8 +257,8 @@ Partial Public Class EagleClass
             Dim rwCurrent As DataRow = dtPrice.Rows(iLast)
             If Not bDeleted And iLast > 0 Then
                 Dim rwReplaced As DataRow = dtPrice.Rows(iLast - 1)
-                Dim yEnd As Date = fcnSalDate(rwCurrent("PriceWEFrom")).Date.AddDays(-1)
-                If fcnSalDate(rwReplaced("PriceWETill")) > yEnd Then
+                Dim yEnd As Date = fcnDate(rwCurrent("PriceWEFrom")).Date.AddDays(-1)
+                If fcnDate(rwReplaced("PriceWETill")) > yEnd Then
                     fcnExecute("UPDATE UnitPrice SET PriceWETill = @Till WHERE PriceID = @PriceID", "@Till", yEnd, "@PriceID", rwReplaced("PriceID"))
                 End If
             ElseIf bDeleted Then
@@ -349,7 +304,7 @@ Partial Public Class EagleClass
                           ByVal mPrice As Decimal, ByVal mProductFee As Decimal, ByVal cProductCharge As Decimal, ByVal dProductMOQ As Decimal, _
                           ByVal cProductTolerance As Decimal, ByVal iDeliveryIn As Short, ByVal yPriceWEFrom As Date, ByVal yPriceWETill As Date, _
                           ByVal tPriceNote As String, ByVal ePopMessage As ePOP)
-        sbrSalExecute(ePopMessage, "改產品價格", "UPDATE UnitPrice SET ProductID = @ProductID, CustomerID = @CustomerID, OrganizationID = @OrganizationID, " & _
+        sbrExecute(ePopMessage, "改產品價格", "UPDATE UnitPrice SET ProductID = @ProductID, CustomerID = @CustomerID, OrganizationID = @OrganizationID, " & _
             "Price = @Price, ProductFee = @Fee, ProductCharge = @Charge, ProductMOQ = @MOQ, ProductTolerance = @Tolerance, DeliveryIn = @DeliveryIn, " & _
             "PriceWEFrom = @WEFrom, PriceWETill = @WETill, PriceNote = @Note WHERE PriceID = @PriceID", _
             "@ProductID", iProductID, "@CustomerID", iCustomerID, "@OrganizationID", iOrganizationID, "@Price", mPrice, "@Fee", mProductFee, _
@@ -359,7 +314,7 @@ Partial Public Class EagleClass
 
     Public Sub 刪產品價格(ByVal iPriceID As Integer, ByVal iProductID As Integer, ByVal iCustomerID As Integer, ByVal iOrganizationID As Short, _
                           ByVal ePopMessage As ePOP)
-        sbrSalExecute(ePopMessage, "刪產品價格", "DELETE FROM UnitPrice WHERE PriceID = @PriceID AND ProductID = @ProductID AND CustomerID = @CustomerID " & _
+        sbrExecute(ePopMessage, "刪產品價格", "DELETE FROM UnitPrice WHERE PriceID = @PriceID AND ProductID = @ProductID AND CustomerID = @CustomerID " & _
                       "AND OrganizationID = @OrganizationID", "@PriceID", iPriceID, "@ProductID", iProductID, "@CustomerID", iCustomerID, _
                       "@OrganizationID", iOrganizationID)
     End Sub
@@ -367,7 +322,7 @@ Partial Public Class EagleClass
     ''' <summary>Sets the last effective day of a current price (never before its first day).</summary>
     Public Sub 改產品價格失效日(ByVal iPriceID As Integer, ByVal yPriceWEFrom As Date, ByVal yPriceWETill As Date, ByVal ePopMessage As ePOP)
         If yPriceWETill.Date < yPriceWEFrom.Date Then yPriceWETill = yPriceWEFrom
-        sbrSalExecute(ePopMessage, "改產品價格失效日", "UPDATE UnitPrice SET PriceWETill = @WETill WHERE PriceID = @PriceID AND OldPrice = 0", _
+        sbrExecute(ePopMessage, "改產品價格失效日", "UPDATE UnitPrice SET PriceWETill = @WETill WHERE PriceID = @PriceID AND OldPrice = 0", _
                       "@WETill", yPriceWETill.Date, "@PriceID", iPriceID)
     End Sub
 
@@ -387,12 +342,12 @@ Partial Public Class EagleClass
         Try
             For Each rwPrice As DataRow In fcnDataTable("SELECT * FROM UnitPrice WHERE OfferID = @OfferID ORDER BY PriceID", "@OfferID", iFromOfferID).Rows
                 Dim iProductID As Integer = CInt(rwPrice("ProductID"))
-                If Not fcnSalExists("SELECT COUNT(*) FROM UnitPrice WHERE OfferID = @OfferID AND ProductID = @ProductID", _
+                If Not fcnExists("SELECT COUNT(*) FROM UnitPrice WHERE OfferID = @OfferID AND ProductID = @ProductID", _
                                     "@OfferID", iToOfferID, "@ProductID", iProductID) Then
-                    sbrSalInsertPrice(iToOfferID, iProductID, iCustomerID, iOrganizationID, iCurrencyID, fcnSalDecimal(rwPrice("Price")) * mExchangeRate, _
-                                      fcnSalDecimal(rwPrice("ProductFee")) * mExchangeRate, fcnSalDecimal(rwPrice("ProductCharge")), _
-                                      fcnSalDecimal(rwPrice("ProductMOQ")), fcnSalDecimal(rwPrice("ProductTolerance")), CShort(rwPrice("DeliveryIn")), _
-                                      yPriceWEFrom, yPriceWETill, fcnSalText(rwPrice("PriceNote")))
+                    sbrSalInsertPrice(iToOfferID, iProductID, iCustomerID, iOrganizationID, iCurrencyID, fcnDecimal(rwPrice("Price")) * mExchangeRate, _
+                                      fcnDecimal(rwPrice("ProductFee")) * mExchangeRate, fcnDecimal(rwPrice("ProductCharge")), _
+                                      fcnDecimal(rwPrice("ProductMOQ")), fcnDecimal(rwPrice("ProductTolerance")), CShort(rwPrice("DeliveryIn")), _
+                                      yPriceWEFrom, yPriceWETill, fcnText(rwPrice("PriceNote")))
                     驗客戶產品出價已舊(iProductID, iCustomerID, iOrganizationID, False)
                 End If
             Next
@@ -412,7 +367,7 @@ Partial Public Class EagleClass
     ''' <summary>The average of a product's prices in the currency that are in effect on the date, 0 with none.</summary>
     Public Function 算平均價格(ByVal iProductID As Integer, ByVal iCurrencyID As Short, ByVal iOrganizationID As Short, ByVal yAsAt As Date) As Decimal
         Try
-            Return fcnSalDecimal(fcnSalPricesInEffect("AVG(Price)", iProductID, iCurrencyID, iOrganizationID, yAsAt))
+            Return fcnDecimal(fcnSalPricesInEffect("AVG(Price)", iProductID, iCurrencyID, iOrganizationID, yAsAt))
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "算平均價格")
             Return 0
@@ -464,7 +419,7 @@ Partial Public Class EagleClass
     ''' <summary>The minimum order quantity of the customer's price of the product in effect on the date, 0 with none.</summary>
     Public Function 取產品最少售賣數(ByVal iCustomerID As Integer, ByVal iProductID As Integer, ByVal yAsAt As Date) As Decimal
         Try
-            Return fcnSalDecimal(fcnScalar("SELECT MAX(ProductMOQ) FROM UnitPrice WHERE CustomerID = @CustomerID AND ProductID = @ProductID " & _
+            Return fcnDecimal(fcnScalar("SELECT MAX(ProductMOQ) FROM UnitPrice WHERE CustomerID = @CustomerID AND ProductID = @ProductID " & _
                                            "AND PriceWEFrom <= @AsAt AND PriceWETill >= @AsAt", "@CustomerID", iCustomerID, _
                                            "@ProductID", iProductID, "@AsAt", yAsAt.Date))
         Catch ex As Exception
@@ -476,7 +431,7 @@ Partial Public Class EagleClass
     ''' <summary>The product's stock in the organization: the balance of its latest store movement, 0 with none.</summary>
     Public Function 取產品存貨(ByVal iProductID As Integer, ByVal iOrganizationID As Short) As Decimal
         Try
-            Return fcnSalDecimal(fcnScalar("SELECT ProductBalance FROM ProductStore WHERE ProductID = @ProductID AND OrganizationID = @OrganizationID " & _
+            Return fcnDecimal(fcnScalar("SELECT ProductBalance FROM ProductStore WHERE ProductID = @ProductID AND OrganizationID = @OrganizationID " & _
                                            "AND OldRecord = 0", "@ProductID", iProductID, "@OrganizationID", iOrganizationID))
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "取產品存貨")
@@ -503,7 +458,7 @@ Partial Public Class EagleClass
         pbSuccess = True
         pbExist = False
         Try
-            If fcnSalExists("SELECT COUNT(*) FROM CustomerOrderInstruction WHERE OrderNo = @OrderNo", "@OrderNo", sOrderNo) Then
+            If fcnExists("SELECT COUNT(*) FROM CustomerOrderInstruction WHERE OrderNo = @OrderNo", "@OrderNo", sOrderNo) Then
                 pbExist = True
                 Throw New Exception("Order No '" & sOrderNo & "' already exists.")
             End If
@@ -531,7 +486,7 @@ Partial Public Class EagleClass
                               ByVal iInvoiceCusID As Integer, ByVal iInvoicePerID As Integer, ByVal sInvoiceAttention As String, _
                               ByVal sInvoiceTo As String, ByVal tInvoiceAddress As String, ByVal tOrderRemark As String, _
                               ByVal bInvoiceAfterInstClear As Boolean, ByVal ePopMessage As ePOP)
-        sbrSalExecute(ePopMessage, "更客戶訂單指示", "UPDATE CustomerOrderInstruction SET OrderPerID = @OrderPerID, ShipID = @ShipID, " & _
+        sbrExecute(ePopMessage, "更客戶訂單指示", "UPDATE CustomerOrderInstruction SET OrderPerID = @OrderPerID, ShipID = @ShipID, " & _
             "PaymentID = @PaymentID, EmployeeID = @EmployeeID, OrderDate = @OrderDate, OrderSurcharge = @Surcharge, OrderDiscount = @Discount, " & _
             "OrderAttention = @OrderAttention, DeliveryCusID = @DeliveryCusID, DeliveryPerID = @DeliveryPerID, DeliveryAttention = @DeliveryAttention, " & _
             "DeliveryTo = @DeliveryTo, DeliveryAddress = @DeliveryAddress, InvoiceCusID = @InvoiceCusID, InvoicePerID = @InvoicePerID, " & _
@@ -557,7 +512,7 @@ Partial Public Class EagleClass
     End Sub
 
     Public Sub 更客戶訂單指示總額(ByVal iOrderInstID As Integer, ByVal mOrderInstAmount As Decimal, ByVal ePopMessage As ePOP)
-        sbrSalExecute(ePopMessage, "更客戶訂單指示總額", "UPDATE CustomerOrderInstruction SET OrderInstAmount = @Amount WHERE OrderInstID = @OrderInstID", _
+        sbrExecute(ePopMessage, "更客戶訂單指示總額", "UPDATE CustomerOrderInstruction SET OrderInstAmount = @Amount WHERE OrderInstID = @OrderInstID", _
                       "@Amount", mOrderInstAmount, "@OrderInstID", iOrderInstID)
     End Sub
 
@@ -567,12 +522,12 @@ Partial Public Class EagleClass
     ''' </summary>
     Public Function 算客戶訂單指示稅後總額(ByVal iOrderInstID As Integer) As Decimal
         Try
-            Dim mTotal As Decimal = fcnSalDecimal(fcnScalar("SELECT SUM(" & fcnSalOrderExtended("CustomerOrder.OrderQuantity") & _
+            Dim mTotal As Decimal = fcnDecimal(fcnScalar("SELECT SUM(" & fcnSalOrderExtended("CustomerOrder.OrderQuantity") & _
                 " * (1 - CustomerOrderInstruction.OrderDiscount) * (1 + COALESCE(Offer.OfferTax, 0) + COALESCE(Offer.OfferGST, 0))) " & _
                 "FROM CustomerOrder INNER JOIN CustomerOrderInstruction ON CustomerOrder.OrderInstID = CustomerOrderInstruction.OrderInstID " & _
                 "LEFT JOIN UnitPrice ON CustomerOrder.PriceID = UnitPrice.PriceID LEFT JOIN Offer ON UnitPrice.OfferID = Offer.OfferID " & _
                 "WHERE CustomerOrder.OrderInstID = @OrderInstID", "@OrderInstID", iOrderInstID))
-            Return mTotal + fcnSalDecimal(fcnScalar("SELECT OrderSurcharge FROM CustomerOrderInstruction WHERE OrderInstID = @OrderInstID", _
+            Return mTotal + fcnDecimal(fcnScalar("SELECT OrderSurcharge FROM CustomerOrderInstruction WHERE OrderInstID = @OrderInstID", _
                                                     "@OrderInstID", iOrderInstID))
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "算客戶訂單指示稅後總額")
@@ -584,7 +539,7 @@ Partial Public Class EagleClass
     Public Sub 讀客戶訂單指示(ByVal iOrderInstID As Integer)
         Dim rwInst As DataRow = Nothing
         Try
-            rwInst = fcnSalRow("SELECT * FROM CustomerOrderInstruction WHERE OrderInstID = @OrderInstID", "@OrderInstID", iOrderInstID)
+            rwInst = fcnRow("SELECT * FROM CustomerOrderInstruction WHERE OrderInstID = @OrderInstID", "@OrderInstID", iOrderInstID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "讀客戶訂單指示")
         End Try
@@ -599,24 +554,24 @@ Partial Public Class EagleClass
             piOrderInstID = CInt(rwInst("OrderInstID"))
             piOrderPerID = CInt(rwInst("OrderPerID"))
             piShipID = CShort(rwInst("ShipID"))
-            pyOrderDate = fcnSalDate(rwInst("OrderDate"))
-            pmOrderSurcharge = fcnSalDecimal(rwInst("OrderSurcharge"))
-            pcOrderDiscount = fcnSalDecimal(rwInst("OrderDiscount"))
-            psOrderAttention = fcnSalText(rwInst("OrderAttention"))
+            pyOrderDate = fcnDate(rwInst("OrderDate"))
+            pmOrderSurcharge = fcnDecimal(rwInst("OrderSurcharge"))
+            pcOrderDiscount = fcnDecimal(rwInst("OrderDiscount"))
+            psOrderAttention = fcnText(rwInst("OrderAttention"))
             piDeliveryCusID = CInt(rwInst("DeliveryCusID"))
             piDeliveryPerID = CInt(rwInst("DeliveryPerID"))
-            psDeliveryAttention = fcnSalText(rwInst("DeliveryAttention"))
-            psDeliveryTo = fcnSalText(rwInst("DeliveryTo"))
-            ptDeliveryAddress = fcnSalText(rwInst("DeliveryAddress"))
+            psDeliveryAttention = fcnText(rwInst("DeliveryAttention"))
+            psDeliveryTo = fcnText(rwInst("DeliveryTo"))
+            ptDeliveryAddress = fcnText(rwInst("DeliveryAddress"))
             piInvoiceCusID = CInt(rwInst("InvoiceCusID"))
             piInvoicePerID = CInt(rwInst("InvoicePerID"))
-            psInvoiceAttention = fcnSalText(rwInst("InvoiceAttention"))
-            psInvoiceTo = fcnSalText(rwInst("InvoiceTo"))
-            ptInvoiceAddress = fcnSalText(rwInst("InvoiceAddress"))
-            ptOrderRemark = fcnSalText(rwInst("OrderRemark"))
+            psInvoiceAttention = fcnText(rwInst("InvoiceAttention"))
+            psInvoiceTo = fcnText(rwInst("InvoiceTo"))
+            ptInvoiceAddress = fcnText(rwInst("InvoiceAddress"))
+            ptOrderRemark = fcnText(rwInst("OrderRemark"))
             pbInvoiceAfterInstClear = CBool(rwInst("InvoiceAfterInstClear"))
-            pmOrderInstAmount = fcnSalDecimal(rwInst("OrderInstAmount"))
-            pmOrderInstDeposit = fcnSalDecimal(rwInst("OrderInstDeposit"))
+            pmOrderInstAmount = fcnDecimal(rwInst("OrderInstAmount"))
+            pmOrderInstDeposit = fcnDecimal(rwInst("OrderInstDeposit"))
             pbOrderInstPrint = CBool(rwInst("OrderInstPrint"))
             pbOrderInstClear = CBool(rwInst("OrderInstClear"))
             sbrSalReadParty(CInt(rwInst("CustomerID")), CShort(rwInst("PaymentID")))
@@ -624,13 +579,13 @@ Partial Public Class EagleClass
     End Sub
 
     Public Sub 標客戶訂單指示已列印(ByVal iOrderInstID As Integer, ByVal bOrderInstPrint As Boolean)
-        sbrSalExecute(ePOP.ALL, "標客戶訂單指示已列印", "UPDATE CustomerOrderInstruction SET OrderInstPrint = @Print WHERE OrderInstID = @OrderInstID", _
+        sbrExecute(ePOP.ALL, "標客戶訂單指示已列印", "UPDATE CustomerOrderInstruction SET OrderInstPrint = @Print WHERE OrderInstID = @OrderInstID", _
                       "@Print", bOrderInstPrint, "@OrderInstID", iOrderInstID)
     End Sub
 
     ''' <summary>True when any line of the order is on a delivery.</summary>
     Public Function 查客戶訂單指示已開始交貨(ByVal iOrderInstID As Integer) As Boolean
-        Return fcnSalCheck("查客戶訂單指示已開始交貨", "SELECT COUNT(*) FROM DeliveryOrder INNER JOIN CustomerOrder ON DeliveryOrder.OrderID = " & _
+        Return fcnCheck("查客戶訂單指示已開始交貨", "SELECT COUNT(*) FROM DeliveryOrder INNER JOIN CustomerOrder ON DeliveryOrder.OrderID = " & _
                            "CustomerOrder.OrderID WHERE CustomerOrder.OrderInstID = @OrderInstID", "@OrderInstID", iOrderInstID)
     End Function
 
@@ -653,14 +608,14 @@ Partial Public Class EagleClass
     Public Sub 改客戶訂單(ByVal iOrderID As Integer, ByVal dOrderQuantity As Decimal, ByVal mOrderPrice As Decimal, ByVal mOrderFee As Decimal, _
                           ByVal cOrderCharge As Decimal, ByVal yOrderETA As Date, ByVal tOrderNote As String, ByVal bForecast As Boolean, _
                           ByVal ePopMessage As ePOP)
-        sbrSalExecute(ePopMessage, "改客戶訂單", "UPDATE CustomerOrder SET OrderQuantity = @Quantity, OrderPrice = @Price, OrderFee = @Fee, " & _
+        sbrExecute(ePopMessage, "改客戶訂單", "UPDATE CustomerOrder SET OrderQuantity = @Quantity, OrderPrice = @Price, OrderFee = @Fee, " & _
             "OrderCharge = @Charge, OrderETA = @ETA, OrderNote = @Note, Forecast = @Forecast WHERE OrderID = @OrderID", _
             "@Quantity", dOrderQuantity, "@Price", mOrderPrice, "@Fee", mOrderFee, "@Charge", cOrderCharge, "@ETA", yOrderETA.Date, _
             "@Note", tOrderNote, "@Forecast", bForecast, "@OrderID", iOrderID)
     End Sub
 
     Public Sub 刪客戶訂單(ByVal iOrderID As Integer, ByVal ePopMessage As ePOP)
-        sbrSalExecute(ePopMessage, "刪客戶訂單", "DELETE FROM CustomerOrder WHERE OrderID = @OrderID", "@OrderID", iOrderID)
+        sbrExecute(ePopMessage, "刪客戶訂單", "DELETE FROM CustomerOrder WHERE OrderID = @OrderID", "@OrderID", iOrderID)
     End Sub
 
     ''' <summary>The order's lines that are on no delivery yet, as table "dtOrderID".</summary>
@@ -676,7 +631,7 @@ Partial Public Class EagleClass
     ''' </summary>
     Public Sub 驗客戶訂單已清完(ByVal iOrderID As Integer, ByVal cProductTolerance As Decimal)
         Try
-            Dim dDelivered As Decimal = fcnSalDecimal(fcnScalar("SELECT SUM(DeliveryQuantity) FROM DeliveryOrder WHERE OrderID = @OrderID", "@OrderID", iOrderID))
+            Dim dDelivered As Decimal = fcnDecimal(fcnScalar("SELECT SUM(DeliveryQuantity) FROM DeliveryOrder WHERE OrderID = @OrderID", "@OrderID", iOrderID))
             fcnExecute("UPDATE CustomerOrder SET ClearQuantity = @Clear WHERE OrderID = @OrderID", "@Clear", dDelivered, "@OrderID", iOrderID)
             Dim oQuantity As Object = fcnScalar("SELECT OrderQuantity FROM CustomerOrder WHERE OrderID = @OrderID", "@OrderID", iOrderID)
             If oQuantity Is Nothing Then Exit Sub
@@ -711,7 +666,7 @@ Partial Public Class EagleClass
             pbExist = True
             For Each rwLine As DataRow In fcnDataTable(fcnSalOpenOrderLines(), "@OrderInstID", iOrderInstID, "@OrganizationID", iOrganizationID).Rows
                 If Not CBool(fcnValue(rwLine("IntangibleItem"), False)) AndAlso _
-                   fcnSalDecimal(rwLine("ProductBalance")) < fcnSalDecimal(rwLine("OrderBalance")) Then pbExist = False
+                   fcnDecimal(rwLine("ProductBalance")) < fcnDecimal(rwLine("OrderBalance")) Then pbExist = False
             Next
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "查客戶訂單指示全有存貨")
@@ -746,7 +701,7 @@ Partial Public Class EagleClass
         pbSuccess = True
         pbExist = False
         Try
-            If fcnSalExists("SELECT COUNT(*) FROM DeliveryOrderInstruction WHERE DeliveryNo = @DeliveryNo AND OrganizationID = @OrganizationID", _
+            If fcnExists("SELECT COUNT(*) FROM DeliveryOrderInstruction WHERE DeliveryNo = @DeliveryNo AND OrganizationID = @OrganizationID", _
                             "@DeliveryNo", sDeliveryNo, "@OrganizationID", iOrganizationID) Then
                 pbExist = True
                 Throw New Exception("Delivery No '" & sDeliveryNo & "' already exists.")
@@ -765,7 +720,7 @@ Partial Public Class EagleClass
     Public Sub 更產品交貨指示(ByVal iDeliveryInstID As Integer, ByVal iShipID As Short, ByVal iEmployeeID As Integer, ByVal yDeliveryDate As Date, _
                               ByVal iDeliveryPerID As Integer, ByVal sDeliveryAttention As String, ByVal sDeliveryTo As String, _
                               ByVal tDeliveryAddress As String, ByVal tDeliveryRemark As String, ByVal ePopMessage As ePOP)
-        sbrSalExecute(ePopMessage, "更產品交貨指示", "UPDATE DeliveryOrderInstruction SET ShipID = @ShipID, EmployeeID = @EmployeeID, " & _
+        sbrExecute(ePopMessage, "更產品交貨指示", "UPDATE DeliveryOrderInstruction SET ShipID = @ShipID, EmployeeID = @EmployeeID, " & _
             "DeliveryDate = @DeliveryDate, DeliveryPerID = @DeliveryPerID, DeliveryAttention = @DeliveryAttention, DeliveryTo = @DeliveryTo, " & _
             "DeliveryAddress = @DeliveryAddress, DeliveryRemark = @Remark WHERE DeliveryInstID = @DeliveryInstID", _
             "@ShipID", iShipID, "@EmployeeID", iEmployeeID, "@DeliveryDate", yDeliveryDate.Date, "@DeliveryPerID", iDeliveryPerID, _
@@ -788,7 +743,7 @@ Partial Public Class EagleClass
     Public Sub 讀產品交貨指示(ByVal iDeliveryInstID As Integer)
         Dim rwInst As DataRow = Nothing
         Try
-            rwInst = fcnSalRow("SELECT * FROM DeliveryOrderInstruction WHERE DeliveryInstID = @DeliveryInstID", "@DeliveryInstID", iDeliveryInstID)
+            rwInst = fcnRow("SELECT * FROM DeliveryOrderInstruction WHERE DeliveryInstID = @DeliveryInstID", "@DeliveryInstID", iDeliveryInstID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "讀產品交貨指示")
         End Try
@@ -800,12 +755,12 @@ Partial Public Class EagleClass
         Else
             piDeliveryInstID = CInt(rwInst("DeliveryInstID"))
             piShipID = CShort(rwInst("ShipID"))
-            pyDeliveryDate = fcnSalDate(rwInst("DeliveryDate"))
+            pyDeliveryDate = fcnDate(rwInst("DeliveryDate"))
             piDeliveryPerID = CInt(rwInst("DeliveryPerID"))
-            psDeliveryAttention = fcnSalText(rwInst("DeliveryAttention"))
-            psDeliveryTo = fcnSalText(rwInst("DeliveryTo"))
-            ptDeliveryAddress = fcnSalText(rwInst("DeliveryAddress"))
-            ptDeliveryRemark = fcnSalText(rwInst("DeliveryRemark"))
+            psDeliveryAttention = fcnText(rwInst("DeliveryAttention"))
+            psDeliveryTo = fcnText(rwInst("DeliveryTo"))
+            ptDeliveryAddress = fcnText(rwInst("DeliveryAddress"))
+            ptDeliveryRemark = fcnText(rwInst("DeliveryRemark"))
             pbDeliveryInstPrint = CBool(rwInst("DeliveryInstPrint"))
             pbInstInvoiceDone = CBool(rwInst("InvoiceDone"))
             sbrSalReadParty(CInt(rwInst("CustomerID")), -1)
@@ -822,7 +777,7 @@ Partial Public Class EagleClass
     End Function
 
     Public Sub 標產品交貨指示已列印(ByVal iDeliveryInstID As Integer, ByVal bDeliveryInstPrint As Boolean)
-        sbrSalExecute(ePOP.ALL, "標產品交貨指示已列印", "UPDATE DeliveryOrderInstruction SET DeliveryInstPrint = @Print WHERE DeliveryInstID = @DeliveryInstID", _
+        sbrExecute(ePOP.ALL, "標產品交貨指示已列印", "UPDATE DeliveryOrderInstruction SET DeliveryInstPrint = @Print WHERE DeliveryInstID = @DeliveryInstID", _
                       "@Print", bDeliveryInstPrint, "@DeliveryInstID", iDeliveryInstID)
     End Sub
 
@@ -845,14 +800,14 @@ Partial Public Class EagleClass
 
     Public Sub 改產品交貨(ByVal iDeliveryID As Integer, ByVal iOrderID As Integer, ByVal iProductID As Integer, ByVal iOrganizationID As Short, _
                           ByVal dDeliveryQuantity As Decimal, ByVal tDeliveryNote As String, ByVal bShipFromStock As Boolean, ByVal ePopMessage As ePOP)
-        sbrSalExecute(ePopMessage, "改產品交貨", "UPDATE DeliveryOrder SET OrderID = @OrderID, ProductID = @ProductID, OrganizationID = @OrganizationID, " & _
+        sbrExecute(ePopMessage, "改產品交貨", "UPDATE DeliveryOrder SET OrderID = @OrderID, ProductID = @ProductID, OrganizationID = @OrganizationID, " & _
             "DeliveryQuantity = @Quantity, DeliveryNote = @Note, ShipFromStock = @ShipFromStock WHERE DeliveryID = @DeliveryID", _
             "@OrderID", iOrderID, "@ProductID", iProductID, "@OrganizationID", iOrganizationID, "@Quantity", dDeliveryQuantity, _
             "@Note", tDeliveryNote, "@ShipFromStock", bShipFromStock, "@DeliveryID", iDeliveryID)
     End Sub
 
     Public Sub 刪產品交貨(ByVal iDeliveryID As Integer, ByVal ePopMessage As ePOP)
-        sbrSalExecute(ePopMessage, "刪產品交貨", "DELETE FROM DeliveryOrder WHERE DeliveryID = @DeliveryID", "@DeliveryID", iDeliveryID)
+        sbrExecute(ePopMessage, "刪產品交貨", "DELETE FROM DeliveryOrder WHERE DeliveryID = @DeliveryID", "@DeliveryID", iDeliveryID)
     End Sub
 
     ''' <summary>
@@ -868,36 +823,36 @@ Partial Public Class EagleClass
 
     ''' <summary>True when the delivery holds a line of the customer order.</summary>
     Public Function 查產品交貨指示有客戶訂單指示(ByVal iDeliveryInstID As Integer, ByVal iOrderInstID As Integer) As Boolean
-        Return fcnSalCheck("查產品交貨指示有客戶訂單指示", "SELECT COUNT(*) FROM DeliveryOrder INNER JOIN CustomerOrder ON DeliveryOrder.OrderID = " & _
+        Return fcnCheck("查產品交貨指示有客戶訂單指示", "SELECT COUNT(*) FROM DeliveryOrder INNER JOIN CustomerOrder ON DeliveryOrder.OrderID = " & _
                            "CustomerOrder.OrderID WHERE DeliveryOrder.DeliveryInstID = @DeliveryInstID AND CustomerOrder.OrderInstID = @OrderInstID", _
                            "@DeliveryInstID", iDeliveryInstID, "@OrderInstID", iOrderInstID)
     End Function
 
     ''' <summary>True when the delivery's line of the order line is signed off or invoiced, so it no longer matches what was sent.</summary>
     Public Function 查產品交貨含交貨不符(ByVal iDeliveryInstID As Integer, ByVal iOrderID As Integer) As Boolean
-        Return fcnSalCheck("查產品交貨含交貨不符", "SELECT COUNT(*) FROM DeliveryOrder WHERE DeliveryInstID = @DeliveryInstID AND OrderID = @OrderID " & _
+        Return fcnCheck("查產品交貨含交貨不符", "SELECT COUNT(*) FROM DeliveryOrder WHERE DeliveryInstID = @DeliveryInstID AND OrderID = @OrderID " & _
                            "AND (DeliveryClear = 1 OR InvoiceDone = 1)", "@DeliveryInstID", iDeliveryInstID, "@OrderID", iOrderID)
     End Function
 
     ''' <summary>True when any line of the delivery is signed off.</summary>
     Public Function 查產品交貨指示_已開始簽收(ByVal iDeliveryInstID As Integer) As Boolean
-        Return fcnSalCheck("查產品交貨指示_已開始簽收", "SELECT COUNT(*) FROM DeliveryOrder WHERE DeliveryInstID = @DeliveryInstID AND DeliveryClear = 1", _
+        Return fcnCheck("查產品交貨指示_已開始簽收", "SELECT COUNT(*) FROM DeliveryOrder WHERE DeliveryInstID = @DeliveryInstID AND DeliveryClear = 1", _
                            "@DeliveryInstID", iDeliveryInstID)
     End Function
 
     ''' <summary>True when any line of the delivery is invoiced.</summary>
     Public Function 查產品交貨指示_已開發票(ByVal iDeliveryInstID As Integer) As Boolean
-        Return fcnSalCheck("查產品交貨指示_已開發票", "SELECT COUNT(*) FROM DeliveryOrder WHERE DeliveryInstID = @DeliveryInstID AND InvoiceDone = 1", _
+        Return fcnCheck("查產品交貨指示_已開發票", "SELECT COUNT(*) FROM DeliveryOrder WHERE DeliveryInstID = @DeliveryInstID AND InvoiceDone = 1", _
                            "@DeliveryInstID", iDeliveryInstID)
     End Function
 
     ''' <summary>Signs off (or reopens) one delivery line, or with DeliveryID 0 every line of the delivery.</summary>
     Public Sub 標產品交貨已簽收(ByVal iDeliveryID As Integer, ByVal iDeliveryInstID As Integer, ByVal bDeliveryClear As Boolean)
         If iDeliveryID > 0 Then
-            sbrSalExecute(ePOP.ALL, "標產品交貨已簽收", "UPDATE DeliveryOrder SET DeliveryClear = @Clear WHERE DeliveryID = @DeliveryID", _
+            sbrExecute(ePOP.ALL, "標產品交貨已簽收", "UPDATE DeliveryOrder SET DeliveryClear = @Clear WHERE DeliveryID = @DeliveryID", _
                           "@Clear", bDeliveryClear, "@DeliveryID", iDeliveryID)
         Else
-            sbrSalExecute(ePOP.ALL, "標產品交貨已簽收", "UPDATE DeliveryOrder SET DeliveryClear = @Clear WHERE DeliveryInstID = @DeliveryInstID", _
+            sbrExecute(ePOP.ALL, "標產品交貨已簽收", "UPDATE DeliveryOrder SET DeliveryClear = @Clear WHERE DeliveryInstID = @DeliveryInstID", _
                           "@Clear", bDeliveryClear, "@DeliveryInstID", iDeliveryInstID)
         End If
     End Sub
@@ -930,7 +885,7 @@ Partial Public Class EagleClass
         pbSuccess = True
         pbExist = False
         Try
-            If fcnSalExists("SELECT COUNT(*) FROM CustomerInvoiceInstruction WHERE InvoiceNo = @InvoiceNo AND OrganizationID = @OrganizationID", _
+            If fcnExists("SELECT COUNT(*) FROM CustomerInvoiceInstruction WHERE InvoiceNo = @InvoiceNo AND OrganizationID = @OrganizationID", _
                             "@InvoiceNo", sInvoiceNo, "@OrganizationID", iOrganizationID) Then
                 pbExist = True
                 Throw New Exception("Invoice No '" & sInvoiceNo & "' already exists.")
@@ -949,7 +904,7 @@ Partial Public Class EagleClass
     Public Sub 更客戶發票指示(ByVal iInvoiceInstID As Integer, ByVal iPaymentID As Short, ByVal iEmployeeID As Integer, ByVal yInvoiceDate As Date, _
                               ByVal yCollectionDate As Date, ByVal iInvoicePerID As Integer, ByVal sInvoiceAttention As String, _
                               ByVal sInvoiceTo As String, ByVal tInvoiceAddress As String, ByVal tInvoiceRemark As String, ByVal ePopMessage As ePOP)
-        sbrSalExecute(ePopMessage, "更客戶發票指示", "UPDATE CustomerInvoiceInstruction SET PaymentID = @PaymentID, EmployeeID = @EmployeeID, " & _
+        sbrExecute(ePopMessage, "更客戶發票指示", "UPDATE CustomerInvoiceInstruction SET PaymentID = @PaymentID, EmployeeID = @EmployeeID, " & _
             "InvoiceDate = @InvoiceDate, CollectionDate = @CollectionDate, InvoicePerID = @InvoicePerID, InvoiceAttention = @InvoiceAttention, " & _
             "InvoiceTo = @InvoiceTo, InvoiceAddress = @InvoiceAddress, InvoiceRemark = @Remark WHERE InvoiceInstID = @InvoiceInstID", _
             "@PaymentID", iPaymentID, "@EmployeeID", iEmployeeID, "@InvoiceDate", yInvoiceDate.Date, "@CollectionDate", yCollectionDate.Date, _
@@ -972,7 +927,7 @@ Partial Public Class EagleClass
     Public Sub 讀客戶發票指示(ByVal iInvoiceInstID As Integer)
         Dim rwInst As DataRow = Nothing
         Try
-            rwInst = fcnSalRow("SELECT * FROM CustomerInvoiceInstruction WHERE InvoiceInstID = @InvoiceInstID", "@InvoiceInstID", iInvoiceInstID)
+            rwInst = fcnRow("SELECT * FROM CustomerInvoiceInstruction WHERE InvoiceInstID = @InvoiceInstID", "@InvoiceInstID", iInvoiceInstID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "讀客戶發票指示")
         End Try
@@ -983,15 +938,15 @@ Partial Public Class EagleClass
             sbrSalReadParty(0, 0)
         Else
             piInvoiceInstID = CInt(rwInst("InvoiceInstID"))
-            pyInvoiceDate = fcnSalDate(rwInst("InvoiceDate"))
-            pyCollectionDate = fcnSalDate(rwInst("CollectionDate"))
+            pyInvoiceDate = fcnDate(rwInst("InvoiceDate"))
+            pyCollectionDate = fcnDate(rwInst("CollectionDate"))
             piInvoicePerID = CInt(rwInst("InvoicePerID"))
-            psInvoiceAttention = fcnSalText(rwInst("InvoiceAttention"))
-            psInvoiceTo = fcnSalText(rwInst("InvoiceTo"))
-            ptInvoiceAddress = fcnSalText(rwInst("InvoiceAddress"))
-            ptInvoiceRemark = fcnSalText(rwInst("InvoiceRemark"))
-            pmInvoiceInstAmount = fcnSalDecimal(rwInst("InvoiceInstAmount"))
-            pmInvoiceInstReceived = fcnSalDecimal(rwInst("InvoiceInstReceived"))
+            psInvoiceAttention = fcnText(rwInst("InvoiceAttention"))
+            psInvoiceTo = fcnText(rwInst("InvoiceTo"))
+            ptInvoiceAddress = fcnText(rwInst("InvoiceAddress"))
+            ptInvoiceRemark = fcnText(rwInst("InvoiceRemark"))
+            pmInvoiceInstAmount = fcnDecimal(rwInst("InvoiceInstAmount"))
+            pmInvoiceInstReceived = fcnDecimal(rwInst("InvoiceInstReceived"))
             pbInvoiceInstPrint = CBool(rwInst("InvoiceInstPrint"))
             sbrSalReadParty(CInt(rwInst("CustomerID")), CShort(rwInst("PaymentID")))
         End If
@@ -1007,14 +962,14 @@ Partial Public Class EagleClass
     End Function
 
     Public Sub 標客戶發票指示已列印(ByVal iInvoiceInstID As Integer, ByVal bInvoiceInstPrint As Boolean)
-        sbrSalExecute(ePOP.ALL, "標客戶發票指示已列印", "UPDATE CustomerInvoiceInstruction SET InvoiceInstPrint = @Print WHERE InvoiceInstID = @InvoiceInstID", _
+        sbrExecute(ePOP.ALL, "標客戶發票指示已列印", "UPDATE CustomerInvoiceInstruction SET InvoiceInstPrint = @Print WHERE InvoiceInstID = @InvoiceInstID", _
                       "@Print", bInvoiceInstPrint, "@InvoiceInstID", iInvoiceInstID)
     End Sub
 
     ''' <summary>The invoice's total: each line's discount sum with the tax and GST of the offer its order price came from.</summary>
     Public Function 算客戶發票指示_稅後小總額(ByVal iInvoiceInstID As Integer) As Decimal
         Try
-            Return fcnSalDecimal(fcnScalar("SELECT SUM(CustomerInvoice.InvoiceDiscountSum * (1 + COALESCE(Offer.OfferTax, 0) + COALESCE(Offer.OfferGST, 0))) " & _
+            Return fcnDecimal(fcnScalar("SELECT SUM(CustomerInvoice.InvoiceDiscountSum * (1 + COALESCE(Offer.OfferTax, 0) + COALESCE(Offer.OfferGST, 0))) " & _
                 "FROM CustomerInvoice INNER JOIN DeliveryOrder ON CustomerInvoice.DeliveryID = DeliveryOrder.DeliveryID INNER JOIN CustomerOrder ON " & _
                 "DeliveryOrder.OrderID = CustomerOrder.OrderID LEFT JOIN UnitPrice ON CustomerOrder.PriceID = UnitPrice.PriceID LEFT JOIN Offer ON " & _
                 "UnitPrice.OfferID = Offer.OfferID WHERE CustomerInvoice.InvoiceInstID = @InvoiceInstID", "@InvoiceInstID", iInvoiceInstID))
@@ -1052,7 +1007,7 @@ Partial Public Class EagleClass
         pbSuccess = True
         Try
             For Each rwDelivery As DataRow In fcnDataTable(fcnSalUninvoicedDeliveries("DeliveryOrder.DeliveryInstID = @ID"), "@ID", iDeliveryInstID).Rows
-                sbrSalInvoiceDelivery(iInvoiceInstID, CInt(rwDelivery("DeliveryID")), fcnSalDecimal(rwDelivery("DeliveryDiscountSum")), tInvoiceNote)
+                sbrSalInvoiceDelivery(iInvoiceInstID, CInt(rwDelivery("DeliveryID")), fcnDecimal(rwDelivery("DeliveryDiscountSum")), tInvoiceNote)
             Next
         Catch ex As Exception
             sbrPOP(ex, ePopMessage, "增加客戶發票_依產品交貨指示_標產品交貨_已發票及解決")
@@ -1065,7 +1020,7 @@ Partial Public Class EagleClass
         pbSuccess = True
         Try
             For Each rwDelivery As DataRow In fcnDataTable(fcnSalUninvoicedDeliveries("CustomerOrder.OrderInstID = @ID"), "@ID", iOrderInstID).Rows
-                sbrSalInvoiceDelivery(iInvoiceInstID, CInt(rwDelivery("DeliveryID")), fcnSalDecimal(rwDelivery("DeliveryDiscountSum")), tInvoiceNote)
+                sbrSalInvoiceDelivery(iInvoiceInstID, CInt(rwDelivery("DeliveryID")), fcnDecimal(rwDelivery("DeliveryDiscountSum")), tInvoiceNote)
             Next
         Catch ex As Exception
             sbrPOP(ex, ePopMessage, "增加客戶發票_依客戶訂單指示_標產品交貨_已發票及解決")
@@ -1192,7 +1147,7 @@ Partial Public Class EagleClass
         pbSuccess = True
         pbExist = False
         Try
-            If fcnSalExists("SELECT COUNT(*) FROM ProductSaleInstruction WHERE SaleNo = @SaleNo AND OrganizationID = @OrganizationID", _
+            If fcnExists("SELECT COUNT(*) FROM ProductSaleInstruction WHERE SaleNo = @SaleNo AND OrganizationID = @OrganizationID", _
                             "@SaleNo", sSaleNo, "@OrganizationID", iOrganizationID) Then
                 pbExist = True
                 Throw New Exception("Sale No '" & sSaleNo & "' already exists.")
@@ -1219,7 +1174,7 @@ Partial Public Class EagleClass
                               ByVal sSaleAttention As String, ByVal sSaleTo As String, ByVal tSaleAddress As String, ByVal iSendCusID As Integer, _
                               ByVal iSendPerID As Integer, ByVal sSendAttention As String, ByVal sSendTo As String, ByVal tSendAddress As String, _
                               ByVal sCollectionNo As String, ByVal tSaleRemark As String, ByVal bUseOfferPrice As Boolean, ByVal ePopMessage As ePOP)
-        sbrSalExecute(ePopMessage, "更產品銷售指示", "UPDATE ProductSaleInstruction SET CustomerID = @CustomerID, ShipID = @ShipID, PaymentID = @PaymentID, " & _
+        sbrExecute(ePopMessage, "更產品銷售指示", "UPDATE ProductSaleInstruction SET CustomerID = @CustomerID, ShipID = @ShipID, PaymentID = @PaymentID, " & _
             "EmployeeID = @EmployeeID, SaleDate = @SaleDate, SaleTax = @Tax, SaleGST = @GST, SaleSurcharge = @Surcharge, SaleDiscount = @Discount, " & _
             "SalePerID = @SalePerID, SaleAttention = @SaleAttention, SaleTo = @SaleTo, SaleAddress = @SaleAddress, SendCusID = @SendCusID, " & _
             "SendPerID = @SendPerID, SendAttention = @SendAttention, SendTo = @SendTo, SendAddress = @SendAddress, CollectionNo = @CollectionNo, " & _
@@ -1246,7 +1201,7 @@ Partial Public Class EagleClass
     Public Sub 讀產品銷售指示(ByVal iSaleInstID As Integer)
         Dim rwInst As DataRow = Nothing
         Try
-            rwInst = fcnSalRow("SELECT * FROM ProductSaleInstruction WHERE SaleInstID = @SaleInstID", "@SaleInstID", iSaleInstID)
+            rwInst = fcnRow("SELECT * FROM ProductSaleInstruction WHERE SaleInstID = @SaleInstID", "@SaleInstID", iSaleInstID)
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "讀產品銷售指示")
         End Try
@@ -1261,25 +1216,25 @@ Partial Public Class EagleClass
             piSaleInstID = CInt(rwInst("SaleInstID"))
             piCurrencyID = CShort(rwInst("CurrencyID"))
             piShipID = CShort(rwInst("ShipID"))
-            pySaleDate = fcnSalDate(rwInst("SaleDate"))
-            pcSaleTax = fcnSalDecimal(rwInst("SaleTax"))
-            pcSaleGST = fcnSalDecimal(rwInst("SaleGST"))
-            pmSaleSurcharge = fcnSalDecimal(rwInst("SaleSurcharge"))
-            pcSaleDiscount = fcnSalDecimal(rwInst("SaleDiscount"))
+            pySaleDate = fcnDate(rwInst("SaleDate"))
+            pcSaleTax = fcnDecimal(rwInst("SaleTax"))
+            pcSaleGST = fcnDecimal(rwInst("SaleGST"))
+            pmSaleSurcharge = fcnDecimal(rwInst("SaleSurcharge"))
+            pcSaleDiscount = fcnDecimal(rwInst("SaleDiscount"))
             piSalePerID = CInt(rwInst("SalePerID"))
-            psSaleAttention = fcnSalText(rwInst("SaleAttention"))
-            psSaleTo = fcnSalText(rwInst("SaleTo"))
-            ptSaleAddress = fcnSalText(rwInst("SaleAddress"))
+            psSaleAttention = fcnText(rwInst("SaleAttention"))
+            psSaleTo = fcnText(rwInst("SaleTo"))
+            ptSaleAddress = fcnText(rwInst("SaleAddress"))
             piSendCusID = CInt(rwInst("SendCusID"))
             piSendPerID = CInt(rwInst("SendPerID"))
-            psSendAttention = fcnSalText(rwInst("SendAttention"))
-            psSendTo = fcnSalText(rwInst("SendTo"))
-            ptSendAddress = fcnSalText(rwInst("SendAddress"))
-            psCollectionNo = fcnSalText(rwInst("CollectionNo"))
-            ptSaleRemark = fcnSalText(rwInst("SaleRemark"))
+            psSendAttention = fcnText(rwInst("SendAttention"))
+            psSendTo = fcnText(rwInst("SendTo"))
+            ptSendAddress = fcnText(rwInst("SendAddress"))
+            psCollectionNo = fcnText(rwInst("CollectionNo"))
+            ptSaleRemark = fcnText(rwInst("SaleRemark"))
             pbUseOfferPrice = CBool(rwInst("UseOfferPrice"))
-            pmSaleInstAmount = fcnSalDecimal(rwInst("SaleInstAmount"))
-            pmSaleInstReceived = fcnSalDecimal(rwInst("SaleInstReceived"))
+            pmSaleInstAmount = fcnDecimal(rwInst("SaleInstAmount"))
+            pmSaleInstReceived = fcnDecimal(rwInst("SaleInstReceived"))
             pbSaleCollectionDone = CBool(rwInst("SaleCollectionDone"))
             pbSaleInstPrint = CBool(rwInst("SaleInstPrint"))
             sbrSalReadParty(CInt(rwInst("CustomerID")), CShort(rwInst("PaymentID")))
@@ -1296,7 +1251,7 @@ Partial Public Class EagleClass
     End Function
 
     Public Sub 標產品銷售指示已列印(ByVal iSaleInstID As Integer, ByVal bSaleInstPrint As Boolean)
-        sbrSalExecute(ePOP.ALL, "標產品銷售指示已列印", "UPDATE ProductSaleInstruction SET SaleInstPrint = @Print WHERE SaleInstID = @SaleInstID", _
+        sbrExecute(ePOP.ALL, "標產品銷售指示已列印", "UPDATE ProductSaleInstruction SET SaleInstPrint = @Print WHERE SaleInstID = @SaleInstID", _
                       "@Print", bSaleInstPrint, "@SaleInstID", iSaleInstID)
     End Sub
 
@@ -1316,13 +1271,13 @@ Partial Public Class EagleClass
 
     Public Sub 改產品銷售(ByVal iSaleID As Integer, ByVal dSaleQuantity As Decimal, ByVal mSalePrice As Decimal, ByVal mSaleFee As Decimal, _
                           ByVal cSaleCharge As Decimal, ByVal tSaleNote As String, ByVal bShipFromStock As Boolean, ByVal ePopMessage As ePOP)
-        sbrSalExecute(ePopMessage, "改產品銷售", "UPDATE ProductSale SET SaleQuantity = @Quantity, SalePrice = @Price, SaleFee = @Fee, SaleCharge = @Charge, " & _
+        sbrExecute(ePopMessage, "改產品銷售", "UPDATE ProductSale SET SaleQuantity = @Quantity, SalePrice = @Price, SaleFee = @Fee, SaleCharge = @Charge, " & _
             "SaleNote = @Note, ShipFromStock = @ShipFromStock WHERE SaleID = @SaleID", "@Quantity", dSaleQuantity, "@Price", mSalePrice, _
             "@Fee", mSaleFee, "@Charge", cSaleCharge, "@Note", tSaleNote, "@ShipFromStock", bShipFromStock, "@SaleID", iSaleID)
     End Sub
 
     Public Sub 刪產品銷售(ByVal iSaleID As Integer, ByVal ePopMessage As ePOP)
-        sbrSalExecute(ePopMessage, "刪產品銷售", "DELETE FROM ProductSale WHERE SaleID = @SaleID", "@SaleID", iSaleID)
+        sbrExecute(ePopMessage, "刪產品銷售", "DELETE FROM ProductSale WHERE SaleID = @SaleID", "@SaleID", iSaleID)
     End Sub
 
     ''' <summary>The sale's lines, as table "dtSaleDetail".</summary>
@@ -1337,7 +1292,7 @@ Partial Public Class EagleClass
     ''' </summary>
     Public Function 算產品銷售指示稅後小計(ByVal iSaleInstID As Integer) As Decimal
         Try
-            Return fcnSalDecimal(fcnScalar("SELECT SUM((ProductSale.SaleQuantity * ProductSale.SalePrice * (1 + ProductSale.SaleCharge) + ProductSale.SaleFee) " & _
+            Return fcnDecimal(fcnScalar("SELECT SUM((ProductSale.SaleQuantity * ProductSale.SalePrice * (1 + ProductSale.SaleCharge) + ProductSale.SaleFee) " & _
                 "* (1 - ProductSaleInstruction.SaleDiscount) * (1 + ProductSaleInstruction.SaleTax + ProductSaleInstruction.SaleGST)) FROM ProductSale " & _
                 "INNER JOIN ProductSaleInstruction ON ProductSale.SaleInstID = ProductSaleInstruction.SaleInstID WHERE ProductSale.SaleInstID = @SaleInstID", _
                 "@SaleInstID", iSaleInstID))
@@ -1350,7 +1305,7 @@ Partial Public Class EagleClass
     ''' <summary>The sale's total: its subtotal after tax plus the surcharge.</summary>
     Public Function 算產品銷售指示稅後總額(ByVal iSaleInstID As Integer) As Decimal
         Try
-            Return 算產品銷售指示稅後小計(iSaleInstID) + fcnSalDecimal(fcnScalar("SELECT SaleSurcharge FROM ProductSaleInstruction WHERE SaleInstID = @SaleInstID", _
+            Return 算產品銷售指示稅後小計(iSaleInstID) + fcnDecimal(fcnScalar("SELECT SaleSurcharge FROM ProductSaleInstruction WHERE SaleInstID = @SaleInstID", _
                                                                               "@SaleInstID", iSaleInstID))
         Catch ex As Exception
             sbrPOP(ex, ePOP.BIN, "算產品銷售指示稅後總額")
@@ -1362,7 +1317,7 @@ Partial Public Class EagleClass
     Public Sub 更產品銷售指示總額_驗已收錢(ByVal iSaleInstID As Integer, ByVal mSaleInstAmount As Decimal, ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            Dim mReceived As Decimal = fcnSalDecimal(fcnScalar("SELECT SaleInstReceived FROM ProductSaleInstruction WHERE SaleInstID = @SaleInstID", _
+            Dim mReceived As Decimal = fcnDecimal(fcnScalar("SELECT SaleInstReceived FROM ProductSaleInstruction WHERE SaleInstID = @SaleInstID", _
                                                                "@SaleInstID", iSaleInstID))
             fcnExecute("UPDATE ProductSaleInstruction SET SaleInstAmount = @Amount, SaleCollectionDone = @Done WHERE SaleInstID = @SaleInstID", _
                        "@Amount", mSaleInstAmount, "@Done", mReceived >= mSaleInstAmount And mSaleInstAmount > 0, "@SaleInstID", iSaleInstID)
@@ -1376,7 +1331,7 @@ Partial Public Class EagleClass
                                            ByVal ePopMessage As ePOP)
         pbSuccess = True
         Try
-            Dim mAmount As Decimal = fcnSalDecimal(fcnScalar("SELECT SaleInstAmount FROM ProductSaleInstruction WHERE SaleInstID = @SaleInstID", _
+            Dim mAmount As Decimal = fcnDecimal(fcnScalar("SELECT SaleInstAmount FROM ProductSaleInstruction WHERE SaleInstID = @SaleInstID", _
                                                              "@SaleInstID", iSaleInstID))
             fcnExecute("UPDATE ProductSaleInstruction SET CollectionNo = @CollectionNo, SaleInstReceived = @Received, SaleCollectionDone = @Done " & _
                        "WHERE SaleInstID = @SaleInstID", "@CollectionNo", sCollectionNo, "@Received", mSaleInstReceived, _

@@ -169,6 +169,51 @@ Public Class EagleClass
         Return oValue
     End Function
 
+    ''' <summary>The first row of a SELECT, or Nothing when there is none.</summary>
+    Friend Function fcnRow(ByVal sSQL As String, ByVal ParamArray aParameter() As Object) As DataRow
+        Dim dtTable As DataTable = fcnDataTable(sSQL, aParameter)
+        If dtTable.Rows.Count = 0 Then Return Nothing
+        Return dtTable.Rows(0)
+    End Function
+
+    ''' <summary>True when a SELECT COUNT(*) counts more than zero.</summary>
+    Friend Function fcnExists(ByVal sSQL As String, ByVal ParamArray aParameter() As Object) As Boolean
+        Return CInt(fcnValue(fcnScalar(sSQL, aParameter), 0)) > 0
+    End Function
+
+    ''' <summary>A boolean test of a 查… member: sets pbExist and returns it.</summary>
+    Friend Function fcnCheck(ByVal sTitle As String, ByVal sSQL As String, ByVal ParamArray aParameter() As Object) As Boolean
+        Try
+            pbExist = fcnExists(sSQL, aParameter)
+        Catch ex As Exception
+            sbrPOP(ex, ePOP.BIN, sTitle)
+            pbExist = False
+        End Try
+        Return pbExist
+    End Function
+
+    ''' <summary>Runs one statement of a member that reports through pbSuccess.</summary>
+    Friend Sub sbrExecute(ByVal ePopMessage As ePOP, ByVal sTitle As String, ByVal sSQL As String, ByVal ParamArray aParameter() As Object)
+        pbSuccess = True
+        Try
+            fcnExecute(sSQL, aParameter)
+        Catch ex As Exception
+            sbrPOP(ex, ePopMessage, sTitle)
+        End Try
+    End Sub
+
+    Friend Function fcnDecimal(ByVal oValue As Object) As Decimal
+        Return CDec(fcnValue(oValue, 0D))
+    End Function
+
+    Friend Function fcnDate(ByVal oValue As Object) As Date
+        Return CDate(fcnValue(oValue, Today))
+    End Function
+
+    Friend Function fcnText(ByVal oValue As Object) As String
+        Return CStr(fcnValue(oValue, ""))
+    End Function
+
 #End Region
 
 End Class
