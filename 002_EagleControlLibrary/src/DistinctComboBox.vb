@@ -1,4 +1,4 @@
-Imports System.Data.SqlClient
+﻿Imports System.Data.SqlClient
 
 ''' <summary>
 ''' Free-text combo box that offers the distinct texts already stored in one column (company names,
@@ -205,15 +205,14 @@ Public Class DistinctComboBox
 
     ''' <summary>
     ''' Loads the distinct non-empty texts of DisplayField in order, after an empty one; the typed
-    ''' text stays.
+    ''' text stays, and is set again only where the filling cleared it, so no item is selected.
     ''' Errors are shown, not thrown.
     ''' </summary>
     Public Sub LoadDistinctData()
         Dim sText As String = Text
         bSystemChange = True
         sbrFillDistinct()
-        SelectedIndex = -1
-        Text = sText
+        If Text <> sText Then Text = sText
         bSystemChange = False
     End Sub
 
