@@ -1,4 +1,4 @@
-Imports System.Data.SqlClient
+﻿Imports System.Data.SqlClient
 
 ''' <summary>
 ''' Lookup combo box. DisplayField names the list (fields, countries, companies, persons, document
@@ -139,9 +139,9 @@ Public Class FieldComboBox
         No = 0 : NotEditable = 0 : NoEdit = 0 : [Nothing] = 0 : [ReadOnly] = 0 : NotAllow = 0 : NotEdit = 0
         Read_Only = 0 : [False] = 0 : IsFalse = 0 : Unchecked = 0 : None = 0 : edtNo = 0
         NotAllowToAddEdit = 0 : 否 = 0 : X = 0 : eFalse = 0 : RegistedDataOnly = 0 : Blank = 0
-        DoNotAllow = 0 : AllowEdit_False = 0 : No_0 = 0 : Disable = 0 : Person = 0 : Apply1 = 0 : ALL = 0
+        DoNotAllow = 0 : AllowEdit_False = 0 : No_0 = 0 : Disable = 0 : Person = 0 : Apply1 = 0
         SuitForm = 0
-        Yes = 2 : System = 2 : Add = 2 : Modified = 2 : Copy = 2 : ReadAndWrite = 2 : Rewrite = 2
+        Yes = 2 : ALL = 2 : System = 2 : Add = 2 : Modified = 2 : Copy = 2 : ReadAndWrite = 2 : Rewrite = 2
         Addable = 2 : [True] = 2 : edtAllowEdit = 2 : Show_and_Hide_button = 2 : Allow = 2 : Yes_2 = 2
         AllowAdd = 2 : Customization = 2 : Editable = 2 : Edit = 2 : Auto = 2 : Force_Lowercase = 2
         ForeEditableField = 2 : AllowToEditOrAdd = 2 : 類似 = 2 : CanEdit = 2 : Indeterminate = 2

@@ -42,4 +42,36 @@ Public Class QueryFormTests
         Assert.Equal("Gift box (GB)", sProduct)
     End Sub
 
+    ''' <summary>
+    ''' Keys typed into a box: each goes through the box's own key handling and, where that lets it pass, into
+    ''' the box's text (Mono's SendKeys reaches no window here).
+    ''' </summary>
+    Private Shared Sub sbrType(ByVal cbo As ComboBox, ByVal sKeys As String)
+        Dim miKeyPress As Reflection.MethodInfo = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        For Each c As Char In sKeys
+            Dim e As New KeyPressEventArgs(c)
+            miKeyPress.Invoke(cbo, New Object() {e})
+            If Not e.Handled Then cbo.Text &= c
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub UnitEditor_ANewSignTyped_IsAddedThenCorrected()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("unit")
+        clsEagle.增單位("pc", "piece", NONE)
+
+        Dim frm As New frmUnit
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          frm.btnReset.PerformClick()
+                                                                          sbrType(frm.fcbUnitSign, "kg")
+                                                                          frm.txtUnitName.Text = "Kilogram"
+                                                                          frm.btnAdd.PerformClick()
+                                                                          frm.txtUnitName.Text = "Kilograms"
+                                                                          frm.btnCorrect.PerformClick()
+                                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Equal("Kilograms", CStr(MasterFormTests.fcnScalar("SELECT UnitName FROM Unit WHERE UnitSign = 'kg'")))
+        Assert.Equal("piece", CStr(MasterFormTests.fcnScalar("SELECT UnitName FROM Unit WHERE UnitSign = 'pc'")))
+    End Sub
+
 End Class
