@@ -1,4 +1,4 @@
-﻿Imports System.Data.SqlClient
+Imports System.Data.SqlClient
 
 ''' <summary>
 ''' Free-text combo box that offers the distinct texts already stored in one column (company names,

@@ -1,4 +1,4 @@
-﻿Imports System.Data.SqlClient
+Imports System.Data.SqlClient
 
 ''' <summary>
 ''' Lookup combo box. DisplayField names the list (fields, countries, companies, persons, document
