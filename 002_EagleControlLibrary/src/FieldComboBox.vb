@@ -1082,6 +1082,9 @@ Public Class FieldComboBox
 
         s = "SELECT d." & sID & ", d." & sNo & ", d." & sMaster & ", d.OrganizationID, d." & sDate
         If sDone <> "" Then s &= ", d." & sDone & " AS Done"
+        If Array.IndexOf(New String() {"PurchaseInstID", "BillInstID", "BuyInstID", "OrderInstID", "InvoiceInstID", "SaleInstID"}, sID) >= 0 Then
+            s &= ", (SELECT COUNT(*) FROM Instalment n WHERE n." & sID & " = d." & sID & ") AS Instalments"
+        End If
         s &= sExtra & " FROM " & sTable & " d WHERE d." & sID & " > 0" & fcnOrg(cmd, "d.OrganizationID")
         If bFromDate Then s &= " AND d." & sDate & " >= " & fcnP(cmd, "@FromDate", _FindFromDate)
         If bTillDate Then s &= " AND d." & sDate & " < " & fcnP(cmd, "@TillDate", _FindTillDate.Date.AddDays(1))
@@ -1582,7 +1585,7 @@ Public Class FieldComboBox
     End Property
 
     ''' <summary>
-    ''' Yes: only documents paid; other values every document.
+    ''' Yes: only documents with a payment (an instalment) made, paid off or not; other values every document.
     ''' </summary>
     Public WriteOnly Property ViewByPaid() As eBoolean
         Set(ByVal Value As eBoolean)
@@ -1591,7 +1594,7 @@ Public Class FieldComboBox
     End Property
 
     ''' <summary>
-    ''' Yes: only documents collected; other values every document.
+    ''' Yes: only documents with a collection (an instalment) made, collected in full or not; other values every document.
     ''' </summary>
     Public WriteOnly Property ViewByCollected() As eBoolean
         Set(ByVal Value As eBoolean)
@@ -1601,9 +1604,9 @@ Public Class FieldComboBox
 
     Private Sub sbrViewDone(ByVal eValue As eBoolean)
         Select Case eValue
-            Case eBoolean.Yes : htView("Done") = "Done = True"
-            Case eBoolean.No : htView("Done") = "Done = False"
-            Case Else : htView.Remove("Done")
+            Case eBoolean.Yes : htView("Instalments") = "Instalments > 0"
+            Case eBoolean.No : htView("Instalments") = "Instalments = 0"
+            Case Else : htView.Remove("Instalments")
         End Select
         sbrApplyView()
     End Sub

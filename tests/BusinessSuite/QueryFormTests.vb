@@ -74,4 +74,31 @@ Public Class QueryFormTests
         Assert.Equal("piece", CStr(MasterFormTests.fcnScalar("SELECT UnitName FROM Unit WHERE UnitSign = 'pc'")))
     End Sub
 
+    <Fact>
+    Public Sub InstalmentQuery_AnOpenInvoiceWithOneCollection_IsPickedAndItsInstalmentShown()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("instalquery")
+        Dim iCustomerID, iInvoiceInstID As Integer
+        With clsEagle
+            .增客戶(MasterFormTests.fcnCompany(clsEagle, "Acme"), 0, ORG, 0, "", False, NONE)
+            iCustomerID = .piCustomerID
+            .新客戶發票指示(iCustomerID, 0, 1, ORG, "INV1", Today, Today.AddDays(30), 0, "", "", "", "", NONE)
+            iInvoiceInstID = .piInvoiceInstID
+            .更客戶發票指示總額_驗已收款(iInvoiceInstID, 100D, NONE)
+            .增戶口(1, 0, 0, 0, 0, ORG, "", "Cash", "C-1", "", "", "", False, NONE)
+            .增交易(.piAccountID, 0, 0, 1, Today, "", "Invoice INV1", 0D, 40D, 0D, 40D, "", False, NONE)
+            .增攤付(0, 0, 0, 0, iInvoiceInstID, 0, 0, .piTransactID, NONE)
+            .更客戶發票指示收款_驗已收款(iCustomerID, iInvoiceInstID, ORG, Today, 40D, NONE)
+        End With
+
+        Dim frm As New frmInstalmentQuery
+        Dim iInstalments As Integer
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          frm.fcbCustomer.SelectedValue = iCustomerID
+                                                                          frm.fcbInvoiceNo.SelectedValue = iInvoiceInstID
+                                                                          iInstalments = frm.grdInstalment.RowCount
+                                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Equal(1, iInstalments)
+    End Sub
+
 End Class
