@@ -904,7 +904,7 @@ Public Class FieldComboBox
             sTable = "Material" : sID = "MaterialID" : sDiscon = "DisconMaterial"
         End If
         Return "SELECT t." & sID & ", t.ItemID, i.CategoryID, t.OrganizationID, i.ItemName, i.ItemNo, " & _
-               "ISNULL(i.ItemName, '') + ' ' + ISNULL(i.ItemNo, '') AS ItemNameNo " & _
+               "CASE WHEN i.ItemNo = '' THEN i.ItemName ELSE i.ItemName + ' (' + i.ItemNo + ')' END AS ItemNameNo " & _
                "FROM " & sTable & " t INNER JOIN Item i ON i.ItemID = t.ItemID WHERE t." & sID & " > 0" & _
                fcnOrg(cmd, "t.OrganizationID") & fcnFlag(cmd, "t." & sDiscon, _FindDiscon, "@Discon") & _
                " ORDER BY i.ItemName, i.ItemNo"

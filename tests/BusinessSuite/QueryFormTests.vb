@@ -101,4 +101,32 @@ Public Class QueryFormTests
         Assert.Equal(1, iInstalments)
     End Sub
 
+    <Fact>
+    Public Sub ProductPriceQuery_PickingAProduct_LeavesOnlyItsPrices()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("pricequery")
+        Dim iWidgetID As Integer
+        With clsEagle
+            .增單位("pc", "piece", NONE)
+            For Each sName As String In New String() {"Widget", "Gadget"}
+                .增項目(.piUnitID, 0, "", sName, sName.Substring(0, 1) & "-1", False, NONE)
+                .增產品(.piItemID, ORG, 0, "", False, NONE)
+                If sName = "Widget" Then iWidgetID = .piProductID
+                .增產品價格(0, .piProductID, 0, ORG, 0, 5D, 0D, 0D, 1D, 0D, 7, Today.AddDays(-30), #12/31/2078#, "", NONE)
+            Next
+        End With
+
+        Dim frm As New frmProductPriceQuery
+        Dim iAll, iWidget As Integer
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          iAll = CType(frm.grdProductPrice.DataSource, DataView).Count
+                                                                          frm.fcbProductNameNo.SelectedValue = iWidgetID
+                                                                          iWidget = CType(frm.grdProductPrice.DataSource, DataView).Count
+                                                                          frm.grdProductPrice.TransferToVariable()
+                                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Equal(2, iAll)
+        Assert.Equal(1, iWidget)
+        Assert.Equal(iWidgetID, frm.grdProductPrice.piProductID)
+    End Sub
+
 End Class
