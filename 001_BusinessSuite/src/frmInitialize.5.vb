@@ -12,7 +12,7 @@ Partial Public Class frmInitialize
     Private mbrYesNo As MsgBoxResult
 
     ''' <summary>
-    ''' The standard records the form shows (0 while there is none yet).
+    ''' The standard records the form shows (0 while there is none yet; the currency -1, as 0 is the local currency).
     ''' </summary>
     Private iCurrencyID As Short
     Private iUnitID As Short
@@ -111,9 +111,9 @@ Partial Public Class frmInitialize
         Dim rw As DataRow
 
         iCurrencyID = clsEagle.取組織貨幣證(mdiBusinessSuite.ORGANIZATION_ID)
-        rw = fcnReadRow("SELECT CountryID, Symbol, CurrencyName, SmallerUnit FROM Currency WHERE CurrencyID = @CurrencyID AND @CurrencyID > 0", "@CurrencyID", iCurrencyID)
+        rw = fcnReadRow("SELECT CountryID, Symbol, CurrencyName, SmallerUnit FROM Currency WHERE CurrencyID = @CurrencyID", "@CurrencyID", iCurrencyID)
         If rw Is Nothing Then
-            iCurrencyID = 0
+            iCurrencyID = -1
         Else
             fcbLocalCountryName.SelectedValue = CShort(rw("CountryID"))
             txtSymbol.Text = CStr(rw("Symbol"))
@@ -162,7 +162,7 @@ Partial Public Class frmInitialize
 
     Private Sub sbrSaveStandardValue()
         With clsEagle
-            If iCurrencyID > 0 Then
+            If iCurrencyID >= 0 Then
                 .更貨幣(iCurrencyID, CShort(fcbLocalCountryName.SelectedValue), txtSymbol.Text.Trim, txtCurrencyName.Text.Trim, txtSmallerUnit.Text.Trim, EagleClass.ePOP.ALL)
             Else
                 ' A new local currency is the base of the exchange rates (rate 1).

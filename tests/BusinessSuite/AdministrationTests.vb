@@ -84,55 +84,10 @@ Public Class AdministrationTests
 
     <Fact>
     Public Sub DatabaseSetup_TransferAndInitialSetup_MakeTheAdministrator_WhoThenLogsIn()
-        Dim sDatabase As String = "setup_" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dim sUser As String = "adm" & Guid.NewGuid().ToString("N").Substring(0, 6)
-        FormData.sbrSignInAs("", "")
-        mdiBusinessSuite.DATABASE = sDatabase
-        mdiBusinessSuite.CONFIG_PATH = Path.Combine(Path.GetTempPath(), sDatabase & "-Config.bin")
-        mdiBusinessSuite.CONFIG_HASHTABLE = New Hashtable
-        ' The build puts the schema script beside the program as Database\Eagle1.sql; the setup runs the one named after the
-        ' database, beside the running program (here the test runner), so it is put there for the test only.
-        Dim sFolder As String = Path.Combine(Application.StartupPath, "Database")
-        Dim bNewFolder As Boolean = Not Directory.Exists(sFolder)
-        Dim sScript As String = Path.Combine(sFolder, sDatabase & ".sql")
-        Directory.CreateDirectory(sFolder)
-        File.Copy(FormData.SchemaScript(), sScript)
+        Dim sUser As String = fcnQuickSetupAndLogin()
 
-        Dim frm As New frmDatabaseSetup
-        Try
-            fcnRun(Sub()
-                       frm.Show()
-                       frm.btnTransferDatabase.PerformClick()
-                       frm.txtOrganizationName.Text = "Setup Trading"
-                       frm.txtFullName.Text = "Ada Admin"
-                       frm.txtLoginUserName.Text = sUser
-                       frm.txtLoginPassword.Text = PASSWORD
-                       frm.txtCurrencyName.Text = "Dollar"
-                       frm.txtSymbol.Text = "$"
-                       frm.txtUnitSign.Text = "pc"
-                       frm.txtPaymentMode.Text = "Cash"
-                       frm.txtShipMethod.Text = "Courier"
-                       frm.txtPrefixEmployeeNo.Text = "E"
-                       frm.numDigitEmployeeNo.Text = "0001"
-                       frm.btnInitialSetup.PerformClick()
-                       frm.Close()
-                   End Sub)
-        Finally
-            File.Delete(sScript)
-            If bNewFolder Then Directory.Delete(sFolder)
-            File.Delete(mdiBusinessSuite.CONFIG_PATH)
-        End Try
-        Assert.True(frm.rbProgramReady)
-
-        Dim frmSignIn As New frmLogin
-        fcnRun(Sub()
-                   frmSignIn.Show()
-                   frmSignIn.txtUserName.Text = sUser
-                   frmSignIn.txtPassword.Text = PASSWORD
-                   frmSignIn.btnOK.PerformClick()
-               End Sub)
-        Assert.True(frmSignIn.rbAuthenticated)
-        Assert.Equal("Ada Admin", frmSignIn.rsFullName)
+        Assert.Equal(sUser, mdiBusinessSuite.USER_ID)
+        Assert.Equal(0S, mdiBusinessSuite.ORGANIZATION_ID)
         Assert.True(mdiBusinessSuite.EMPLOYEE_ID > 0)
     End Sub
 
@@ -161,7 +116,80 @@ Public Class AdministrationTests
         Assert.False(frm.Visible)
     End Sub
 
+    <Fact>
+    Public Sub Initialize_OK_AfterTheQuickSetup_KeepsTheLocalCurrencyTheFreeVersionUses()
+        fcnQuickSetupAndLogin()
+
+        Dim frm As New frmInitialize
+        fcnRun(Sub()
+                   frm.Show()
+                   frm.txtCurrencyName.Text = "Dollar"
+                   frm.btnOK.PerformClick()
+               End Sub)
+
+        Dim clsEagle As New EagleClassLibrary.EagleClass With {.ServerName = StandIn.ServerName, .Database = mdiBusinessSuite.DATABASE, .UserID = "sa", .Password = StandIn.SaPassword}
+        Assert.Equal(mdiBusinessSuite.CURRENCY_ID, clsEagle.取組織貨幣證(0))
+        Assert.Equal("Dollar", clsEagle.取貨幣名稱(mdiBusinessSuite.CURRENCY_ID))
+    End Sub
+
 #Region "Form run and data"
+
+    ''' <summary>
+    ''' The first start as a new user makes it: Database Setup's step 3 transfers the schema into a new database and
+    ''' step 4 (Quick Initial Setup) makes organization "Acme Trading" with administrator "Alice Admin"; the
+    ''' administrator then logs in, in the Free Version, whose login leaves organization and currency at 0. Returns
+    ''' the administrator's login.
+    ''' </summary>
+    Friend Shared Function fcnQuickSetupAndLogin() As String
+        Dim sDatabase As String = "setup_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim sUser As String = "alice" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        FormData.sbrSignInAs("", "")
+        mdiBusinessSuite.DATABASE = sDatabase
+        mdiBusinessSuite.CONFIG_PATH = Path.Combine(Path.GetTempPath(), sDatabase & "-Config.bin")
+        mdiBusinessSuite.CONFIG_HASHTABLE = New Hashtable From {{"Free Version", "True"}, {"PurchasingLic", "1"}, {"InvoicingLic", "1"}, _
+                                                               {"WarehousingLic", "1"}, {"ProductSaleLic", "1"}, {"FinanceToolLic", "1"}, {"ContactLic", "1"}}
+        ' The build puts the schema script beside the program as Database\Eagle1.sql; the setup runs the one named after the
+        ' database, beside the running program (here the test runner), so it is put there for the test only.
+        Dim sFolder As String = Path.Combine(Application.StartupPath, "Database")
+        Dim bNewFolder As Boolean = Not Directory.Exists(sFolder)
+        Dim sScript As String = Path.Combine(sFolder, sDatabase & ".sql")
+        Directory.CreateDirectory(sFolder)
+        File.Copy(FormData.SchemaScript(), sScript)
+
+        Dim frm As New frmDatabaseSetup
+        Try
+            fcnRun(Sub()
+                       frm.Show()
+                       frm.btnTransferDatabase.PerformClick()
+                       frm.txtOrganizationName.Text = "Acme Trading"
+                       frm.txtFullName.Text = "Alice Admin"
+                       frm.txtLoginUserName.Text = sUser
+                       frm.txtLoginPassword.Text = PASSWORD
+                       frm.btnInitialSetup.PerformClick()
+                       frm.Close()
+                   End Sub)
+        Finally
+            File.Delete(sScript)
+            If bNewFolder Then Directory.Delete(sFolder)
+            File.Delete(mdiBusinessSuite.CONFIG_PATH)
+        End Try
+        Assert.True(frm.rbProgramReady)
+
+        Dim frmSignIn As New frmLogin
+        fcnRun(Sub()
+                   frmSignIn.Show()
+                   frmSignIn.txtUserName.Text = sUser
+                   frmSignIn.txtPassword.Text = PASSWORD
+                   frmSignIn.btnOK.PerformClick()
+               End Sub)
+        Assert.True(frmSignIn.rbAuthenticated)
+        Assert.Equal("Alice Admin", frmSignIn.rsFullName)
+        mdiBusinessSuite.CURRENCY_ID = 0
+        mdiBusinessSuite.DATA_PERIOD = "<All>"
+        Dim clsEagle As New EagleClassLibrary.EagleClass With {.ServerName = StandIn.ServerName, .Database = sDatabase, .UserID = sUser, .Password = PASSWORD}
+        mdiBusinessSuite.TRANSLATE_DATASET = clsEagle.選翻譯(0)
+        Return sUser
+    End Function
 
     ''' <summary>
     ''' Runs what a user does on a form while a timer notes and closes every modal window it opens (a

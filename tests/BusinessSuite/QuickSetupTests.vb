@@ -1,0 +1,90 @@
+Imports Business_Suite
+Imports EagleClassLibrary
+
+''' <summary>
+''' What Database Setup's Quick Initial Setup writes (organization "Acme Trading", administrator "Alice Admin"), used
+''' by the forms the administrator opens next, logged in to the Free Version (AdministrationTests.fcnQuickSetupAndLogin).
+''' </summary>
+<Collection("Business Suite forms")>
+Public Class QuickSetupTests
+
+    ''' <summary>EagleClass on the database the setup made, as sa.</summary>
+    Private Shared Function fcnEagle() As EagleClass
+        Return New EagleClass With {.ServerName = StandIn.ServerName, .Database = mdiBusinessSuite.DATABASE, .UserID = "sa", .Password = StandIn.SaPassword}
+    End Function
+
+    <Fact>
+    Public Sub TheAdministrator_OpensInTheEmployeeEditor_NotLeft_AndItsPositionOpens()
+        AdministrationTests.fcnQuickSetupAndLogin()
+
+        Dim frm As New frmEmployee
+        Dim sName As String = "", yLeft As Date
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          sName = frm.txtFullName.Text
+                                                                          yLeft = frm.dteDateLeft.Value
+                                                                          frm.btnPosition.PerformClick()
+                                                                      End Sub)
+
+        Assert.Equal("Alice Admin", sName)
+        Assert.True(yLeft > Today)
+        Assert.Contains(alOpened, Function(s) s.StartsWith("Position"))
+    End Sub
+
+    <Fact>
+    Public Sub TheAdministrator_IsListedByEmployeeQuery_AndPersonQuery()
+        AdministrationTests.fcnQuickSetupAndLogin()
+
+        Dim frmEmployees As New frmEmployeeQuery
+        Dim iEmployees As Integer
+        MasterFormTests.fcnRun(frmEmployees, Sub() iEmployees = frmEmployees.grdEmployee.VisibleRowCount)
+        Dim frmPersons As New frmPersonQuery
+        Dim sPerson As String = ""
+        MasterFormTests.fcnRun(frmPersons, Sub()
+                                               frmPersons.radOrganizationNameBranch.Checked = True
+                                               sPerson = frmPersons.grdPerson.psFullName
+                                           End Sub)
+
+        Assert.Equal(1, iEmployees)
+        Assert.Equal("Alice Admin", sPerson)
+    End Sub
+
+    <Fact>
+    Public Sub OrganizationInformation_KeepsThePlaceAndPhone()
+        AdministrationTests.fcnQuickSetupAndLogin()
+
+        Dim frm As New frmOrganizationInformation
+        MasterFormTests.fcnRun(frm, Sub()
+                                        frm.txtPlace.Text = "1 Jalan Acme"
+                                        frm.txtPhoneNo.Text = "03-1234"
+                                        frm.btnOK.PerformClick()
+                                    End Sub)
+
+        Dim clsEagle As EagleClass = fcnEagle()
+        clsEagle.讀組織(0)
+        clsEagle.讀通訊(clsEagle.piCommunicationID)
+        Assert.Equal("1 Jalan Acme", clsEagle.ptPlace)
+        Assert.Equal("03-1234", clsEagle.psPhoneNo)
+    End Sub
+
+    <Fact>
+    Public Sub FreeVersion_ASupplier_AndExchangeRateQuery_TakeTheOrganizationsCurrency()
+        AdministrationTests.fcnQuickSetupAndLogin()
+
+        Dim frm As New frmSupplier
+        MasterFormTests.fcnRun(frm, Sub()
+                                        frm.dcbSupplierName.Text = "Zen Supplies"
+                                        frm.txtPlace.Text = "2 Jalan Zen"
+                                        frm.btnAdd.PerformClick()
+                                    End Sub)
+        Dim frmRate As New frmExchangeRateQuery
+        Dim sLocal As String = ""
+        MasterFormTests.fcnRun(frmRate, Sub() sLocal = frmRate.pnlCurrency.Text)
+
+        Dim clsEagle As EagleClass = fcnEagle()
+        Dim iCurrencyID As Short = CShort(MasterFormTests.fcnScalar("SELECT CurrencyID FROM Supplier"))
+        Assert.Equal(clsEagle.取組織貨幣證(0), iCurrencyID)
+        Assert.Equal("US Dollar", clsEagle.取貨幣名稱(iCurrencyID))
+        Assert.Equal("Local currency: US Dollar (USD)", sLocal)
+    End Sub
+
+End Class
