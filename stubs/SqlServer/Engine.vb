@@ -135,8 +135,8 @@ Partial Public Class Session
                 user = CStr(Server.Scalar(c, "SELECT name FROM sysusers WHERE login = @l AND issqlrole = 0", "@l", LoginName))
                 If user Is Nothing AndAlso IsWindowsLogin Then user = CStr(Server.Scalar(c, "SELECT name FROM sysusers WHERE login = 'BUILTIN\Administrators'"))
             End If
-            ' master lets every login in as guest.
-            If user Is Nothing AndAlso String.Equals(name, "master", StringComparison.OrdinalIgnoreCase) Then user = "guest"
+            ' master and tempdb let every login in as guest.
+            If user Is Nothing AndAlso (String.Equals(name, "master", StringComparison.OrdinalIgnoreCase) OrElse String.Equals(name, "tempdb", StringComparison.OrdinalIgnoreCase)) Then user = "guest"
             If user Is Nothing Then
                 If fromUse Then Throw New TSqlError(916, "Server user '" & LoginName & "' is not a valid user in database '" & name & "'.", 14)
                 Throw New TSqlError(4060, "Cannot open database """ & name & """ requested by the login. The login failed.", 11)

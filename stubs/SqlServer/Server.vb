@@ -1,6 +1,6 @@
 ' Stand-in for SQL Server: the server. It listens on 127.0.0.1 (TCP port of the settings), answers
 ' the SQL Server Resolution Protocol on UDP 1434 for the instance NEBULA2K, and keeps the server's
-' catalog (logins, server roles, databases) in the SQLite file master.mdf of its data folder. Each
+' catalog (logins, server roles, databases) in the SQLite file master.mdf of its data folder (tempdb in tempdb.mdf). Each
 ' database is one SQLite file. Start it with Server.Start(port, dataFolder, saPassword).
 
 Public Class Server
@@ -156,10 +156,13 @@ Public Class Server
             Exec(c, "INSERT OR IGNORE INTO sysxlogins (name, password, dbname, isntname, sysadmin) VALUES ('BUILTIN\Administrators', NULL, 'master', 1, 1)")
             Exec(c, "UPDATE sysxlogins SET password = @p WHERE name = 'sa'", "@p", HashPassword(If(saPassword, "")))
             Exec(c, "INSERT OR IGNORE INTO sysdatabases (name, filename) VALUES ('master', @f)", "@f", ShownPath(MasterFile))
+            Exec(c, "INSERT OR IGNORE INTO sysdatabases (name, filename) VALUES ('tempdb', @f)", "@f", ShownPath(Path.Combine(DataFolder, "tempdb.mdf")))
         End Using
-        Using c As SqliteConnection = OpenFile(MasterFile)
-            DbFile.Prepare(c)
-        End Using
+        For Each sFile As String In New String() {MasterFile, Path.Combine(DataFolder, "tempdb.mdf")}
+            Using c As SqliteConnection = OpenFile(sFile)
+                DbFile.Prepare(c)
+            End Using
+        Next
     End Sub
 
     Friend Shared Function HashPassword(ByVal pw As String) As String

@@ -132,6 +132,40 @@ Public Class AdministrationTests
         Assert.Equal("Dollar", clsEagle.取貨幣名稱(mdiBusinessSuite.CURRENCY_ID))
     End Sub
 
+    <Fact>
+    Public Sub UserEditor_GivesAnEmployeeALoginWithModuleLevels_ThatLogsInWithThem()
+        fcnQuickSetupAndLogin()
+        Dim clsEagle As New EagleClassLibrary.EagleClass With {.ServerName = StandIn.ServerName, .Database = mdiBusinessSuite.DATABASE, .UserID = "sa", .Password = StandIn.SaPassword}
+        clsEagle.增通訊("", "", 0, 0, 0, "", "", "", "", "", "", 0, EagleClassLibrary.EagleClass.ePOP.THROW_EX)
+        clsEagle.增人物(clsEagle.piCommunicationID, 0, 0, "Bob Buyer", "", "", "", "", False, EagleClassLibrary.EagleClass.ePOP.THROW_EX)
+        clsEagle.增員工(clsEagle.piPersonID, 0, "E000002", #1/1/1980#, Today, #12/31/2078#, "", "", "", False, Nothing, Nothing, EagleClassLibrary.EagleClass.ePOP.THROW_EX)
+        Dim sUser As String = "bob" & Guid.NewGuid().ToString("N").Substring(0, 6)
+
+        Dim frm As New frmUser
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          frm.grdUser.CurrentRowIndex = 1
+                                                                          frm.txtLoginUserName.Text = sUser
+                                                                          frm.ualPurchasing.SelectedValue = CByte(3)
+                                                                          frm.btnUpdate.PerformClick()
+                                                                          frm.btnList.PerformClick()
+                                                                      End Sub)
+        Dim sPassword As String = Text.RegularExpressions.Regex.Match(String.Join(" ", alOpened), "Temporary password is '(\w+)'").Groups(1).Value
+
+        Dim frmSignIn As New frmLogin
+        fcnRun(Sub()
+                   frmSignIn.Show()
+                   frmSignIn.txtUserName.Text = sUser
+                   frmSignIn.txtPassword.Text = sPassword
+                   frmSignIn.btnOK.PerformClick()
+               End Sub)
+        Assert.True(frmSignIn.rbAuthenticated, String.Join(" / ", alOpened))
+        Assert.Equal("Bob Buyer", frmSignIn.rsFullName)
+        clsEagle.讀用戶權限(mdiBusinessSuite.LOGIN_PERSON_ID)
+        Assert.Equal(New Byte() {3, 0, 0, 0, 0, 0}, New Byte() {clsEagle.palPurchasing, clsEagle.palInvoicing, clsEagle.palWarehousing, _
+                                                                 clsEagle.palProductSale, clsEagle.palFinanceTool, clsEagle.palContact})
+        Assert.Contains(alOpened, Function(s) s.StartsWith("User List"))
+    End Sub
+
 #Region "Form run and data"
 
     ''' <summary>
@@ -186,6 +220,7 @@ Public Class AdministrationTests
         Assert.Equal("Alice Admin", frmSignIn.rsFullName)
         mdiBusinessSuite.CURRENCY_ID = 0
         mdiBusinessSuite.DATA_PERIOD = "<All>"
+        mdiBusinessSuite.SA_PASSWORD = StandIn.SaPassword
         Dim clsEagle As New EagleClassLibrary.EagleClass With {.ServerName = StandIn.ServerName, .Database = sDatabase, .UserID = sUser, .Password = PASSWORD}
         mdiBusinessSuite.TRANSLATE_DATASET = clsEagle.選翻譯(0)
         Return sUser

@@ -85,6 +85,18 @@ CREATE TABLE [UserAccess] (
     [IsGlobal] bit NOT NULL DEFAULT (0)
 )
 GO
+-- The access levels the User Editor gives a module (0, none, is no entry).
+CREATE TABLE [AccessLevel] (
+    [AccessID] tinyint NOT NULL PRIMARY KEY,
+    [UserLevel] nvarchar(50) NOT NULL DEFAULT ('')
+)
+GO
+INSERT INTO [AccessLevel] ([AccessID], [UserLevel]) VALUES (1, 'Query')
+INSERT INTO [AccessLevel] ([AccessID], [UserLevel]) VALUES (2, 'List')
+INSERT INTO [AccessLevel] ([AccessID], [UserLevel]) VALUES (3, 'Master Data and Process Record')
+INSERT INTO [AccessLevel] ([AccessID], [UserLevel]) VALUES (4, 'Reprint and Tool')
+INSERT INTO [AccessLevel] ([AccessID], [UserLevel]) VALUES (5, 'Administration')
+GO
 -- Automatic numbering per organization (e.g. "Purchase No"): the first number, its prefix and running digits.
 CREATE TABLE [AutoNumber] (
     [AutoNumberID] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
