@@ -569,8 +569,9 @@ Partial Public Class NebulaClass
         End If
     End Function
 
+    ''' <summary>A sign-in of its own: a pooled connection, signed in before (e.g. with a password since changed), proves nothing.</summary>
     Private Function fcnCanConnect(ByVal sConnectionString As String) As Boolean
-        Dim conn As New SqlConnection(sConnectionString)
+        Dim conn As New SqlConnection(sConnectionString & "Pooling=false; ")
         psMessage = ""
         Try
             conn.Open()

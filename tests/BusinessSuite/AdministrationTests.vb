@@ -151,19 +151,30 @@ Public Class AdministrationTests
                                                                       End Sub)
         Dim sPassword As String = Text.RegularExpressions.Regex.Match(String.Join(" ", alOpened), "Temporary password is '(\w+)'").Groups(1).Value
 
-        Dim frmSignIn As New frmLogin
-        fcnRun(Sub()
-                   frmSignIn.Show()
-                   frmSignIn.txtUserName.Text = sUser
-                   frmSignIn.txtPassword.Text = sPassword
-                   frmSignIn.btnOK.PerformClick()
-               End Sub)
+        Dim frmSignIn As frmLogin = fcnLogin(sUser, sPassword)
         Assert.True(frmSignIn.rbAuthenticated, String.Join(" / ", alOpened))
         Assert.Equal("Bob Buyer", frmSignIn.rsFullName)
         clsEagle.讀用戶權限(mdiBusinessSuite.LOGIN_PERSON_ID)
         Assert.Equal(New Byte() {3, 0, 0, 0, 0, 0}, New Byte() {clsEagle.palPurchasing, clsEagle.palInvoicing, clsEagle.palWarehousing, _
                                                                  clsEagle.palProductSale, clsEagle.palFinanceTool, clsEagle.palContact})
         Assert.Contains(alOpened, Function(s) s.StartsWith("User List"))
+    End Sub
+
+    <Fact>
+    Public Sub ChangePassword_TheOldPasswordIsThenRefused_AndTheNewOneAccepted()
+        Dim sUser As String = fcnQuickSetupAndLogin()
+
+        Dim frm As New frmChangePassword
+        fcnRun(Sub()
+                   frm.Show()
+                   frm.txtNewPassword.Text = "Changed#456"
+                   frm.txtConfirmPassword.Text = "Changed#456"
+                   frm.btnOK.PerformClick()
+               End Sub)
+
+        Assert.True(frm.rbChanged)
+        Assert.False(fcnLogin(sUser, PASSWORD).rbAuthenticated)
+        Assert.True(fcnLogin(sUser, "Changed#456").rbAuthenticated)
     End Sub
 
 #Region "Form run and data"
@@ -209,13 +220,7 @@ Public Class AdministrationTests
         End Try
         Assert.True(frm.rbProgramReady)
 
-        Dim frmSignIn As New frmLogin
-        fcnRun(Sub()
-                   frmSignIn.Show()
-                   frmSignIn.txtUserName.Text = sUser
-                   frmSignIn.txtPassword.Text = PASSWORD
-                   frmSignIn.btnOK.PerformClick()
-               End Sub)
+        Dim frmSignIn As frmLogin = fcnLogin(sUser, PASSWORD)
         Assert.True(frmSignIn.rbAuthenticated)
         Assert.Equal("Alice Admin", frmSignIn.rsFullName)
         mdiBusinessSuite.CURRENCY_ID = 0
@@ -224,6 +229,18 @@ Public Class AdministrationTests
         Dim clsEagle As New EagleClassLibrary.EagleClass With {.ServerName = StandIn.ServerName, .Database = sDatabase, .UserID = sUser, .Password = PASSWORD}
         mdiBusinessSuite.TRANSLATE_DATASET = clsEagle.選翻譯(0)
         Return sUser
+    End Function
+
+    ''' <summary>The login form as File > Login shows it, filled with the user name and password and OK pressed.</summary>
+    Friend Shared Function fcnLogin(ByVal sUser As String, ByVal sPassword As String) As frmLogin
+        Dim frm As New frmLogin
+        fcnRun(Sub()
+                   frm.Show()
+                   frm.txtUserName.Text = sUser
+                   frm.txtPassword.Text = sPassword
+                   frm.btnOK.PerformClick()
+               End Sub)
+        Return frm
     End Function
 
     ''' <summary>
