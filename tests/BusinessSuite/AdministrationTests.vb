@@ -18,13 +18,7 @@ Public Class AdministrationTests
         oOrg.sbrAddLogin(sUser, PASSWORD)
         FormData.sbrSignInAs("", "")
 
-        Dim frm As New frmLogin
-        fcnRun(Sub()
-                   frm.Show()
-                   frm.txtUserName.Text = sUser
-                   frm.txtPassword.Text = PASSWORD
-                   frm.btnOK.PerformClick()
-               End Sub)
+        Dim frm As frmLogin = fcnLogin(sUser, PASSWORD)
 
         Assert.True(frm.rbAuthenticated)
         Assert.Equal(oOrg.PersonID, mdiBusinessSuite.LOGIN_PERSON_ID)
