@@ -223,6 +223,7 @@ Public Class CategoryGrid
 
             ' Fill adds to an existing table, so without this the previous load's rows would stay
             ' alongside the new ones.
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsCategory.Clear()
             ' The table name dtCategory must match the MappingName set in ShowColumn, or the grid
             ' ignores that style and shows default columns.

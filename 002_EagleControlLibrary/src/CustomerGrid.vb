@@ -173,6 +173,7 @@ Public Class CustomerGrid
             da = New SqlDataAdapter(cmd)
 
             ' Fill adds to the rows already there, so the previous load's rows go first.
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsCustomer.Clear()
             ' The table name must match the MappingName set in ShowColumn.
             da.Fill(dsCustomer, "dtCustomer_Company_Communication")

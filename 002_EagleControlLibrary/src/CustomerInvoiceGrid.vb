@@ -203,6 +203,7 @@ Public Class CustomerInvoiceGrid
             Next
             da = New SqlDataAdapter(cmd)
 
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsCustomerInvoice.Clear()
             ' The table name must match the MappingName set in ShowColumn; forms read it by name too.
             da.Fill(dsCustomerInvoice, "dtCustomerInvoice_Delivery")

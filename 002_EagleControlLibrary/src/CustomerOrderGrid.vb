@@ -294,6 +294,7 @@ Public Class CustomerOrderGrid
         ' Fill adds to an existing table, so the previous load's rows are removed first. The
         ' DataSet object and its table schema are kept, so holders of the DataSet property see the
         ' new rows.
+        Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
         dsCustomerOrder.Clear()
         Try
             daCustomerOrder.Fill(dsCustomerOrder, "dtCustomerOrder_Price")

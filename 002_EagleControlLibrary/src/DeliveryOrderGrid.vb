@@ -264,6 +264,7 @@ Public Class DeliveryOrderGrid
         adapDeliveryOrder = New SqlClient.SqlDataAdapter(sDeliveryOrderString, sqlconEagleControl)
 
         ' fill the dataset
+        Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
         dsDeliveryOrder.Clear()
         ' The dataset was cleared just above, because Fill adds rows to an existing table rather
         ' than replacing it. Without the Clear, each load would append to the previous result.

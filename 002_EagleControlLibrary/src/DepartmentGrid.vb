@@ -223,6 +223,7 @@ Public Class DepartmentGrid
 
             ' Fill adds to an existing table, so without this the previous load's rows would stay
             ' alongside the new ones.
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsDepartment.Clear()
             ' The table name dtDepartment must match the MappingName set in ShowColumn, or the
             ' grid ignores that style and shows default columns.

@@ -169,6 +169,7 @@ Public Class FieldGrid
             da = New SqlDataAdapter(SqlString, DBconnection)
             ' Fill merges into the existing table, so old rows are cleared first to stop them
             ' piling up across loads.
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsField.Clear()
             da.Fill(dsField, "dtField")
 

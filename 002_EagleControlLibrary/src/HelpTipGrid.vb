@@ -180,6 +180,7 @@ Public Class HelpTipGrid
             vFill = "SELECT * FROM vHelpTip WHERE " & fsFindFormID & " ORDER BY " & osSortHelpTip
             vAdapter = New SqlDataAdapter(vFill, vConn)
             ' Clears the old rows so a reload replaces them instead of appending to them.
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsHelpTip.Clear()
             vAdapter.Fill(dsHelpTip, "dtHelpTip")
             iRowCount = dsHelpTip.Tables("dtHelpTip").Rows.Count

@@ -172,6 +172,7 @@ Public Class InvoiceCollectionGrid
             Next
             da = New SqlDataAdapter(cmd)
 
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsInvoiceCollection.Clear()
             ' The table name must match the MappingName set in ShowColumn; forms read it by name too.
             da.Fill(dsInvoiceCollection, "dtCustomerInvoice_Collection")

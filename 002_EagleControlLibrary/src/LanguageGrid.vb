@@ -175,6 +175,7 @@ Public Class LanguageGrid
             ' so every row is loaded.
             vFill = "SELECT * FROM Language " & fsFindUserChange & " ORDER BY " & osSortLanguage
             vAdapter = New SqlDataAdapter(vFill, vConn)
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsLanguage.Clear()
             vAdapter.Fill(dsLanguage, "dtLanguage")
             iRowCount = dsLanguage.Tables("dtLanguage").Rows.Count

@@ -196,6 +196,7 @@ Public Class MaterialBuyGrid
             Next
             da = New SqlDataAdapter(cmd)
 
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsMaterialBuy.Clear()
             ' The table name must match the MappingName set in ShowColumn; forms read it by name too.
             da.Fill(dsMaterialBuy, "dtMaterialBuy")

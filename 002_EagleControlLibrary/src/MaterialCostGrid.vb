@@ -271,6 +271,7 @@ Public Class MaterialCostGrid
             ' Clearing removes the rows of earlier loads so that Fill does not append to them; the
             ' table keeps its schema. If Fill fails, the message is shown, the table stays
             ' cleared, and RowCount keeps its previous value.
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsMaterialCost.Clear()
 
             ' populate a DataTable from a Sql Statement

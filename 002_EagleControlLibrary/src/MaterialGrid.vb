@@ -162,6 +162,7 @@ Public Class MaterialGrid
             da = New SqlDataAdapter(cmd)
 
             ' Fill adds to the rows already there, so the previous load's rows go first.
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsMaterial.Clear()
             ' The table name must match the MappingName set in ShowColumn.
             da.Fill(dsMaterial, "dtMaterial_Item")

@@ -83,6 +83,7 @@ Partial Public Class MaterialReceiveGrid
         If fsFindReceiveNo <> "" Then AWDataAdaptor.SelectCommand.Parameters.AddWithValue("@ReceiveNo", _FindByReceiveNo)
         If fsFindPurchaseNo <> "" Then AWDataAdaptor.SelectCommand.Parameters.AddWithValue("@PurchaseNo", _FindByPurchaseNo)
         ' Clearing first makes a reload replace the rows instead of appending to them.
+        Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
         Me.dsMaterialReceive.Clear()
         Try
             ' The table name must stay equal to the MappingName set in ShowColumn, or the table

@@ -165,6 +165,7 @@ Public Class OrderInstalmentGrid
             Next
             da = New SqlDataAdapter(cmd)
 
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsOrderInstalment.Clear()
             ' The table name must match the MappingName set in ShowColumn; forms read it by name too.
             da.Fill(dsOrderInstalment, "dtCustomerOrder_Instalment")

@@ -211,6 +211,7 @@ Partial Public Class PersonGrid
             dsadapterPerson = New SqlDataAdapter(sqlSELECT, sqlConnect)
             ' Fill adds rows to whatever is already in the table, so the old rows are removed
             ' first.
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsPerson.Clear()
             dsadapterPerson.Fill(dsPerson, "dtPerson_Communication")
             ' This counts rows as loaded from the server; the ViewBy filters do not change this

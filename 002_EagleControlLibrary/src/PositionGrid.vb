@@ -170,6 +170,7 @@ Public Class PositionGrid
             da = New SqlDataAdapter(cmd)
 
             ' Fill adds to the rows already there, so the previous load's rows go first.
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsPosition.Clear()
             ' The table name must match the MappingName set in ShowColumn.
             da.Fill(dsPosition, "dtJobPosition_Department_Title")

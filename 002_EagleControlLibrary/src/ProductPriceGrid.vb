@@ -199,6 +199,7 @@ Public Class ProductPriceGrid
             Next
             da = New SqlDataAdapter(cmd)
 
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsProductPrice.Clear()
             ' The table name must match the MappingName set in ShowColumn; forms read it by name too.
             da.Fill(dsProductPrice, "dtProduct_Price_Store")

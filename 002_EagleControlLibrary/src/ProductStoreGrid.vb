@@ -186,6 +186,7 @@ Public Class ProductStoreGrid
         ' The DataSet is cleared before the Try. If Fill fails, the old rows are gone but
         ' RowCount keeps its previous value, and the error is only shown in a message box, not
         ' raised to the caller.
+        Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
         dsProductStore.Clear()
         Try
             adptProductStore.Fill(dsProductStore, "dtProductStore_Product")

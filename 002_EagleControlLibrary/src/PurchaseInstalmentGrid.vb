@@ -165,6 +165,7 @@ Public Class PurchaseInstalmentGrid
             Next
             da = New SqlDataAdapter(cmd)
 
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsPurchaseInstalment.Clear()
             ' The table name must match the MappingName set in ShowColumn; forms read it by name too.
             da.Fill(dsPurchaseInstalment, "dtPurchaseOrder_Instalment")

@@ -275,6 +275,7 @@ Public Class PurchaseOrderGrid
         Dim dtaPurchaseOrder As New SqlDataAdapter(sslPurchaseOrder, cn)
 
         ' Clearing removes the rows from the previous load so that Fill does not add to them.
+        Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
         dsPurchaseOrder.Clear()
 
         Try

@@ -151,6 +151,7 @@ Public Class ReportSettingGrid
             Next
             da = New SqlDataAdapter(cmd)
 
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsReportSetting.Clear()
             ' The table name must match the MappingName set in ShowColumn; forms read it by name too.
             da.Fill(dsReportSetting, "dtReport_PrintSetting")

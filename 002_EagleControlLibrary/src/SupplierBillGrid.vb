@@ -188,6 +188,7 @@ Public Class SupplierBillGrid
             Next
             da = New SqlDataAdapter(cmd)
 
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsSupplierBill.Clear()
             ' The table name must match the MappingName set in ShowColumn; forms read it by name too.
             da.Fill(dsSupplierBill, "dtSupplierBill_MaterialReceive")

@@ -149,6 +149,7 @@ Public Class UserGrid
 
             odadUser = New Data.SqlClient.SqlDataAdapter(sSelectSQL, ocnnEagleControl)
             ' Without this, Fill would add the new rows to the ones already in dtUser.
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsUser.Clear()
             odadUser.Fill(dsUser, "dtUser")
             iRowCount = dsUser.Tables("dtUser").Rows.Count

@@ -186,6 +186,7 @@ Public Class VoucherGrid
             Next
             da = New SqlDataAdapter(cmd)
 
+            Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsVoucher.Clear()
             ' The table name must match the MappingName set in ShowColumn; forms read it by name too.
             da.Fill(dsVoucher, "dtVoucher_Transact")

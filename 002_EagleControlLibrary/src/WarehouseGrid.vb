@@ -681,6 +681,7 @@ Public Class WarehouseGrid
         daItem = New SqlDataAdapter(sSql, CnItemGrid)
 
         ' Clearing first stops a repeated load from adding to the rows of the previous one.
+        Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
         dsWarehouse.Clear()
         Try
             daItem.Fill(dsWarehouse, "dtWarehouse_Material")

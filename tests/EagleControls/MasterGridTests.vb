@@ -22,6 +22,18 @@ Public Class MasterGridTests
         End Using
     End Sub
 
+    ''' <summary>An EagleClass on the test's database, to write rows as the editors do.</summary>
+    Private Function Eagle() As EagleClassLibrary.EagleClass
+        Dim clsEagle As New EagleClassLibrary.EagleClass
+        With clsEagle
+            .ServerName = StandIn.ServerName
+            .Database = sDatabase
+            .UserID = "sa"
+            .Password = StandIn.SaPassword
+        End With
+        Return clsEagle
+    End Function
+
     ''' <summary>Connection settings as the forms set them; a BindingContext as a form gives.</summary>
     Private Function Connect(Of T As DataGrid)(ByVal grd As T) As T
         grd.BindingContext = New BindingContext
@@ -102,6 +114,27 @@ Public Class MasterGridTests
         End With
     End Sub
 
+    <Fact>
+    Public Sub FieldGrid_moves_to_the_row_picked_after_it_is_loaded_again()
+        NewDatabase()
+        ' The fields as the Field editor adds them; the grid as on its form: shown, loaded, loaded again
+        ' after an Add, and then a row is picked.
+        With Eagle()
+            .增領域("Metal", "", EagleClassLibrary.EagleClass.ePOP.THROW_EX)
+            .增領域("Wood", "", EagleClassLibrary.EagleClass.ePOP.THROW_EX)
+        End With
+        Using frm As New Form
+            Dim grd As FieldGrid = Connect(New FieldGrid)
+            frm.Controls.Add(grd)
+            frm.Show()
+            grd.LoadField()
+            grd.LoadField()
+            grd.CurrentRowIndex = 1
+            grd.TransferToVariable()
+            Assert.Equal("Wood", grd.psFieldName)
+        End Using
+    End Sub
+
     ' Fields 1 Metal; companies 1 Acme/HK, 2 Beta, 3 Gamma; supplier 1 Acme of organization 1, supplier 2
     ' Beta of organization 1 (discontinued), supplier 3 Gamma of organization 2; Gamma is also a
     ' customer of organization 1.
@@ -121,12 +154,7 @@ Public Class MasterGridTests
     Public Sub SupplierGrid_lists_the_current_suppliers_the_editor_added_and_hands_over_the_row()
         NewDatabase()
         ' The rows as the Supplier editor writes them: address, company, then the supplier.
-        Dim clsEagle As New EagleClassLibrary.EagleClass
-        With clsEagle
-            .ServerName = StandIn.ServerName
-            .Database = sDatabase
-            .UserID = "sa"
-            .Password = StandIn.SaPassword
+        With Eagle()
             For Each oSupplier As Object() In New Object() {
                     New Object() {"Acme", "HK", 1S, False}, New Object() {"Beta", "", 1S, True}, New Object() {"Gamma", "", 2S, False}}
                 .增通訊("Harbour Rd", "", 0, 0, 7, "", "", "", "", "", "", 0, EagleClassLibrary.EagleClass.ePOP.THROW_EX)
