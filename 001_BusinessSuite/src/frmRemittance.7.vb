@@ -165,11 +165,14 @@ Partial Public Class frmRemittance
     End Sub
 
     ''' <summary>
-    ''' A transfer credits the to-account with the debit at the rate (100 at 1.5 gives 150.00).
+    ''' A transfer credits the to-account with the debit at the rate (100 at 1.5 gives 150.00); a
+    ''' payment to a company or person credits it the debit itself, the amount its cheque is written for.
     ''' </summary>
     Private Sub sbrConvertCreditTo()
         If CShort(fcbToAccountNo.SelectedValue) > 0 And numFromDebit.IsNumber And numExchangeRate.IsNumber Then
             numCreditTo.Text = Format(CDec(numFromDebit.Text) * CDec(numExchangeRate.Text), sCurrencyFormat)
+        ElseIf CShort(fcbToAccountNo.SelectedValue) <= 0 And numFromDebit.IsNumber Then
+            numCreditTo.Text = Format(CDec(numFromDebit.Text), sCurrencyFormat)
         End If
     End Sub
 
@@ -362,6 +365,7 @@ Partial Public Class frmRemittance
             If Not bToTextSub Then
                 sbrDisableForRemittance()
                 sbrExchangeRate()
+                sbrConvertCreditTo()
                 sbrUpdateNumberBoxPanel()
                 sbrChanged()
             End If
