@@ -321,6 +321,7 @@ Public Class AccountGrid
                 sFilter &= sTerm
             End If
         Next
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvAccount.RowFilter = sFilter
         dvAccount.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvAccount

@@ -334,6 +334,7 @@ Public Class CustomerGrid
                 sFilter &= sTerm
             End If
         Next
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvCustomer.RowFilter = sFilter
         dvCustomer.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvCustomer

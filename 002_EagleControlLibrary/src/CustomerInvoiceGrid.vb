@@ -426,6 +426,7 @@ Public Class CustomerInvoiceGrid
     End Function
 
     Private Sub sbrViewCustomerInvoice()
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvCustomerInvoice.RowFilter = fcnRowFilter()
         dvCustomerInvoice.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvCustomerInvoice

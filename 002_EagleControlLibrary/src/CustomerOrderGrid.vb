@@ -464,6 +464,7 @@ Public Class CustomerOrderGrid
     Private Sub sbrViewCustomerOrder()
         ' The OrderInstID term carries no AND and must stay first; the others begin with AND. This
         ' is DataColumn expression syntax, not T-SQL.
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvCustomerOrder.RowFilter = vsFilterOrderInstID & vsFilterCategoryID & vsFilterProductNameNo & vsFilterOrderNo & vsFilterOfferInstID
         dvCustomerOrder.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvCustomerOrder

@@ -447,6 +447,7 @@ Public Class DeliveryOrderGrid
     ''' </summary>
     Private Sub sbrViewDeliveryOrder()
         ' RowFilter uses DataColumn expression syntax, not T-SQL.
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvDeliveryOrder.RowFilter = vsFilterDeliveryInstID _
             & vsFilterOrderInstID & vsFilterCategoryID _
             & vsFilterProductID & vsFilterProductNameNo

@@ -382,6 +382,7 @@ Public Class EmployeeGrid
                 sFilter &= sTerm
             End If
         Next
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvEmployee.RowFilter = sFilter
         dvEmployee.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvEmployee

@@ -241,6 +241,7 @@ Public Class HelpTipGrid
     Private Sub sbrViewHelpTip()
         ' Order matters: vsFilterFormID is always a complete term, and the other two are either
         ' empty or start with AND.
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvHelpTip.RowFilter = vsFilterFormID & vsFilterFormTypeID & vsFilterControlName
         dvHelpTip.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvHelpTip

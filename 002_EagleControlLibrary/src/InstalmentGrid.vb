@@ -369,6 +369,7 @@ Public Class InstalmentGrid
     End Function
 
     Private Sub sbrViewInstalment()
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvInstalment.RowFilter = fcnRowFilter()
         dvInstalment.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvInstalment

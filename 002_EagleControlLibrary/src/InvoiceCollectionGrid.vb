@@ -365,6 +365,7 @@ Public Class InvoiceCollectionGrid
     End Function
 
     Private Sub sbrViewInvoiceCollection()
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvInvoiceCollection.RowFilter = fcnRowFilter()
         dvInvoiceCollection.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvInvoiceCollection

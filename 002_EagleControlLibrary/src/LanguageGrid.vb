@@ -233,6 +233,7 @@ Public Class LanguageGrid
     Private Sub sbrViewLanguage()
         ' vsFilterClassName always holds a complete term, so each non-empty AND clause joins
         ' validly.
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvLanguage.RowFilter = vsFilterClassName & vsFilterControlType & vsFilterControlName & vsFilterEnglish
         dvLanguage.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvLanguage

@@ -396,6 +396,7 @@ Public Class MaterialBuyGrid
     End Function
 
     Private Sub sbrViewMaterialBuy()
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvMaterialBuy.RowFilter = fcnRowFilter()
         dvMaterialBuy.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvMaterialBuy

@@ -397,6 +397,7 @@ Public Class MaterialCostGrid
     Private Sub sbrViewMaterialCost()
         ' RowFilter runs on the loaded rows without querying the database again. The category part
         ' never is empty, so the name part can begin with " AND ".
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvMaterialCost.RowFilter = vsFilterCategoryID _
           + vsFilterMaterialNameNo
         dvMaterialCost.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one

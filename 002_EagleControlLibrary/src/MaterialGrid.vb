@@ -315,6 +315,7 @@ Public Class MaterialGrid
                 sFilter &= sTerm
             End If
         Next
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvMaterial.RowFilter = sFilter
         dvMaterial.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvMaterial

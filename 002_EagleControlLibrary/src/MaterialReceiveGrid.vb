@@ -279,6 +279,7 @@ Partial Public Class MaterialReceiveGrid
         ' vsFilterReceiveInstID has no leading " AND " and is never empty, so the expression
         ' always starts with a condition. The other parts begin with " AND " or are empty. The
         ' filter runs in memory over the rows already loaded, with no database query.
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvMaterialReceive.RowFilter = vsFilterReceiveInstID & vsFilterPurchaseInstID _
                 & vsFilterCategoryID & vsFilterMaterialID & vsFilterMaterialNameNo
         dvMaterialReceive.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one

@@ -277,6 +277,7 @@ Public Class OrderInstalmentGrid
     End Function
 
     Private Sub sbrViewOrderInstalment()
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvOrderInstalment.RowFilter = fcnRowFilter()
         dvOrderInstalment.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvOrderInstalment

@@ -353,6 +353,7 @@ Partial Public Class PersonGrid
         ' This filters the loaded rows in memory without going back to the server. The gender term
         ' comes first with no AND, and the others start with " AND". By default, rows whose
         ' GenderID is 0 or null are hidden.
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvPerson.RowFilter = vsFilterGenderID & vsFilterFullName & vsFilterCountryID & vsFilterStateID
         dvPerson.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvPerson

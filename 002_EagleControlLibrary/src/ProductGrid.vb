@@ -296,6 +296,7 @@ Public Class ProductGrid
                 sFilter &= sTerm
             End If
         Next
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvProduct.RowFilter = sFilter
         dvProduct.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvProduct

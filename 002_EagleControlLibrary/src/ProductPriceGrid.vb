@@ -449,6 +449,7 @@ Public Class ProductPriceGrid
     End Function
 
     Private Sub sbrViewProductPrice()
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvProductPrice.RowFilter = fcnRowFilter()
         dvProductPrice.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvProductPrice

@@ -398,6 +398,7 @@ Public Class ProductSaleGrid
     End Function
 
     Private Sub sbrViewProductSale()
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvProductSale.RowFilter = fcnRowFilter()
         dvProductSale.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvProductSale

@@ -299,6 +299,7 @@ Public Class ProductStoreGrid
         ' RowFilter works on the rows already loaded, without going back to the database.
         ' vsFilterCategoryID is never empty and comes first, so the other filters can each
         ' start with " AND ".
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvProductStore.RowFilter = vsFilterCategoryID & vsFilterProductID & vsFilterProductNameNo & vsFilterProductStoreReference
         dvProductStore.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvProductStore

@@ -277,6 +277,7 @@ Public Class PurchaseInstalmentGrid
     End Function
 
     Private Sub sbrViewPurchaseInstalment()
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvPurchaseInstalment.RowFilter = fcnRowFilter()
         dvPurchaseInstalment.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvPurchaseInstalment

@@ -805,6 +805,7 @@ Public Class PurchaseOrderGrid
     ''' and works on the rows already loaded.
     ''' </summary>
     Private Sub sbrViewPurchaseOrder()
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvPurchaseOrder.RowFilter = vsFilterPurchaseInstID & vsFilterCategoryID & vsFilterMaterialNameNo & vsFilterPurchaseNo
         dvPurchaseOrder.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvPurchaseOrder

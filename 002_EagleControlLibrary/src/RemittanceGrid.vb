@@ -351,6 +351,7 @@ Public Class RemittanceGrid
     End Function
 
     Private Sub sbrViewRemittance()
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvRemittance.RowFilter = fcnRowFilter()
         dvRemittance.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvRemittance

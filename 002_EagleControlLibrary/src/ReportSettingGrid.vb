@@ -273,6 +273,7 @@ Public Class ReportSettingGrid
     End Function
 
     Private Sub sbrViewReportSetting()
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvReportSetting.RowFilter = fcnRowFilter()
         dvReportSetting.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvReportSetting

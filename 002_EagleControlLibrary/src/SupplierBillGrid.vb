@@ -421,6 +421,7 @@ Public Class SupplierBillGrid
     End Function
 
     Private Sub sbrViewSupplierBill()
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvSupplierBill.RowFilter = fcnRowFilter()
         dvSupplierBill.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvSupplierBill

@@ -347,6 +347,7 @@ Public Class UserGrid
     Private vsFilterPersonID As String = "PersonID >0 "
     Private vsFilterFullName As String
     Private Sub sbrViewUser()
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvUser.RowFilter = vsFilterPersonID & vsFilterFullName
         dvUser.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvUser

@@ -455,6 +455,7 @@ Public Class VoucherGrid
     End Function
 
     Private Sub sbrViewVoucher()
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvVoucher.RowFilter = fcnRowFilter()
         dvVoucher.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvVoucher

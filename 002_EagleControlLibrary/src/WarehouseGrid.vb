@@ -775,6 +775,7 @@ Public Class WarehouseGrid
 
     Private Sub sbrViewWarehouse()
         ' Applied to the current view only, so it has to run again after each LoadWarehouse.
+        Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvWarehouse.RowFilter = vsFilterCategoryID & vsFilterMaterialID & vsFilterMaterialNameNo & vsFilterWarehouseReference
 
         dvWarehouse.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
