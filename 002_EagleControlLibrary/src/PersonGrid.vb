@@ -94,7 +94,7 @@ Partial Public Class PersonGrid
         ' property is set.
         fsFindPersonID = " PersonID > 0 "
         osSortPerson = " PersonID "
-        vsFilterGenderID = "GenderID >0 "
+        vsFilterGenderID = "GenderID >=0 "
     End Sub
 
     Public Sub LoadPerson()
@@ -351,8 +351,8 @@ Partial Public Class PersonGrid
 
     Private Sub sbrViewPerson()
         ' This filters the loaded rows in memory without going back to the server. The gender term
-        ' comes first with no AND, and the others start with " AND". By default, rows whose
-        ' GenderID is 0 or null are hidden.
+        ' comes first with no AND, and the others start with " AND". By default every gender is
+        ' kept, also 0, a person whose gender was left blank.
         Me.DataSource = Nothing    ' unbound while refiltered: Mono's DataGrid, left on the view, takes the focus and may stop taking moves
         dvPerson.RowFilter = vsFilterGenderID & vsFilterFullName & vsFilterCountryID & vsFilterStateID
         dvPerson.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
@@ -442,14 +442,14 @@ Partial Public Class PersonGrid
 
     ''' <summary>
     ''' The ViewBy properties filter at once, without a reload. A value of 0 or below clears the
-    ''' term; for gender it goes back to GenderID &gt; 0.
+    ''' term; for gender it goes back to GenderID &gt;= 0, every person.
     ''' </summary>
     Public WriteOnly Property ViewByGenderID() As Short
         Set(ByVal Value As Short)
             If Value > 0 Then
                 vsFilterGenderID = "GenderID = " & Value.ToString
             Else
-                vsFilterGenderID = "GenderID >0 "
+                vsFilterGenderID = "GenderID >=0 "
             End If
             sbrViewPerson()
         End Set
