@@ -100,8 +100,8 @@ Namespace CrystalDecisions.CrystalReports.Engine
     End Class
 
     ''' <summary>
-    ''' Shows a database field "{Table.Field}", a parameter "{?Name}", or Sum({Table.Field}) /
-    ''' Count({Table.Field}) over all rows.
+    ''' Shows a database field "{Table.Field}" (negated: "-{Table.Field}"), a parameter "{?Name}", or
+    ''' Sum({Table.Field}) / Count({Table.Field}) over all rows.
     ''' </summary>
     Public Class FieldObject : Inherits FontObject
         Public ReadOnly FieldFormat As New FieldFormat

@@ -168,6 +168,8 @@ Namespace CrystalDecisions.CrystalReports.Engine
                         Return dtRows.Rows.Count.ToString
                     ElseIf dr Is Nothing Then
                         Return ""
+                    ElseIf sSource.StartsWith("-") AndAlso Not IsDBNull(dr(iColumn)) Then
+                        Return fcnFormat(objField, -Convert.ToDecimal(dr(iColumn)))
                     End If
                     Return fcnFormat(objField, dr(iColumn))
             End Select

@@ -151,7 +151,7 @@ Public Class shReceiveDiscrepancy : Inherits EagleReport
         sbrAddEntry("DiscrepancyNo", "Discrepancy No.", "{MaterialDiscrepancyInstruction.DiscrepancyNo}", 7200, 0, 2640)
         sbrAddEntry("DiscrepancyDate", "Date", "{MaterialDiscrepancyInstruction.DiscrepancyDate}", 7200, 240, 2640)
         sbrAddColumns(1200, "ReceiveNo|Receive No.|{MaterialReceiveInstruction.ReceiveNo}|1440", "ItemName|Material|{Item.ItemName}|2640", _
-            "ItemNo|Item No.|{Item.ItemNo}|1200", "ReceiveQuantity|Quantity|{MaterialReceive.ReceiveQuantity}|1200", "UnitSign|Unit|{Unit.UnitSign}|600", _
+            "ItemNo|Item No.|{Item.ItemNo}|1200", "ReceiveQuantity|Quantity|-{MaterialReceive.ReceiveQuantity}|1200", "UnitSign|Unit|{Unit.UnitSign}|600", _
             "ToDebit|Debit|{MaterialReceive.ToDebit}|720", "ToReturn|Return|{MaterialReceive.ToReturn}|720", _
             "ToReplace|Replace|{MaterialReceive.ToReplace}|720", "ToDispose|Dispose|{MaterialReceive.ToDispose}|720", _
             "ReceiveNote|Note|{MaterialReceive.ReceiveNote}|1560")
@@ -187,8 +187,8 @@ Public Class shDiscrepancyDebitNote : Inherits EagleReport
         sbrAddEntry("DebitNo", "Debit No.", "{SupplierBillInstruction.DebitNo}", 7200, 0, 2640)
         sbrAddEntry("BillDate", "Date", "{SupplierBillInstruction.BillDate}", 7200, 240, 2640)
         sbrAddColumns(1200, "ItemName|Material|{Item.ItemName}|2880", "ItemNo|Item No.|{Item.ItemNo}|1440", _
-            "ReceiveQuantity|Quantity|{MaterialReceive.ReceiveQuantity}|1200", "UnitSign|Unit|{Unit.UnitSign}|600", _
-            "PurchaseCost|Cost|{PurchaseOrder.PurchaseCost}|1200", "BillDiscountSum|Discount|{SupplierBill.BillDiscountSum}|1200", _
+            "ReceiveQuantity|Quantity|-{MaterialReceive.ReceiveQuantity}|1200", "UnitSign|Unit|{Unit.UnitSign}|600", _
+            "PurchaseCost|Cost|{PurchaseOrder.PurchaseCost}|1200", "BillDiscountSum|Amount|{SupplierBill.BillDiscountSum}|1200", _
             "BillNote|Note|{SupplierBill.BillNote}|3000")
         AddSection("secReportFooter")
         sbrAddEntry("BillInstAmount", "Amount", "{SupplierBillInstruction.BillInstAmount}", 5760, 240, 2160)
@@ -222,7 +222,7 @@ Public Class shDiscrepancyReturn : Inherits EagleReport
         sbrAddEntry("ReturnNo", "Return No.", "{MaterialReturnInstruction.ReturnNo}", 7200, 0, 2640)
         sbrAddEntry("ReturnDate", "Date", "{MaterialReturnInstruction.ReturnDate}", 7200, 240, 2640)
         sbrAddColumns(1200, "ItemName|Material|{Item.ItemName}|3360", "ItemNo|Item No.|{Item.ItemNo}|1440", _
-            "ReceiveQuantity|Quantity|{MaterialReceive.ReceiveQuantity}|1200", "UnitSign|Unit|{Unit.UnitSign}|600", _
+            "ReceiveQuantity|Quantity|-{MaterialReceive.ReceiveQuantity}|1200", "UnitSign|Unit|{Unit.UnitSign}|600", _
             "ReceiveNote|Note|{MaterialReceive.ReceiveNote}|4920")
         AddSection("secReportFooter")
         AddField("fieReturnRemark", "{MaterialReturnInstruction.ReturnRemark}", 0, 240, 7200)
@@ -351,7 +351,7 @@ Public Class shCustomerInvoice : Inherits EagleReport
         sbrAddColumns(1920, "DeliveryNo|Delivery No.|{DeliveryOrderInstruction.DeliveryNo}|1440", "ItemName|Product|{Item.ItemName}|2880", _
             "ItemNo|Item No.|{Item.ItemNo}|1200", "DeliveryQuantity|Quantity|{DeliveryOrder.DeliveryQuantity}|1200", _
             "UnitSign|Unit|{Unit.UnitSign}|600", "OrderPrice|Price|{CustomerOrder.OrderPrice}|1200", _
-            "OrderFee|Fee|{CustomerOrder.OrderFee}|1080", "InvoiceDiscountSum|Discount|{CustomerInvoice.InvoiceDiscountSum}|1200")
+            "OrderFee|Fee|{CustomerOrder.OrderFee}|1080", "InvoiceDiscountSum|Amount|{CustomerInvoice.InvoiceDiscountSum}|1200")
         AddSection("secReportFooter")
         sbrAddEntry("InvoiceInstAmount", "Amount", "{CustomerInvoiceInstruction.InvoiceInstAmount}", 5760, 240, 2160)
         sbrAddEntry("InvoiceInstReceived", "Received", "{CustomerInvoiceInstruction.InvoiceInstReceived}", 5760, 480, 2160)
