@@ -630,7 +630,7 @@ Partial Public Class frmInstalment
 
     ''' <summary>
     ''' Writes the total paid or collected back to the instruction where it keeps one (material
-    ''' buy, product sale, customer invoice); order deposits are read back by their callers.
+    ''' buy, product sale, customer invoice, customer order deposit).
     ''' </summary>
     Private Sub sbrUpdateInstPayCollect()
         With clsEagle
@@ -641,6 +641,9 @@ Partial Public Class frmInstalment
             ElseIf riInvoiceInstID > 0 Then
                 .更客戶發票指示收款_驗已收款(0, riInvoiceInstID, mdiBusinessSuite.ORGANIZATION_ID, dteToTransactDate.Value, _
                     Math.Round(.算客戶發票指示_指示貨幣_已收款額(riInvoiceInstID, riInstCurrencyID), iCurrencyDecimal), EagleClass.ePOP.ALL)
+            ElseIf riOrderInstID > 0 Then
+                ' The deposit as Customer Order shows it from this form: debit plus credit.
+                .更客戶訂單指示訂金(riOrderInstID, rdTotalInstDebit + rdTotalInstCredit, EagleClass.ePOP.ALL)
             End If
         End With
     End Sub

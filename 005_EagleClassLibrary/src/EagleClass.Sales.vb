@@ -516,6 +516,11 @@ Partial Public Class EagleClass
                       "@Amount", mOrderInstAmount, "@OrderInstID", iOrderInstID)
     End Sub
 
+    Public Sub 更客戶訂單指示訂金(ByVal iOrderInstID As Integer, ByVal mOrderInstDeposit As Decimal, ByVal ePopMessage As ePOP)
+        sbrExecute(ePopMessage, "更客戶訂單指示訂金", "UPDATE CustomerOrderInstruction SET OrderInstDeposit = @Deposit WHERE OrderInstID = @OrderInstID", _
+                      "@Deposit", mOrderInstDeposit, "@OrderInstID", iOrderInstID)
+    End Sub
+
     ''' <summary>
     ''' The order's total: each line's amount less the order discount, with the tax and GST of the offer its price
     ''' came from, plus the surcharge (a 100.00 line, 10 % discount, 5 % tax: 94.50).

@@ -38,6 +38,55 @@ Public Class FinanceFormTests
     End Sub
 
     <Fact>
+    Public Sub Instalment_ADepositOfACustomerOrder_IsKeptOnTheOrder_AndShownOnItsSheet()
+        Dim oOrg As AdministrationTests.FormData = AdministrationTests.FormData.NewOrganization("deposit")
+        Dim iAccountID As Short = fcnNewAccount(oOrg, "Cash")
+        Dim clsEagle As EagleClassLibrary.EagleClass = oOrg.fcnEagle()
+        Dim iOrderInstID As Integer
+        With clsEagle
+            .增客戶(oOrg.CompanyID, 1, 0, 0, "", False, EagleClassLibrary.EagleClass.ePOP.NONE)
+            .新客戶訂單指示(.piCustomerID, 0, 0, 0, oOrg.EmployeeID, 0, "c0001", Today, 0D, 0D, "", .piCustomerID, 0, "", "", "", .piCustomerID, 0, "", "", "", "", False, EagleClassLibrary.EagleClass.ePOP.NONE)
+            iOrderInstID = .piOrderInstID
+            Dim iCustomerID As Integer = .piCustomerID
+            ' One line of 10 x 10.00, at the price of an offer to the customer.
+            .增單位("pc", "Piece", EagleClassLibrary.EagleClass.ePOP.NONE)
+            .增項目(.piUnitID, 0, "", "Widget", "", False, EagleClassLibrary.EagleClass.ePOP.NONE)
+            .增產品(.piItemID, 0, 0, "", False, EagleClassLibrary.EagleClass.ePOP.NONE)
+            .新產品出價(iCustomerID, 0, 0, 0, oOrg.EmployeeID, 0, "o0001", Today, 0, "", 0D, 0D, "", EagleClassLibrary.EagleClass.ePOP.NONE)
+            .增產品價格(.piOfferID, .piProductID, iCustomerID, 0, 1, 10D, 0D, 0D, 1D, 0D, 0, Today, #12/31/2078#, "", EagleClassLibrary.EagleClass.ePOP.NONE)
+            .增客戶訂單(iOrderInstID, CInt(.選產品價格_非舊價格(.piOfferID, EagleClassLibrary.EagleClass.ePOP.NONE).Tables("dtUnitPrice").Rows(0)("PriceID")), 10D, 10D, 0D, 0D, Today, "", False, EagleClassLibrary.EagleClass.ePOP.NONE)
+            .更客戶訂單指示總額(iOrderInstID, 100D, EagleClassLibrary.EagleClass.ePOP.NONE)
+        End With
+        AdministrationTests.FormData.sbrSignInAs("sa", StandIn.SaPassword)
+
+        ' Customer Order's Deposit button opens the form so.
+        Dim frm As New frmInstalment With {.riOrderInstID = iOrderInstID, .riFromCompanyID = oOrg.CompanyID, .riInstCurrencyID = 1, .rmInstAmount = 100D}
+        Dim alOpened As List(Of String) = AdministrationTests.fcnRun(Sub()
+                                                                         frm.Show()
+                                                                         frm.dcbToTransactionDescription.Text = "Deposit for CO# c0001"
+                                                                         frm.fcbToAccountNo.SelectedValue = iAccountID
+                                                                         frm.numPayCollect.Text = "30"
+                                                                         frm.btnAdd.PerformClick()
+                                                                     End Sub)
+        frm.Close()
+        Assert.Empty(alOpened)
+        Assert.Equal(30D, frm.rdTotalInstCredit)
+        clsEagle.讀客戶訂單指示(iOrderInstID)
+        Assert.Equal(30D, clsEagle.pmOrderInstDeposit)
+
+        mdiBusinessSuite.PARAMETER_PATH = Path.Combine(Path.GetTempPath(), "deposit-" & Guid.NewGuid().ToString("N") & ".bin")
+        Dim frmSheet As New frmCustomerOrderSheet With {.riCustomerID = clsEagle.piCustomerID, .riOrderInstID = iOrderInstID}
+        Dim sPage As String = Nothing
+        alOpened = AdministrationTests.fcnRun(Sub()
+                                                  frmSheet.Show()
+                                                  sPage = ListFormTests.fcnPage(frmSheet.crvReportViewer)
+                                              End Sub)
+        frmSheet.Close()
+        Assert.Empty(alOpened)
+        Assert.Matches("Deposit\s+30\.00", sPage)
+    End Sub
+
+    <Fact>
     Public Sub Remittance_ATransferBetweenTwoAccounts_AddsTwoTransactionsAndTheRemittance()
         Dim oOrg As AdministrationTests.FormData = AdministrationTests.FormData.NewOrganization("remit")
         Dim iFromID As Short = fcnNewAccount(oOrg, "Bank")
