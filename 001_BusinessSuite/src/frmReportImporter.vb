@@ -185,7 +185,7 @@ Public Class frmReportImporter
 
                 If OpenFileDialog1.ShowDialog = DialogResult.OK Then
                     pathSourceFile = OpenFileDialog1.FileName
-                    fileDestinationFile = clsNebula.取最後資料(pathSourceFile, New Char() {"\"c})
+                    fileDestinationFile = clsNebula.取最後資料(pathSourceFile, New Char() {"\"c, "/"c})
                     ' Without a selected report, messages show the picked file name instead of the
                     ' report text.
                     If CType(fcbReportName.SelectedValue, String) = "" Then
@@ -233,7 +233,7 @@ Public Class frmReportImporter
                     If OpenFileDialog1.ShowDialog = DialogResult.OK Then
                         mbrOkCancel = MsgBoxResult.Ok
                         pathRemoveFile = OpenFileDialog1.FileName
-                        fileRemoveFile = clsNebula.取最後資料(pathRemoveFile, New Char() {"\"c})
+                        fileRemoveFile = clsNebula.取最後資料(pathRemoveFile, New Char() {"\"c, "/"c})
                         sReportFileOrName = fileRemoveFile
                     Else
                         mbrOkCancel = MsgBoxResult.Cancel
@@ -280,7 +280,7 @@ Public Class frmReportImporter
                     If OpenFileDialog1.ShowDialog = DialogResult.OK Then
                         mbrOkCancel = MsgBoxResult.Ok
                         pathRestoreFile = OpenFileDialog1.FileName
-                        fileRestoreFile = clsNebula.取最後資料(pathRestoreFile, New Char() {"\"c})
+                        fileRestoreFile = clsNebula.取最後資料(pathRestoreFile, New Char() {"\"c, "/"c})
                         sReportFileOrName = fileRestoreFile
                     Else
                         mbrOkCancel = MsgBoxResult.Cancel

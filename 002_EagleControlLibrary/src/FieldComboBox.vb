@@ -81,7 +81,7 @@ Public Class FieldComboBox
         Person_Code_Family_Phone = 31 : FAMILY_NAME_and_SURNAME = 31 : PersonNameFullIdentity = 31
         fcbPerson = 31
         fldCompanyIDNameBranch = 32
-        ' 33 - 45 Document numbers
+        ' 33 - 38, 40 - 46 Document numbers
         QuoteNo = 33 : MATERIAL_QUOTE_NO = 33
         PurchaseNo = 34 : PURCHASE_INST_NO = 34 : PurchaseInst = 34 : 交收採購訂單指示證 = 34
         PurchaseNoToBill = 34
@@ -89,7 +89,8 @@ Public Class FieldComboBox
         BillNo = 36 : SupplierBillNo = 36 : BILLINSTALMENTNOCUR = 36 : BillNoToBill = 36
         索款指示證號碼 = 37
         BuyNo = 38 : 名稱 = 38 : BANK_NAME_BANK_ACCOUNT_NO = 38
-        ReturnNo = 39
+        ' 39 Reports with their file names (ReportFile), as the report importer lists them
+        ReportFile = 39
         OfferNo = 40 : Offer_No = 40
         OrderNo = 41 : OrderInstructionNo = 41 : SaleOrderNo = 41 : OrderNo_NoInvoice = 41
         DeliveryNo = 42 : DeliveryNo_InvoiceWithDelivery = 42 : DeliveryInst = 42
@@ -98,6 +99,7 @@ Public Class FieldComboBox
         CustomerInvoiceNo = 43 : InvoiceInst = 43
         SaleNo = 44 : NoAndAmountDesc = 44 : fcbSaleInstID = 44
         VoucherNo = 45
+        ReturnNo = 46
     End Enum
 
     ''' <summary>
@@ -533,7 +535,7 @@ Public Class FieldComboBox
             Case 10 : Return eList.Salute
             Case 11 : Return eList.Gender
             Case 12 : Return eList.ReportType
-            Case 13 : Return eList.Report
+            Case 13, 39 : Return eList.Report
             Case 14 : Return eList.Document
             Case 15 : Return eList.Unit
             Case 16 : Return eList.AccountType
@@ -560,13 +562,13 @@ Public Class FieldComboBox
             Case 36 : Return eList.Bill
             Case 37 : Return eList.Debit
             Case 38 : Return eList.Buy
-            Case 39 : Return eList.Return
             Case 40 : Return eList.Offer
             Case 41 : Return eList.Order
             Case 42 : Return eList.Delivery
             Case 43 : Return eList.Invoice
             Case 44 : Return eList.Sale
             Case 45 : Return eList.Voucher
+            Case 46 : Return eList.Return
         End Select
         Return eList.Field
     End Function
@@ -806,7 +808,7 @@ Public Class FieldComboBox
             Case eList.ReportType
                 s = "SELECT ReportTypeID, ReportTypeName FROM ReportType WHERE ReportTypeID > 0 ORDER BY ReportTypeName"
             Case eList.Report
-                s = "SELECT ReportID, ReportName FROM Report WHERE ReportID > 0 ORDER BY ReportName"
+                s = "SELECT ReportID, ReportName, ReportName AS ReportFile FROM Report WHERE ReportID > 0 ORDER BY ReportName"
             Case eList.Document
                 s = "SELECT DocumentID, ReportID, DocumentName FROM Document WHERE DocumentID > 0 ORDER BY DocumentName"
             Case eList.Unit
