@@ -9,7 +9,7 @@ Public Class SheetTests
 
     ''' <summary>The page the viewer shows of rptSheet with the selection sSelection.</summary>
     Private Shared Function fcnPage(ByVal rptSheet As CrystalDecisions.CrystalReports.Engine.ReportDocument, ByVal sSelection As String) As String
-        Using crvReport As New RalleTro.ReportViewer
+        Using crvReport As New Global.RalleTro.ReportViewer
             With crvReport
                 .ServerName = StandIn.ServerName
                 .Database = mdiBusinessSuite.DATABASE
