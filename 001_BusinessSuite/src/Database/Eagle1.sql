@@ -1180,14 +1180,16 @@ CREATE VIEW [vMaterialReceive_PurchaseOrder] AS SELECT mr.ReceiveID, mr.ReceiveI
     INNER JOIN vPurchaseOrder_Cost_Warehouse po ON mr.PurchaseID = po.PurchaseID
     LEFT JOIN MaterialDiscrepancyInstruction di ON mr.DiscrepancyInstID = di.DiscrepancyInstID LEFT JOIN Payment p ON po.PaymentID = p.PaymentID
 GO
-CREATE VIEW [vWarehouse_Material] AS SELECT w.WarehouseID, w.MaterialID, w.EmployeeID, i.CategoryID, w.OrganizationID, w.ProductID,
+CREATE VIEW [vWarehouse_Material] AS SELECT w.WarehouseID, w.MaterialID, w.EmployeeID, i.CategoryID, w.OrganizationID,
+    COALESCE((SELECT MIN(pr.ProductID) FROM Product pr WHERE pr.ItemID = m.ItemID AND pr.OrganizationID = w.OrganizationID), 0) AS ProductID,
     w.WarehouseDate, w.MaterialIn, w.MaterialOut, w.MaterialBalance, COALESCE(w.WarehouseReference, '') AS WarehouseReference,
     COALESCE(w.WarehouseNote, '') AS WarehouseNote, CASE WHEN i.ItemNo = '' THEN i.ItemName ELSE i.ItemName + ' (' + i.ItemNo + ')' END AS MaterialNameNo, COALESCE(un.UnitSign, '') AS UnitSign, w.OldRecord,
     m.DisconMaterial
     FROM Warehouse w INNER JOIN Material m ON w.MaterialID = m.MaterialID INNER JOIN Item i ON m.ItemID = i.ItemID
     LEFT JOIN Unit un ON i.UnitID = un.UnitID
 GO
-CREATE VIEW [vProductStore_Product] AS SELECT ps.ProductStoreID, ps.ProductID, ps.EmployeeID, i.CategoryID, ps.OrganizationID, ps.MaterialID,
+CREATE VIEW [vProductStore_Product] AS SELECT ps.ProductStoreID, ps.ProductID, ps.EmployeeID, i.CategoryID, ps.OrganizationID,
+    COALESCE((SELECT MIN(m.MaterialID) FROM Material m WHERE m.ItemID = pr.ItemID AND m.OrganizationID = ps.OrganizationID), 0) AS MaterialID,
     ps.ProductStoreDate, ps.ProductIn, ps.ProductOut, ps.ProductBalance, COALESCE(ps.ProductStoreReference, '') AS ProductStoreReference,
     COALESCE(ps.ProductStoreNote, '') AS ProductStoreNote, CASE WHEN i.ItemNo = '' THEN i.ItemName ELSE i.ItemName + ' (' + i.ItemNo + ')' END AS ProductNameNo, COALESCE(un.UnitSign, '') AS UnitSign, ps.OldRecord,
     pr.DisconProduct
