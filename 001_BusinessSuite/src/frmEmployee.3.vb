@@ -267,7 +267,7 @@ Partial Public Class frmEmployee
         '
         Me.dteDateLeft.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dteDateLeft.Location = New System.Drawing.Point(568, 24)
-        Me.dteDateLeft.MaxDate = New Date(2078, 12, 31, 0, 0, 0, 0)
+        Me.dteDateLeft.MaxDate = New Date(2133, 12, 31, 0, 0, 0, 0)
         Me.dteDateLeft.MinDate = New Date(1920, 1, 1, 0, 0, 0, 0)
         Me.dteDateLeft.Name = "dteDateLeft"
         Me.dteDateLeft.Size = New System.Drawing.Size(88, 20)

@@ -31,6 +31,20 @@ Public Class QuickSetupTests
     End Sub
 
     <Fact>
+    Public Sub EmployeeEditor_Next_ClearsTheFormForANewEmployee_NotLeft()
+        AdministrationTests.fcnQuickSetupAndLogin()
+
+        Dim frm As New frmEmployee
+        Dim yLeft As Date
+        MasterFormTests.fcnRun(frm, Sub()
+                                        frm.btnNext.PerformClick()
+                                        yLeft = frm.dteDateLeft.Value
+                                    End Sub)
+
+        Assert.Equal(#12/31/2078#, yLeft)
+    End Sub
+
+    <Fact>
     Public Sub TheAdministrator_IsListedByEmployeeQuery_AndPersonQuery()
         AdministrationTests.fcnQuickSetupAndLogin()
 
