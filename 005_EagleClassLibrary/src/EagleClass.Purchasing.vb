@@ -1189,10 +1189,11 @@ Partial Public Class EagleClass
                 pbExist = True
                 Throw New Exception("Supplier Bill No '" & sBillNo & "' already exists.")
             End If
-            piBillInstID = fcnInsert("INSERT INTO SupplierBillInstruction (SupplierID, PaymentID, EmployeeID, OrganizationID, BillNo, BillDate, " & _
-                "PaymentDate, BillRemark) VALUES (@SupplierID, @PaymentID, @EmployeeID, @OrganizationID, @BillNo, @BillDate, @PaymentDate, @Remark)", _
+            ' An ordinary bill has no debit number: '', the value the bill list keeps while debit notes are left out.
+            piBillInstID = fcnInsert("INSERT INTO SupplierBillInstruction (SupplierID, PaymentID, EmployeeID, OrganizationID, BillNo, DebitNo, BillDate, " & _
+                "PaymentDate, BillRemark) VALUES (@SupplierID, @PaymentID, @EmployeeID, @OrganizationID, @BillNo, @DebitNo, @BillDate, @PaymentDate, @Remark)", _
                 "@SupplierID", iSupplierID, "@PaymentID", iPaymentID, "@EmployeeID", iEmployeeID, "@OrganizationID", iOrganizationID, _
-                "@BillNo", sBillNo, "@BillDate", yBillDate.Date, "@PaymentDate", yPaymentDate.Date, "@Remark", tBillRemark)
+                "@BillNo", sBillNo, "@DebitNo", "", "@BillDate", yBillDate.Date, "@PaymentDate", yPaymentDate.Date, "@Remark", tBillRemark)
         Catch ex As Exception
             sbrPOP(ex, ePopMessage, "新供應商帳單指示")
         End Try

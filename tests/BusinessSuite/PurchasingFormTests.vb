@@ -95,4 +95,24 @@ Public Class PurchasingFormTests
         Assert.Equal(4D, CDec(MasterFormTests.fcnScalar("SELECT ProductBalance FROM ProductStore WHERE ProductID = @ID AND OldRecord = 0", "@ID", iProductID)))
     End Sub
 
+    <Fact>
+    Public Sub SupplierBillList_ListsABillSavedBySupplierBill_WithItsTotal()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("billlist")
+        With clsEagle
+            .增供應商(MasterFormTests.fcnCompany(clsEagle, "Acme"), 0, ORG, 0, "", False, NONE)
+            ' What Supplier Bill saves: the bill, then its total.
+            .新供應商帳單指示(.piSupplierID, 0, 1, ORG, "B-101", Today, Today, "", NONE)
+            .更供應商帳單指示總額_驗已付款(.piBillInstID, 101D, NONE)
+        End With
+
+        Dim frm As New frmSupplierBillList
+        Dim sPage As String = Nothing
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          frm.btnPreview.PerformClick()
+                                                                          sPage = ListFormTests.fcnPage(frm.crvReportViewer)
+                                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Matches("B-101.*101\.00", sPage)
+    End Sub
+
 End Class
