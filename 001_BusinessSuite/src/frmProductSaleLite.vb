@@ -181,7 +181,7 @@ Partial Public Class frmProductSale
             .ServerName = SERVER_NAME : .Database = DATABASE : .UserID = USER_ID : .Password = PASSWORD
             .DisplayField = FieldComboBox.eField.Product
             .FindByItemGroup = FieldComboBox.eItemGroup.Item_Product
-            .FindByDisconMasters = FieldComboBox.eBoolean.Yes
+            .FindByDisconMasters = FieldComboBox.eBoolean.No
             .FindByMasterORGANIZATION_IDs = ORGANIZATION_ID
             .DisplayField = FieldComboBox.eField.Product
             .LoadDataSet()
@@ -191,7 +191,7 @@ Partial Public Class frmProductSale
             .ServerName = SERVER_NAME : .Database = DATABASE : .UserID = USER_ID : .Password = PASSWORD
             .DisplayField = FieldComboBox.eField.Customer
             .FindByCompanyGroup = FieldComboBox.eCompanyGroup.Customer
-            .FindByDisconMasters = FieldComboBox.eBoolean.Yes
+            .FindByDisconMasters = FieldComboBox.eBoolean.No
             .FindByMasterORGANIZATION_IDs = ORGANIZATION_ID
             .DisplayField = FieldComboBox.eField.Customer
             .LoadDataSet()
@@ -229,7 +229,7 @@ Partial Public Class frmProductSale
             .ServerName = SERVER_NAME : .Database = DATABASE : .UserID = USER_ID : .Password = PASSWORD
             .DisplayField = FieldComboBox.eField.fcbCustomer
             .FindByORGANIZATION_ID = ORGANIZATION_ID
-            .FindByDiscon = FieldComboBox.eBoolean.Yes
+            .FindByDiscon = FieldComboBox.eBoolean.No
             .DisplayField = FieldComboBox.eField.fcbCustomer
             .LoadDataSet() : .ViewOrCustomerIDZero = True
         End With
@@ -238,7 +238,7 @@ Partial Public Class frmProductSale
             .ServerName = SERVER_NAME : .Database = DATABASE : .UserID = USER_ID : .Password = PASSWORD
             .DisplayField = FieldComboBox.eField.fcbCustomer
             .FindByORGANIZATION_ID = ORGANIZATION_ID
-            .FindByDiscon = FieldComboBox.eBoolean.Yes
+            .FindByDiscon = FieldComboBox.eBoolean.No
             .DisplayField = FieldComboBox.eField.fcbCustomer
             .LoadDataSet()
         End With
@@ -247,7 +247,7 @@ Partial Public Class frmProductSale
             .ServerName = SERVER_NAME : .Database = DATABASE : .UserID = USER_ID : .Password = PASSWORD
             .DisplayField = FieldComboBox.eField.fcbSaleInstID
             .FindByORGANIZATION_ID = ORGANIZATION_ID
-            .FindByDone = FieldComboBox.eBoolean.Yes
+            .FindByDone = FieldComboBox.eBoolean.No
             ' Only sale numbers dated inside the current data period are offered.
             .FindFromDate = clsNebula.取時期之開始日(DATA_PERIOD)
             .FindTillDate = clsNebula.取時期之結束日(DATA_PERIOD)
@@ -277,7 +277,7 @@ Partial Public Class frmProductSale
             .UnitPriceFormat = sUnitPriceFormat
             .ProductQuantityFormat = sProductQuantityFormat
             .FindByORGANIZATION_ID = ORGANIZATION_ID
-            .FindByDisconProduct = ProductPriceGrid.eBoolean.Yes
+            .FindByDisconProduct = ProductPriceGrid.eBoolean.No
             .FindByOfferID = -2
             .FindByPriceAsAt = Today
             .ShowColumn = ProductPriceGrid.eGridStyle.Full

@@ -1,0 +1,52 @@
+Imports Business_Suite
+Imports EagleClassLibrary
+
+''' <summary>
+''' The sale forms (product sale, customer invoice), opened as the menu opens them and driven as a user drives
+''' them on a fresh Eagle1 database of the SQL Server stand-in (MasterFormTests.fcnNewDatabase / fcnRun).
+''' </summary>
+<Collection("Business Suite forms")>
+Public Class SaleFormTests
+
+    Private Const ORG As Short = MasterFormTests.ORG
+    Private Const NONE As EagleClass.ePOP = MasterFormTests.NONE
+
+    <Fact>
+    Public Sub ProductSale_AnActiveCustomerBuysTwoProducts_TakenOutOfStock()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("productsale")
+        Dim iCustomerID As Integer
+        Dim alProductID As New List(Of Integer)
+        With clsEagle
+            .增客戶(MasterFormTests.fcnCompany(clsEagle, "Acme"), 0, ORG, 0, "", False, NONE)
+            iCustomerID = .piCustomerID
+            .增單位("pc", "piece", NONE)
+            For Each sName As String In New String() {"Gadget", "Widget"}
+                .增項目(.piUnitID, 0, "", sName, "", False, NONE)
+                .增產品(.piItemID, ORG, 0, "", False, NONE)
+                alProductID.Add(.piProductID)
+                .增產品價格(0, .piProductID, 0, ORG, 0, 5D, 0D, 0D, 1D, 0D, 7, Today.AddDays(-30), #12/31/2078#, "", NONE)
+                .增產品貨倉(.piProductID, 1, ORG, Today.AddDays(-1), 10D, 0D, "", "", False, NONE)
+            Next
+        End With
+
+        Dim frm As New frmProductSale
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          frm.fcbCustomer.SelectedValue = iCustomerID
+                                                                          Assert.Equal(2, frm.grdProductPrice.RowCount)
+                                                                          frm.btnNew.PerformClick()
+                                                                          For i As Integer = 0 To 1
+                                                                              frm.grdProductPrice.CurrentRowIndex = i
+                                                                              frm.chkShipFromStock.Checked = True
+                                                                              frm.numSaleQuantity.Text = "4"
+                                                                              frm.btnAdd.PerformClick()
+                                                                          Next
+                                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Dim iSaleInstID As Integer = CInt(MasterFormTests.fcnScalar("SELECT SaleInstID FROM ProductSaleInstruction WHERE CustomerID = @ID", "@ID", iCustomerID))
+        Assert.Equal(2, CInt(MasterFormTests.fcnScalar("SELECT COUNT(*) FROM ProductSale WHERE SaleInstID = @ID", "@ID", iSaleInstID)))
+        For Each iProductID As Integer In alProductID
+            Assert.Equal(6D, clsEagle.取產品存貨(iProductID, ORG))
+        Next
+    End Sub
+
+End Class
