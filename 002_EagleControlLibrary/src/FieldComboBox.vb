@@ -949,10 +949,12 @@ Public Class FieldComboBox
                 If eKind = eList.Customer Then s &= " AND t.CustomerID IN (SELECT d.CustomerID FROM UnitPrice d WHERE d.PriceID > 0" & _
                     fcnOrg(cmd, "d.OrganizationID") & fcnAsAt(cmd, "d.PriceWEFrom", "d.PriceWETill") & _
                     fcnExpired(cmd, "d.OfferID", "SELECT OfferID FROM Offer WHERE OfferExpired = 1") & ")"
-            Case 27 ' with deliveries
-                If eKind = eList.Customer Then s &= " AND t.CustomerID IN (SELECT d.CustomerID FROM DeliveryOrderInstruction d WHERE d.DeliveryInstID > 0" & _
+            Case 27 ' with deliveries; with FindByDone also those with invoices collected (Yes) or not (No)
+                If eKind = eList.Customer Then s &= " AND (t.CustomerID IN (SELECT d.CustomerID FROM DeliveryOrderInstruction d WHERE d.DeliveryInstID > 0" & _
                     fcnOrg(cmd, "d.OrganizationID") & fcnFlag(cmd, "d.DeliveryInstPrint", _FindPrint, "@Print") & _
-                    fcnFlag(cmd, "d.InvoiceDone", _FindDone, "@Done") & ")"
+                    fcnFlag(cmd, "d.InvoiceDone", _FindDone, "@Done") & ")" & _
+                    IIf(_FindDone = eBoolean.All, "", " OR t.CustomerID IN (SELECT i.CustomerID FROM CustomerInvoiceInstruction i WHERE i.InvoiceInstID > 0" & _
+                        fcnOrg(cmd, "i.OrganizationID") & fcnFlag(cmd, "i.CollectionDone", _FindDone, "@Done") & ")") & ")"
             Case 30 ' with invoices
                 If eKind = eList.Customer Then s &= " AND t.CustomerID IN (SELECT d.CustomerID FROM CustomerInvoiceInstruction d WHERE d.InvoiceInstID > 0" & _
                     fcnOrg(cmd, "d.OrganizationID") & fcnFlag(cmd, "d.CollectionDone", _FindDone, "@Done") & ")"

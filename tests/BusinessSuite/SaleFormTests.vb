@@ -49,4 +49,33 @@ Public Class SaleFormTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub CustomerInvoice_AnInvoicedNotCollectedInvoice_CanBePickedAgain()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("invoiceagain")
+        Dim iCustomerID, iInvoiceInstID As Integer
+        With clsEagle
+            .增客戶(MasterFormTests.fcnCompany(clsEagle, "Acme"), 0, ORG, 0, "", False, NONE)
+            iCustomerID = .piCustomerID
+            MasterFormTests.fcnScalar("INSERT INTO DeliveryOrderInstruction (CustomerID, InvoiceCusID, OrganizationID, DeliveryNo, DeliveryDate, DeliveryInstPrint, InvoiceDone) " & _
+                                      "VALUES (@ID, @ID, @Org, 'D1', @Date, 1, 1)", "@ID", iCustomerID, "@Org", ORG, "@Date", Today)
+            .新客戶發票指示(iCustomerID, 0, 1, ORG, "INV1", Today, Today.AddDays(30), 0, "", "", "", "", NONE)
+            iInvoiceInstID = .piInvoiceInstID
+            .更客戶發票指示總額_驗已收款(iInvoiceInstID, 100D, NONE)
+        End With
+
+        Dim frm As New frmCustomerInvoice
+        Dim iPickedCustomerID, iPickedInvoiceInstID As Integer
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          frm.fcbCustomerWithDeliveryUnCollect.SelectedValue = iCustomerID
+                                                                          iPickedCustomerID = CInt(frm.fcbCustomerWithDeliveryUnCollect.SelectedValue)
+                                                                          frm.fcbInvoiceNo.SelectedValue = iInvoiceInstID
+                                                                          iPickedInvoiceInstID = CInt(frm.fcbInvoiceNo.SelectedValue)
+                                                                          ' This invoice has no lines, which the form asks to remove on exit.
+                                                                          frm.fcbInvoiceNo.SelectedValue = 0
+                                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Equal(iCustomerID, iPickedCustomerID)
+        Assert.Equal(iInvoiceInstID, iPickedInvoiceInstID)
+    End Sub
+
 End Class
