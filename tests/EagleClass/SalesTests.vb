@@ -211,7 +211,7 @@ Public Class SalesTests
         Dim dtOrder As DataTable = CType(grdOrder.DataSet, DataSet).Tables("dtCustomerOrder_Price")
         Assert.Equal(1, dtOrder.Rows.Count)
         Assert.Equal("Acme Kowloon", dtOrder.Rows(0)("CompanyNameBranch"))
-        Assert.Equal("Widget W-1", dtOrder.Rows(0)("ProductNameNo"))
+        Assert.Equal("Widget (W-1)", dtOrder.Rows(0)("ProductNameNo"))
         Assert.Equal(6D, CDec(dtOrder.Rows(0)("OrderBalance")))
         For Each csColumn As DataGridColumnStyle In CType(grdOrder.TableStyles(0), DataGridTableStyle).GridColumnStyles
             Assert.True(dtOrder.Columns.Contains(csColumn.MappingName), csColumn.MappingName)

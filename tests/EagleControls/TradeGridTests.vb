@@ -163,7 +163,7 @@ Public Class TradeGridTests
             Assert.Equal(1, .RowCount)
             Assert.Equal(New String() {"INV-1"}, Column(grd, "InvoiceNo"))
             .TransferToVariable()
-            Assert.Equal("Bolt B-1", .psProductNameNo())
+            Assert.Equal("Bolt (B-1)", .psProductNameNo())
             Assert.Equal("CO-1", .psOrderNo)
             Assert.Equal(1, .piDeliveryInstID)
             Assert.Equal(20D, .pmInvoiceExtended)
