@@ -324,6 +324,15 @@ Public Class FieldComboBox
     End Sub
 
     ''' <summary>
+    ''' A name typed in full picks its entry when the box is left, as Text set by code does, so
+    ''' SelectedValue is the ID of the name shown.
+    ''' </summary>
+    Protected Overrides Sub OnLeave(ByVal e As System.EventArgs)
+        If Not IsBlank Then Text = Text
+        MyBase.OnLeave(e)
+    End Sub
+
+    ''' <summary>
     ''' A value is matched in the type of the list's value column, so a Short ID finds an Integer
     ''' value and the other way round.
     ''' </summary>
