@@ -213,8 +213,7 @@ Public Class CustomerInvoiceGrid
             dvCustomerInvoice.RowFilter = fcnRowFilter()
             dvCustomerInvoice.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvCustomerInvoice
-            Enabled = dvCustomerInvoice.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvCustomerInvoice)
 
         Catch ex As Exception
             ' Shown, not thrown; the grid keeps its previous rows when the fill fails.
@@ -432,8 +431,7 @@ Public Class CustomerInvoiceGrid
         dvCustomerInvoice.RowFilter = fcnRowFilter()
         dvCustomerInvoice.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvCustomerInvoice
-        Enabled = dvCustomerInvoice.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-        If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+        sbrNoFocusWhenEmpty(Me, dvCustomerInvoice)
     End Sub
 
     ''' <summary>

@@ -306,8 +306,7 @@ Public Class CustomerOrderGrid
             dvCustomerOrder = New DataView(dsCustomerOrder.Tables("dtCustomerOrder_Price"))
             dvCustomerOrder.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             Me.DataSource = dvCustomerOrder
-            Enabled = dvCustomerOrder.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvCustomerOrder)
         Catch errSQL
             ' On a failed query the message is shown and nothing is rethrown; the old rows are
             ' already cleared.
@@ -470,8 +469,7 @@ Public Class CustomerOrderGrid
         dvCustomerOrder.RowFilter = vsFilterOrderInstID & vsFilterCategoryID & vsFilterProductNameNo & vsFilterOrderNo & vsFilterOfferInstID
         dvCustomerOrder.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvCustomerOrder
-        Enabled = dvCustomerOrder.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-        If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+        sbrNoFocusWhenEmpty(Me, dvCustomerOrder)
     End Sub
     ''' <summary>
     ''' 0 fetches rows with OrderInstID above 0, the default set in the constructor. -2 fetches only

@@ -282,8 +282,7 @@ Public Class DeliveryOrderGrid
             ' again.
             dvDeliveryOrder.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             Me.DataSource = dvDeliveryOrder
-            Enabled = dvDeliveryOrder.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvDeliveryOrder)
 
         Catch ex As Exception
             ' Errors are shown to the user and not rethrown, so LoadDeliveryOrder returns normally
@@ -455,8 +454,7 @@ Public Class DeliveryOrderGrid
             & vsFilterProductID & vsFilterProductNameNo
         dvDeliveryOrder.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvDeliveryOrder
-        Enabled = dvDeliveryOrder.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-        If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+        sbrNoFocusWhenEmpty(Me, dvDeliveryOrder)
     End Sub
 
     ''' <summary>

@@ -235,8 +235,7 @@ Public Class DepartmentGrid
             dvDepartment = New System.Data.DataView(dsDepartment.Tables("dtDepartment"))
             dvDepartment.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvDepartment
-            Enabled = dvDepartment.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvDepartment)
 
         Catch ex    ' 例外・エラー発生時の処理
             MsgBox(ex.Message)

@@ -199,8 +199,7 @@ Public Class EmployeeGrid
             dvEmployee = New DataView(dsEmployee.Tables("dtEmployee_Person_Communication"))
             dvEmployee.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvEmployee
-            Enabled = dvEmployee.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvEmployee)
 
         Catch ex As Exception
             ' Shown, not thrown; the grid keeps its previous rows when the fill fails.
@@ -388,8 +387,7 @@ Public Class EmployeeGrid
         dvEmployee.RowFilter = sFilter
         dvEmployee.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvEmployee
-        Enabled = dvEmployee.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-        If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+        sbrNoFocusWhenEmpty(Me, dvEmployee)
     End Sub
 
     Public WriteOnly Property ViewByCountryID() As Short

@@ -178,8 +178,7 @@ Public Class FieldGrid
             dvField = New DataView(dsField.Tables("dtField"))
             dvField.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             Me.DataSource = dvField
-            Enabled = dvField.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvField)
 
         Catch ex As Exception
             ' Errors are shown to the user, not raised, so the caller gets no exception and the

@@ -189,8 +189,7 @@ Public Class HelpTipGrid
             dvHelpTip = New System.Data.DataView(dsHelpTip.Tables("dtHelpTip"))
             dvHelpTip.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvHelpTip
-            Enabled = dvHelpTip.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvHelpTip)
         Catch vException
             ' Errors are shown to the user and not rethrown. RowCount changes only after a
             ' successful fill.
@@ -247,8 +246,7 @@ Public Class HelpTipGrid
         dvHelpTip.RowFilter = vsFilterFormID & vsFilterFormTypeID & vsFilterControlName
         dvHelpTip.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvHelpTip
-        Enabled = dvHelpTip.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-        If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+        sbrNoFocusWhenEmpty(Me, dvHelpTip)
     End Sub
 
 #End Region

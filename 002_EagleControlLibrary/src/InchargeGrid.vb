@@ -166,8 +166,7 @@ Public Class InchargeGrid
             dvIncharge = New DataView(dsIncharge.Tables("dtIncharge_Person_Communication"))
             dvIncharge.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvIncharge
-            Enabled = dvIncharge.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvIncharge)
 
         Catch ex As Exception
             ' Shown, not thrown; the grid keeps its previous rows when the fill fails.

@@ -182,8 +182,7 @@ Public Class InvoiceCollectionGrid
             dvInvoiceCollection.RowFilter = fcnRowFilter()
             dvInvoiceCollection.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvInvoiceCollection
-            Enabled = dvInvoiceCollection.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvInvoiceCollection)
 
         Catch ex As Exception
             ' Shown, not thrown; the grid keeps its previous rows when the fill fails.
@@ -371,8 +370,7 @@ Public Class InvoiceCollectionGrid
         dvInvoiceCollection.RowFilter = fcnRowFilter()
         dvInvoiceCollection.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvInvoiceCollection
-        Enabled = dvInvoiceCollection.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-        If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+        sbrNoFocusWhenEmpty(Me, dvInvoiceCollection)
     End Sub
 
 #End Region

@@ -183,8 +183,7 @@ Public Class LanguageGrid
             dvLanguage = New System.Data.DataView(dsLanguage.Tables("dtLanguage"))
             dvLanguage.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvLanguage
-            Enabled = dvLanguage.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvLanguage)
         Catch vException
             MsgBox(vException.Message)
         Finally
@@ -239,8 +238,7 @@ Public Class LanguageGrid
         dvLanguage.RowFilter = vsFilterClassName & vsFilterControlType & vsFilterControlName & vsFilterEnglish
         dvLanguage.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvLanguage
-        Enabled = dvLanguage.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-        If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+        sbrNoFocusWhenEmpty(Me, dvLanguage)
     End Sub
 #End Region
 

@@ -285,8 +285,7 @@ Public Class MaterialCostGrid
             dvMaterialCost = New DataView(dsMaterialCost.Tables("dtMaterial_Cost_Warehouse"))
             dvMaterialCost.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvMaterialCost
-            Enabled = dvMaterialCost.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvMaterialCost)
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -404,8 +403,7 @@ Public Class MaterialCostGrid
           + vsFilterMaterialNameNo
         dvMaterialCost.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvMaterialCost
-        Enabled = dvMaterialCost.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-        If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+        sbrNoFocusWhenEmpty(Me, dvMaterialCost)
     End Sub
 
     'Find By Criteria

@@ -97,8 +97,7 @@ Partial Public Class MaterialReceiveGrid
             dvMaterialReceive = New DataView(dsMaterialReceive.Tables("dtMaterialReceive_PurchaseOrder"))
             dvMaterialReceive.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             Me.DataSource = dvMaterialReceive
-            Enabled = dvMaterialReceive.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvMaterialReceive)
         Catch e As Exception
             ' When Fill fails, the DataSet has already been cleared, and iRowCount and DataSource
             ' are not updated.
@@ -286,8 +285,7 @@ Partial Public Class MaterialReceiveGrid
                 & vsFilterCategoryID & vsFilterMaterialID & vsFilterMaterialNameNo
         dvMaterialReceive.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvMaterialReceive
-        Enabled = dvMaterialReceive.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-        If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+        sbrNoFocusWhenEmpty(Me, dvMaterialReceive)
 
     End Sub
 

@@ -223,8 +223,7 @@ Partial Public Class PersonGrid
             dvPerson = New DataView(dsPerson.Tables("dtPerson_Communication"))
             dvPerson.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             Me.DataSource = dvPerson
-            Enabled = dvPerson.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvPerson)
 
         Catch e As Exception
             ' Errors are shown to the user and not rethrown. When the fill fails, the grid keeps
@@ -359,8 +358,7 @@ Partial Public Class PersonGrid
         dvPerson.RowFilter = vsFilterGenderID & vsFilterFullName & vsFilterCountryID & vsFilterStateID
         dvPerson.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvPerson
-        Enabled = dvPerson.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-        If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+        sbrNoFocusWhenEmpty(Me, dvPerson)
     End Sub
 
     ''' <summary>

@@ -179,8 +179,7 @@ Public Class PositionGrid
             dvPosition = New DataView(dsPosition.Tables("dtJobPosition_Department_Title"))
             dvPosition.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvPosition
-            Enabled = dvPosition.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvPosition)
 
         Catch ex As Exception
             ' Shown, not thrown; the grid keeps its previous rows when the fill fails.

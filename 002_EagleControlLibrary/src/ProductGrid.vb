@@ -172,8 +172,7 @@ Public Class ProductGrid
             dvProduct = New DataView(dsProduct.Tables("dtProduct_Item"))
             dvProduct.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvProduct
-            Enabled = dvProduct.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvProduct)
 
         Catch ex As Exception
             ' Shown, not thrown; the grid keeps its previous rows when the fill fails.
@@ -302,8 +301,7 @@ Public Class ProductGrid
         dvProduct.RowFilter = sFilter
         dvProduct.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvProduct
-        Enabled = dvProduct.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-        If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+        sbrNoFocusWhenEmpty(Me, dvProduct)
     End Sub
 
     Public WriteOnly Property ViewByCategoryID() As Short

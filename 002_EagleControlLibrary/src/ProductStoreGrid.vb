@@ -196,8 +196,7 @@ Public Class ProductStoreGrid
             dvProductStore = New DataView(dsProductStore.Tables("dtProductStore_Product"))
             dvProductStore.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             Me.DataSource = dvProductStore
-            Enabled = dvProductStore.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvProductStore)
         Catch eProductStore As Exception
             MsgBox(eProductStore.Message)
         End Try
@@ -305,8 +304,7 @@ Public Class ProductStoreGrid
         dvProductStore.RowFilter = vsFilterCategoryID & vsFilterProductID & vsFilterProductNameNo & vsFilterProductStoreReference
         dvProductStore.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvProductStore
-        Enabled = dvProductStore.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-        If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+        sbrNoFocusWhenEmpty(Me, dvProductStore)
     End Sub
 
     Dim _FindOrLastRecord As Boolean = False

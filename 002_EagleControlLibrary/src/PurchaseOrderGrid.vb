@@ -288,8 +288,7 @@ Public Class PurchaseOrderGrid
             dvPurchaseOrder = New DataView(dsPurchaseOrder.Tables("dtPurchaseOrder_Cost"))
             dvPurchaseOrder.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvPurchaseOrder
-            Enabled = dvPurchaseOrder.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvPurchaseOrder)
         Catch ex As Exception
             ' Any load error, including a failed connection, ends in a message box and is not
             ' passed to the caller.
@@ -811,8 +810,7 @@ Public Class PurchaseOrderGrid
         dvPurchaseOrder.RowFilter = vsFilterPurchaseInstID & vsFilterCategoryID & vsFilterMaterialNameNo & vsFilterPurchaseNo
         dvPurchaseOrder.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvPurchaseOrder
-        Enabled = dvPurchaseOrder.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-        If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+        sbrNoFocusWhenEmpty(Me, dvPurchaseOrder)
     End Sub
 
     Private vsFilterPurchaseInstID As String

@@ -159,8 +159,7 @@ Public Class UserGrid
             dvUser = New DataView(dsUser.Tables("dtUser"))
             dvUser.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             DataSource = dvUser
-            Enabled = dvUser.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvUser)
         Catch ex
             MsgBox(ex.Message)
         Finally
@@ -353,8 +352,7 @@ Public Class UserGrid
         dvUser.RowFilter = vsFilterPersonID & vsFilterFullName
         dvUser.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         DataSource = dvUser
-        Enabled = dvUser.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-        If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+        sbrNoFocusWhenEmpty(Me, dvUser)
     End Sub
     Public WriteOnly Property ViewByPersonID() As Integer
         Set(ByVal Value As Integer)

@@ -691,8 +691,7 @@ Public Class WarehouseGrid
             dvWarehouse = New DataView(dsWarehouse.Tables("dtWarehouse_Material"))
             dvWarehouse.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
             Me.DataSource = dvWarehouse
-            Enabled = dvWarehouse.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-            If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+            sbrNoFocusWhenEmpty(Me, dvWarehouse)
         Catch ex As Exception
             ' On failure the message is shown and RowCount and DataSource keep their previous
             ' values.
@@ -782,8 +781,7 @@ Public Class WarehouseGrid
 
         dvWarehouse.AllowNew = False    ' no new row: Mono's DataGrid cannot take the focus over an empty list that allows one
         Me.DataSource = dvWarehouse
-        Enabled = dvWarehouse.Count > 0    ' no focus on an empty list: Mono's DataGrid, whose current cell stays on a row 0 that is not there, ends the program on a key
-        If ContainsFocus AndAlso Not Enabled Then FindForm.SelectNextControl(Me, True, True, True, True)    ' the focus goes on: Mono leaves it on the disabled grid's hidden cell editor
+        sbrNoFocusWhenEmpty(Me, dvWarehouse)
     End Sub
 
     ReadOnly Property NotLoadDataSet() As Boolean
