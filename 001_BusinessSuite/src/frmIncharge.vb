@@ -185,7 +185,7 @@ Public Class frmIncharge
     Private Sub General_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGivenName.TextChanged, txtSurname.TextChanged, _
     txtIdentityNo.TextChanged, txtInchargeNote.TextChanged, chkDisconIncharge.CheckedChanged, txtPhoneNo.TextChanged, txtHandphone.TextChanged, _
     txtFaxNo.TextChanged, txtEmail.TextChanged, fcbSaluteName.TextChanged, fcbGenderName.SelectedIndexChanged, _
-    fcbDepartmentName.SelectedIndexChanged, fcbTitleName.SelectedIndexChanged
+    fcbDepartmentName.SelectedIndexChanged, fcbTitleName.TextChanged
         If bNotInitialize And Not bReset And Not bToTextSub Then bDataChanged = True
     End Sub
 
@@ -309,7 +309,7 @@ Public Class frmIncharge
 
     ''' <summary>
     ''' A new person in charge gets the company's address with the numbers typed here, in a
-    ''' communication record of its own. The salute typed is added to the list first.
+    ''' communication record of its own. The salute and title typed are added to the lists first.
     ''' </summary>
     Private Sub batSupportAdd()
         bErrorCaught = False
@@ -320,6 +320,13 @@ Public Class frmIncharge
                 clsEagle.增尊稱(.Text, EagleClass.ePOP.SYSTEM)
                 If clsEagle.pbSuccess Then .LoadDataSet()
                 .SelectedValue = clsEagle.piSaluteID
+            End With
+
+            With fcbTitleName
+                sSupportName = "Title"
+                clsEagle.增頭銜名稱(.Text, EagleClass.ePOP.SYSTEM)
+                If clsEagle.pbSuccess Then .LoadDataSet()
+                .SelectedValue = clsEagle.piTitleID
             End With
 
             sSupportName = "Communication"

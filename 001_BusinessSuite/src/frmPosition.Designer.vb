@@ -142,7 +142,7 @@ Partial Class frmPosition
         '
         'fcbTitleName
         '
-        Me.fcbTitleName.AllowEdit = EagleControlLibrary.FieldComboBox.eEditable.NotEditable
+        Me.fcbTitleName.AllowEdit = EagleControlLibrary.FieldComboBox.eEditable.Editable
         Me.fcbTitleName.Location = New System.Drawing.Point(8, 72)
         Me.fcbTitleName.Name = "fcbTitleName"
         Me.fcbTitleName.Size = New System.Drawing.Size(232, 21)

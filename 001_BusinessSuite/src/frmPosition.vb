@@ -176,7 +176,7 @@ Public Class frmPosition
 #Region " 改動 "
 
     Private Sub Mandate_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles fcbDepartmentName.SelectedIndexChanged, _
-    fcbTitleName.SelectedIndexChanged, dtePositionWEFrom.ValueChanged
+    fcbTitleName.TextChanged, dtePositionWEFrom.ValueChanged
         If bNotInitialize And Not bReset And Not bToTextSub Then
             bDataChanged = True
             sbrDataGuard()
@@ -316,6 +316,15 @@ Public Class frmPosition
         End With
     End Sub
 
+    ''' <summary>The title typed is added to the list first; its ID is selected either way.</summary>
+    Private Sub batSupportAdd()
+        With fcbTitleName
+            clsEagle.增頭銜名稱(.Text, EagleClass.ePOP.SYSTEM)
+            If clsEagle.pbSuccess Then .LoadDataSet()
+            .SelectedValue = clsEagle.piTitleID
+        End With
+    End Sub
+
     Private Sub batReset()
         bReset = True
         iPositionID = 0
@@ -344,6 +353,7 @@ Public Class frmPosition
     End Sub
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
+        batSupportAdd()
         ' The current position, if any, becomes old and ends the day the new one starts.
         clsEagle.增職位(riEmployeeID, CShort(fcbDepartmentName.SelectedValue), CShort(fcbTitleName.SelectedValue), _
                         dtePositionWEFrom.Value.Date, txtPositionNote.Text, EagleClass.ePOP.ALL)
@@ -358,6 +368,7 @@ Public Class frmPosition
     End Sub
 
     Private Sub btnCorrect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCorrect.Click
+        batSupportAdd()
         clsEagle.改職位(iPositionID, CShort(fcbDepartmentName.SelectedValue), CShort(fcbTitleName.SelectedValue), _
                         dtePositionWEFrom.Value.Date, txtPositionNote.Text, EagleClass.ePOP.ALL)
         If clsEagle.pbSuccess Then

@@ -182,6 +182,10 @@ Partial Public Class EagleClass
         piSaluteID = CShort(fcnMasAddName(ePopMessage, "增尊稱", "Salute", "SaluteID", "SaluteName", sSaluteName))
     End Sub
 
+    Public Sub 增頭銜名稱(ByVal sTitleName As String, ByVal ePopMessage As ePOP)
+        piTitleID = CShort(fcnMasAddName(ePopMessage, "增頭銜名稱", "Title", "TitleID", "TitleName", sTitleName))
+    End Sub
+
     Public Sub 增戶口類別名稱(ByVal sAccountTypeName As String, ByVal ePopMessage As ePOP)
         piAccountTypeID = CShort(fcnMasAddName(ePopMessage, "增戶口類別名稱", "AccountType", "AccountTypeID", "AccountTypeName", sAccountTypeName))
     End Sub

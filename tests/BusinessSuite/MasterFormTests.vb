@@ -118,12 +118,6 @@ Public Class MasterFormTests
         Return CShort(fcnScalar("SELECT DepartmentID FROM Department WHERE DepartmentName = @Name", "@Name", sName))
     End Function
 
-    ''' <summary>A job title (EagleClass has no member that adds one); returns its ID.</summary>
-    Private Shared Function fcnTitle(ByVal sName As String) As Short
-        fcnScalar("INSERT INTO Title (TitleName) VALUES (@Name)", "@Name", sName)
-        Return CShort(fcnScalar("SELECT TitleID FROM Title WHERE TitleName = @Name", "@Name", sName))
-    End Function
-
 #End Region
 
     <Fact>
@@ -132,8 +126,6 @@ Public Class MasterFormTests
         Dim iCompanyID As Integer = fcnCompany(clsEagle, "Acme")
         Dim iCompanyCmmID As Integer = clsEagle.piCommunicationID
         Dim iSales As Short = fcnDepartment(clsEagle, "Sales")
-        Dim iManager As Short = fcnTitle("Manager")
-        Dim iDirector As Short = fcnTitle("Director")
 
         Dim frm As New frmIncharge With {.riCompanyID = iCompanyID, .riCompanyCmmID = iCompanyCmmID}
         Dim alOpened As List(Of String) = fcnRun(frm, Sub()
@@ -141,10 +133,10 @@ Public Class MasterFormTests
                                                           frm.fcbGenderName.SelectedValue = 1
                                                           frm.txtFullName.Text = "Tan Ah Kow"
                                                           frm.fcbDepartmentName.SelectedValue = iSales
-                                                          frm.fcbTitleName.SelectedValue = iManager
+                                                          frm.fcbTitleName.Text = "Manager"
                                                           frm.txtHandphone.Text = "012-345"
                                                           frm.btnAdd.PerformClick()
-                                                          frm.fcbTitleName.SelectedValue = iDirector
+                                                          frm.fcbTitleName.Text = "Director"
                                                           frm.btnCorrect.PerformClick()
                                                       End Sub)
         Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
@@ -152,7 +144,9 @@ Public Class MasterFormTests
         Dim iInchargeID As Integer = CInt(fcnScalar("SELECT InchargeID FROM Incharge WHERE CompanyID = @ID", "@ID", iCompanyID))
         With clsEagle
             .讀負責人(iInchargeID)
-            Assert.Equal(iDirector, .piTitleID)
+            ' The titles typed are added to the list.
+            Assert.Equal(CShort(fcnScalar("SELECT TitleID FROM Title WHERE TitleName = 'Director'")), .piTitleID)
+            Assert.Equal(2, CInt(fcnScalar("SELECT COUNT(*) FROM Title")))
             Assert.Equal(iSales, .piDepartmentID)
             .讀人物(CInt(fcnScalar("SELECT PersonID FROM Incharge WHERE InchargeID = @ID", "@ID", iInchargeID)))
             Assert.Equal("Tan Ah Kow", .psFullName)
@@ -165,12 +159,10 @@ Public Class MasterFormTests
     End Sub
 
     <Fact>
-    Public Sub Position_ANewPositionEndsTheCurrentOne()
+    Public Sub Position_ATypedTitleIsAddedAndCorrected_ANewPositionEndsTheCurrentOne()
         Dim clsEagle As EagleClass = fcnNewDatabase("position")
         Dim iSales As Short = fcnDepartment(clsEagle, "Sales")
         Dim iStore As Short = fcnDepartment(clsEagle, "Store")
-        Dim iClerk As Short = fcnTitle("Clerk")
-        Dim iKeeper As Short = fcnTitle("Store Keeper")
         Dim yJoin As Date = Today.AddDays(-30)
         With clsEagle
             .增人物(fcnCommunication(clsEagle, "2 Jalan Dua"), 0, 1, "Ali", "", "", "", "", False, NONE)
@@ -179,25 +171,33 @@ Public Class MasterFormTests
         Dim iEmployeeID As Integer = clsEagle.piEmployeeID
 
         Dim frm As New frmPosition With {.riEmployeeID = iEmployeeID, .ryDateJoin = yJoin}
+        Dim bAddWithoutTitle As Boolean = True
         Dim alOpened As List(Of String) = fcnRun(frm, Sub()
                                                           frm.fcbDepartmentName.SelectedValue = iSales
-                                                          frm.fcbTitleName.SelectedValue = iClerk
+                                                          frm.fcbTitleName.Text = "Manager"
                                                           frm.dtePositionWEFrom.Value = Today.AddDays(-10)
                                                           frm.btnAdd.PerformClick()
+                                                          frm.fcbTitleName.Text = "Director"
+                                                          frm.btnCorrect.PerformClick()
+                                                          ' A new position from today is refused while it has no title.
                                                           frm.btnNext.PerformClick()
+                                                          bAddWithoutTitle = frm.btnAdd.Enabled
                                                           frm.fcbDepartmentName.SelectedValue = iStore
-                                                          frm.fcbTitleName.SelectedValue = iKeeper
+                                                          frm.fcbTitleName.Text = "Store Keeper"
                                                           frm.dtePositionWEFrom.Value = Today
                                                           frm.btnAdd.PerformClick()
                                                       End Sub)
         Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.False(bAddWithoutTitle)
+        ' The titles typed are added to the list; the position corrected keeps the last one.
+        Assert.Equal(3, CInt(fcnScalar("SELECT COUNT(*) FROM Title WHERE TitleName IN ('Manager', 'Director', 'Store Keeper')")))
         Assert.Equal(2, CInt(fcnScalar("SELECT COUNT(*) FROM JobPosition WHERE EmployeeID = @ID", "@ID", iEmployeeID)))
         With clsEagle
-            .讀職位(CInt(fcnScalar("SELECT PositionID FROM JobPosition WHERE TitleID = @ID", "@ID", iClerk)))
+            .讀職位(CInt(fcnScalar("SELECT j.PositionID FROM JobPosition j JOIN Title t ON j.TitleID = t.TitleID WHERE t.TitleName = 'Director'")))
             Assert.True(.pbOldPosition)
             Assert.Equal(Today.AddDays(-10), .pyPositionWEFrom.Date)
             Assert.Equal(Today, .pyPositionWETill.Date)
-            .讀職位(CInt(fcnScalar("SELECT PositionID FROM JobPosition WHERE TitleID = @ID", "@ID", iKeeper)))
+            .讀職位(CInt(fcnScalar("SELECT j.PositionID FROM JobPosition j JOIN Title t ON j.TitleID = t.TitleID WHERE t.TitleName = 'Store Keeper'")))
             Assert.False(.pbOldPosition)
             Assert.Equal(iStore, .piDepartmentID)
         End With
