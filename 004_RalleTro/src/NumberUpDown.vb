@@ -20,6 +20,14 @@ Public Class NumberUpDown
         Me.ThousandsSeparator = True
     End Sub
 
+    ' ChangingText ends once the text is written, as in .NET. Mono ends it only in TextChanged, which
+    ' the same text written again does not raise, and would take the next change (ResetText before
+    ' Value) for its own, leaving the box blank.
+    Protected Overrides Sub UpdateEditText()
+        MyBase.UpdateEditText()
+        ChangingText = False
+    End Sub
+
 #Region "________________________ IsNumber, NotNumber ______________________"
     '______________________ NotNumber ______________________
     ' Return numeric Number is Digit or not

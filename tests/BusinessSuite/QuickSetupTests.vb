@@ -101,4 +101,38 @@ Public Class QuickSetupTests
         Assert.Equal("Local currency: US Dollar (USD)", sLocal)
     End Sub
 
+    <Fact>
+    Public Sub OrganizationEditor_CorrectsTheBranch_RightAfterAdd_AndAfterAClickOnItsRow()
+        AdministrationTests.fcnQuickSetupAndLogin()
+
+        Dim frm As New frmOrganization
+        Dim abCorrect As New List(Of Boolean)
+        Dim asBranch As New List(Of String)
+        Dim actCorrect As Action(Of String) = Sub(sBranch)
+                                                  frm.dcbOrganizationBranch.Text = sBranch
+                                                  abCorrect.Add(frm.btnCorrect.Enabled)
+                                                  frm.btnCorrect.PerformClick()
+                                                  asBranch.Add(CStr(MasterFormTests.fcnScalar("SELECT CompanyBranch FROM Company WHERE CompanyName = 'Beta Branch Ltd'")))
+                                              End Sub
+        AdministrationTests.fcnRun(Sub() MasterFormTests.fcnRun(frm, Sub()
+            frm.btnNext.PerformClick()
+            frm.txtOrganizationCode.Text = "BB01"
+            frm.dcbOrganizationName.Text = "Beta Branch Ltd"
+            frm.dcbOrganizationBranch.Text = "North Office"
+            frm.txtPlace.Text = "2 Hill Street"
+            frm.btnAdd.PerformClick()
+            actCorrect("North Branch")
+            ' A click on the organization's row (the current one), as Mono's message loop hands it on.
+            Dim rctRow As Rectangle = frm.grdOrganization.GetCellBounds(frm.grdOrganization.CurrentRowIndex, 0)
+            Dim ptrPoint As New IntPtr((rctRow.Top + 2) << 16 Or (rctRow.Left + 2))
+            frm.grdOrganization.WindowTarget.OnMessage(Message.Create(frm.grdOrganization.Handle, &H201, New IntPtr(1), ptrPoint))
+            frm.grdOrganization.WindowTarget.OnMessage(Message.Create(frm.grdOrganization.Handle, &H202, IntPtr.Zero, ptrPoint))
+            Application.DoEvents()
+            actCorrect("South Branch")
+        End Sub), "OK")
+
+        Assert.Equal(New Boolean() {True, True}, abCorrect.ToArray())
+        Assert.Equal(New String() {"North Branch", "South Branch"}, asBranch.ToArray())
+    End Sub
+
 End Class
