@@ -372,6 +372,9 @@ Partial Public Class EagleClass
         Try
             Dim dtOption As DataTable = fcnDataTable("SELECT OrganizationID, OptionValue FROM OptionSetting WHERE OptionName = @OptionName AND (OrganizationID = @OrganizationID OR OrganizationID = 0) ORDER BY OrganizationID DESC", _
                                                      "@OptionName", sOptionName, "@OrganizationID", iOrganizationID)
+            ' The date format's default (the culture's short date) is kept as ""; the forms set it as a
+            ' date box's CustomFormat, which Mono's DateTimePicker draws as nothing, so it is given as the pattern.
+            If sOptionName = "dfbDateFormat" AndAlso (dtOption.Rows.Count = 0 OrElse CStr(fcnValue(dtOption.Rows(0)("OptionValue"), "")) = "") Then Return Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern
             If dtOption.Rows.Count = 0 Then Return ""
             Return CStr(fcnValue(dtOption.Rows(0)("OptionValue"), ""))
         Catch ex As Exception

@@ -78,4 +78,15 @@ Public Class SaleFormTests
         Assert.Equal(iInvoiceInstID, iPickedInvoiceInstID)
     End Sub
 
+    <Fact>
+    Public Sub ProductSale_UnderTheDefaultDateFormat_ShowsTodayInTheSaleDate()
+        MasterFormTests.fcnNewDatabase("saledate")
+
+        Dim frm As New frmProductSale
+        Dim sSaleDate As String = Nothing
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub() sSaleDate = frm.dteSaleDate.Text)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Equal(Today.ToShortDateString, sSaleDate)
+    End Sub
+
 End Class
