@@ -171,6 +171,28 @@ Public Class AdministrationTests
         Assert.True(fcnLogin(sUser, "Changed#456").rbAuthenticated)
     End Sub
 
+    <Fact>
+    Public Sub UserList_PrintsTheUsersLevels_AndTheFormsLevels_ByName()
+        Dim oOrg As FormData = FormData.NewOrganization("userlist")
+        FormData.sbrSignInAs("sa", StandIn.SaPassword)
+        mdiBusinessSuite.PARAMETER_PATH = Path.Combine(Path.GetTempPath(), oOrg.Database & "-Parameter.bin")
+
+        Dim frm As New frmUserList
+        Dim sUserPage As String = Nothing, sLevelPage As String = Nothing
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          frm.btnPreview.PerformClick()
+                                                                          sUserPage = ListFormTests.fcnPage(frm.crvReportViewer)
+                                                                          frm.radAccessLevel.Checked = True
+                                                                          frm.btnPreview.PerformClick()
+                                                                          sLevelPage = ListFormTests.fcnPage(frm.crvReportViewer)
+                                                                      End Sub)
+        File.Delete(mdiBusinessSuite.PARAMETER_PATH)
+
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Matches("(?m)^" & FormData.ADMIN_NAME & "(\s+Administration){6}", sUserPage)
+        Assert.Matches("(?m)^Change Password(\s+Query){6}", sLevelPage)
+    End Sub
+
 #Region "Form run and data"
 
     ''' <summary>

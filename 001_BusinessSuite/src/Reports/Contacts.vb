@@ -349,12 +349,16 @@ Public Class lsUserAccess : Inherits EagleReport
     Public Sub New()
         AddTable("UserLevel", "", False, "UserAccess")
         AddTable("Person", "{UserLevel.PersonID} = {Person.PersonID}")
+        ' Each module's level by the name the User Editor shows (AccessLevel); 0, no level, prints blank.
+        For Each sModule As String In New String() {"Purchasing", "Invoicing", "Warehousing", "ProductSale", "FinanceTool", "Contact"}
+            AddTable(sModule & "Level", "{UserLevel." & sModule & "} = {" & sModule & "Level.AccessID}", True, "AccessLevel")
+        Next
         AddSort("{Person.FullName}")
         sbrAddListHeader()
         sbrAddColumns(720, "FullName|Name|{Person.FullName}|2400", "UserName|User Name|{Person.UserName}|1440", _
-            "Purchasing|Purchasing|{UserLevel.Purchasing}|1080", "Invoicing|Invoicing|{UserLevel.Invoicing}|1080", _
-            "Warehousing|Warehousing|{UserLevel.Warehousing}|1080", "ProductSale|Product Sale|{UserLevel.ProductSale}|1080", _
-            "FinanceTool|Finance Tool|{UserLevel.FinanceTool}|1080", "Contact|Contact|{UserLevel.Contact}|1080", _
+            "Purchasing|Purchasing|{PurchasingLevel.UserLevel}|1080", "Invoicing|Invoicing|{InvoicingLevel.UserLevel}|1080", _
+            "Warehousing|Warehousing|{WarehousingLevel.UserLevel}|1080", "ProductSale|Product Sale|{ProductSaleLevel.UserLevel}|1080", _
+            "FinanceTool|Finance Tool|{FinanceToolLevel.UserLevel}|1080", "Contact|Contact|{ContactLevel.UserLevel}|1080", _
             "IsGlobal|Global|{UserLevel.IsGlobal}|720")
         sbrAddPageFooter()
     End Sub
@@ -364,13 +368,17 @@ End Class
 Public Class lsAccessLevel : Inherits EagleReport
     Public Sub New()
         AddTable("Form")
+        ' Each module's level by name, as in lsUserAccess; 0 prints blank.
+        For Each sModule As String In New String() {"Purchasing", "Invoicing", "Warehousing", "ProductSale", "FinanceTool", "Contact"}
+            AddTable(sModule & "Level", "{Form." & sModule & "} = {" & sModule & "Level.AccessID}", True, "AccessLevel")
+        Next
         AddSort("{Form.FormTypeID}")
         AddSort("{Form.MenuText}")
         sbrAddListHeader()
         sbrAddColumns(720, "MenuText|Menu|{Form.MenuText}|3120", _
-            "Purchasing|Purchasing|{Form.Purchasing}|1080", "Invoicing|Invoicing|{Form.Invoicing}|1080", _
-            "Warehousing|Warehousing|{Form.Warehousing}|1080", "ProductSale|Product Sale|{Form.ProductSale}|1080", _
-            "FinanceTool|Finance Tool|{Form.FinanceTool}|1080", "Contact|Contact|{Form.Contact}|1080", _
+            "Purchasing|Purchasing|{PurchasingLevel.UserLevel}|1080", "Invoicing|Invoicing|{InvoicingLevel.UserLevel}|1080", _
+            "Warehousing|Warehousing|{WarehousingLevel.UserLevel}|1080", "ProductSale|Product Sale|{ProductSaleLevel.UserLevel}|1080", _
+            "FinanceTool|Finance Tool|{FinanceToolLevel.UserLevel}|1080", "Contact|Contact|{ContactLevel.UserLevel}|1080", _
             "IsGlobal|Global|{Form.IsGlobal}|720")
         sbrAddPageFooter()
     End Sub
