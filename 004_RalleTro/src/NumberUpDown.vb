@@ -18,6 +18,11 @@ Public Class NumberUpDown
         ' With the separator on, Text reads like "1,234". IsNumeric and CDec read it with the
         ' current culture.
         Me.ThousandsSeparator = True
+        ' Mono docks the edit box (Fill) before its spinner (Right), so the right-aligned text lay under the
+        ' spinner; in front, the edit box docks last, beside it.
+        For Each ctl As Control In Controls
+            If TypeOf ctl Is TextBox Then ctl.BringToFront()
+        Next
     End Sub
 
     ' ChangingText ends once the text is written, as in .NET. Mono ends it only in TextChanged, which

@@ -41,6 +41,19 @@ Namespace RalleTro
         End Sub
 
         <Fact>
+        Public Sub NumberUpDown_ShowsItsRightAlignedValueBesideItsSpinner()
+            Using frm As New Form, nud As New NumberUpDown With {.Width = 120, .Value = 42}
+                frm.Controls.Add(nud)
+                frm.Show()
+                Application.DoEvents()
+                Dim ctlEdit As Control = nud.Controls.Cast(Of Control).First(Function(ctl) TypeOf ctl Is TextBox)
+                Dim ctlSpinner As Control = nud.Controls.Cast(Of Control).First(Function(ctl) ctl IsNot ctlEdit)
+                Assert.Equal("42", ctlEdit.Text)
+                Assert.True(ctlEdit.Right <= ctlSpinner.Left, ctlEdit.Bounds.ToString & " lies under the spinner " & ctlSpinner.Bounds.ToString)
+            End Using
+        End Sub
+
+        <Fact>
         Public Sub PeriodComboBox_GivesFirstAndLastDayOfChosenPeriod()
             Using pcb As New PeriodComboBox
                 pcb.LoadPeriod()
