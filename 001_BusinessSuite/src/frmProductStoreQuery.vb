@@ -106,7 +106,7 @@ Public Class frmProductStoreQuery
             .ProductQuantityFormat = sProductQuantityFormat
             .DateFormat = sDateFormat
             .FindByORGANIZATION_ID = ORGANIZATION_ID
-            .FindByOldRecord = EagleControlLibrary.ProductStoreGrid.eBoolean.Yes
+            .FindByOldRecord = EagleControlLibrary.ProductStoreGrid.eBoolean.No
             .FindFromProductStoreDate = clsNebula.取時期之開始日(DATA_PERIOD)
             .FindTillProductStoreDate = clsNebula.取時期之結束日(DATA_PERIOD)
             .CaptionText = clsEagle.譯句子("Product Stock: ")

@@ -261,7 +261,7 @@ Public Class MasterFormTests
     End Sub
 
     <Fact>
-    Public Sub ProductStore_InTenThenOutFourLeavesSix()
+    Public Sub ProductStore_InTenThenOutFourLeavesSix_WhichProductStoreQueryShowsAsTheStock()
         Dim clsEagle As EagleClass = fcnNewDatabase("productstore")
         With clsEagle
             .增單位("box", "box", NONE)
@@ -281,6 +281,16 @@ Public Class MasterFormTests
         Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
         Assert.Equal(2, CInt(fcnScalar("SELECT COUNT(*) FROM ProductStore WHERE ProductID = @ID", "@ID", iProductID)))
         Assert.Equal(6D, CDec(fcnScalar("SELECT ProductBalance FROM ProductStore WHERE ProductID = @ID AND OldRecord = 0", "@ID", iProductID)))
+
+        Dim frmQuery As New frmProductStoreQuery
+        Dim iStockRows As Integer, dStock As Decimal
+        fcnRun(frmQuery, Sub()
+                             iStockRows = frmQuery.grdProductStoreStock.VisibleRowCount
+                             frmQuery.grdProductStoreStock.TransferToVariable()
+                             dStock = frmQuery.grdProductStoreStock.pdProductBalance
+                         End Sub)
+        Assert.Equal(1, iStockRows)
+        Assert.Equal(6D, dStock)
     End Sub
 
     <Fact>
