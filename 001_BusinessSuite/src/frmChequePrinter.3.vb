@@ -443,8 +443,8 @@ Partial Public Class frmChequePrinter
 
     Private Sub dfbDateFormat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dfbDateFormat.SelectedIndexChanged
         ' Only dteDate follows the chosen format, while dteToRemitDate keeps sDateFormat from the
-        ' options.
-        dteDate.CustomFormat = dfbDateFormat.psDateFormat
+        ' options. The first choice, the culture's short date, gives "", which Mono's DateTimePicker draws as nothing.
+        dteDate.CustomFormat = If(dfbDateFormat.psDateFormat = "", Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern, dfbDateFormat.psDateFormat)
     End Sub
 
     Private Sub tbcCheque_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbcCheque.SelectedIndexChanged

@@ -48,4 +48,54 @@ Public Class RemittanceChequeTests
         Assert.True(bPreview)
     End Sub
 
+    <Fact>
+    Public Sub Cheque_UnderTheDefaultDateFormat_ShowsTodaysDate_AndIsPrintedWithIt()
+        AdministrationTests.fcnQuickSetupAndLogin()
+        mdiBusinessSuite.PARAMETER_PATH = IO.Path.Combine(IO.Path.GetTempPath(), mdiBusinessSuite.DATABASE & "-Parameter.bin")
+        ' A bank account with a cheque book (the Account Editor gives it the cheque report, 1) and a cash box.
+        Dim aAccountID(1) As Short
+        For i As Integer = 0 To 1
+            aAccountID(i) = CShort(MasterFormTests.fcnScalar("INSERT INTO AccountType (AccountTypeName) VALUES (@Name); " & _
+                                                            "INSERT INTO Account (AccountTypeID, CompanyID, CurrencyID, ReportID, OrganizationID, AccountName, AccountNo, ChequeBook) " & _
+                                                            "SELECT SCOPE_IDENTITY(), CompanyID, CurrencyID, @ReportID, OrganizationID, @Name, @No, @ReportID FROM Organization WHERE OrganizationID = @OrganizationID; SELECT SCOPE_IDENTITY()", _
+                                                            "@Name", If(i = 0, "Bank", "Cash Box"), "@No", "A-00" & i, "@ReportID", 1 - i, "@OrganizationID", mdiBusinessSuite.ORGANIZATION_ID))
+        Next
+
+        Dim frm As New frmRemittance
+        Dim sDate As String = Nothing
+        Dim dtePrintStart As Date = Now.AddSeconds(-1)
+        ' The cheque printer is modal: its date is read as it opens, and Print is pressed once this watch has
+        ' ended; it, and any other window, is closed by a later watch.
+        Dim alOpened As New List(Of String)
+        Dim tmrWatch As New Timer With {.Interval = 100}
+        AddHandler tmrWatch.Tick, Sub()
+                                      For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso Not f.InvokeRequired).ToList()
+                                          Dim frmCheque As frmChequePrinter = TryCast(frmOpen, frmChequePrinter)
+                                          If frmCheque IsNot Nothing AndAlso sDate Is Nothing Then
+                                              sDate = frmCheque.dteDate.Text
+                                              frmCheque.BeginInvoke(New Action(AddressOf frmCheque.btnPrint.PerformClick))
+                                              Continue For
+                                          End If
+                                          alOpened.Add(If(frmOpen.Name = "", frmOpen.Text, frmOpen.Name))
+                                          frmOpen.Close()
+                                      Next
+                                  End Sub
+        frm.Show()
+        frm.fcbFromAccountNo.SelectedValue = aAccountID(0)
+        frm.fcbToAccountNo.SelectedValue = aAccountID(1)
+        frm.numFromDebit.Text = "100"
+        frm.dcbFromTransactionDescription.Text = "Cash withdrawal"
+        frm.dcbToTransactionDescription.Text = "Cash from bank"
+        tmrWatch.Start()
+        frm.btnCheque.PerformClick()
+        frm.Close()
+        tmrWatch.Stop()
+
+        Assert.Equal(New String() {"frmChequePrinter"}, alOpened.ToArray)
+        Assert.Equal(Today.ToShortDateString, sDate)
+        ' Where no printer is installed the cheque is printed to a text file; its date is spaced by Date Space.
+        Dim fiPrinted As IO.FileInfo = New IO.DirectoryInfo(IO.Path.GetTempPath()).GetFiles("prCheque-*.txt").Where(Function(fi) fi.LastWriteTime >= dtePrintStart).Single()
+        Assert.Contains(Today.ToShortDateString, IO.File.ReadAllText(fiPrinted.FullName).Replace(" ", ""))
+    End Sub
+
 End Class
