@@ -12,8 +12,17 @@ Friend Module GridFocus
     ''' so the cell editors wait until the form's handler has ended. And Mono raises CurrentCellChanged when
     ''' CurrentRowIndex names the row the grid is on, unless it edits that row: a load (while the grid's own
     ''' NotLoadDataSet keeps the forms' handlers quiet, not a view) leaves the grid editing the row 0 it is on.
+    ''' The cell editors of columns that a form's new table style replaced (ShowColumn, as the grid is resized)
+    ''' stay on Mono's DataGrid showing the cell they last edited, over the rows loaded since: they are hidden.
     ''' </summary>
     Friend Sub sbrNoFocusWhenEmpty(ByVal grd As DataGrid, ByVal dv As DataView)
+        Dim lstEditor As New List(Of Control)
+        For Each ts As DataGridTableStyle In grd.TableStyles
+            lstEditor.AddRange(ts.GridColumnStyles.OfType(Of DataGridTextBoxColumn).Select(Function(col) CType(col.TextBox, Control)))
+        Next
+        For Each ctl As Control In grd.Controls
+            If TypeOf ctl Is TextBox AndAlso Not lstEditor.Contains(ctl) Then ctl.Hide()
+        Next
         If grd.IsHandleCreated AndAlso Not grd.ContainsFocus Then
             sbrCellEditors(grd, False)
             grd.BeginInvoke(New Action(Of DataGrid, Boolean)(AddressOf sbrCellEditors), grd, True)

@@ -112,6 +112,35 @@ Public Class GridReloadFormTests
         Assert.Equal(New String() {"Bank Bank-001 / Bank-T1", "Cash Cash-001 / Cash-T1"}, alPicked.ToArray)
     End Sub
 
+    <Fact>
+    Public Sub VoucherQuery_DownToYesterdayOnThePeriodList_EmptiesTheGrid_AndItsCells()
+        Dim oOrg As AdministrationTests.FormData = AdministrationTests.FormData.NewOrganization("voucherperiod")
+        With oOrg.fcnEagle()
+            Dim iAccountID As Short = CShort(oOrg.fcnSql("INSERT INTO Account (AccountTypeID, CompanyID, CurrencyID, OrganizationID, AccountName, AccountNo) VALUES (1, @CompanyID, 1, 0, 'Cash Box', 'C-001'); SELECT SCOPE_IDENTITY()", _
+                                                         "@CompanyID", oOrg.CompanyID))
+            .增交易(iAccountID, 0, 0, 0, Today, "T1", "Sales receipt", 0, 50, 0, 50, "", False, MasterFormTests.NONE)
+            .增憑單(.piTransactID, oOrg.EmployeeID, 0, Today, "R00000001", 0, "", "", "", "", True, MasterFormTests.NONE)
+        End With
+        AdministrationTests.FormData.sbrSignInAs("sa", StandIn.SaPassword)
+
+        Dim frm As New frmVoucherQuery
+        Dim alListed As New List(Of String)
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          ' Its user widens it (the grid takes new columns for its width), then picks Today and Yesterday.
+                                                                          frm.Width += 200
+                                                                          Application.DoEvents()
+                                                                          frm.pcbPeriod.Focus()
+                                                                          For i As Integer = 1 To 2
+                                                                              fcnPressKey(frm, Keys.Down)
+                                                                              ' The rows listed, then the text of each cell editor the grid shows.
+                                                                              alListed.Add(frm.pcbPeriod.Text & ": " & CType(frm.grdVoucher.DataSource, DataView).Count & _
+                                                                                           String.Concat(frm.grdVoucher.Controls.OfType(Of TextBox).Where(Function(txt) txt.Visible).Select(Function(txt) " " & txt.Text)))
+                                                                          Next
+                                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Equal(New String() {"Today: 1 " & Today.ToShortDateString, "Yesterday: 0"}, alListed.ToArray)
+    End Sub
+
     ''' <summary>A fresh database whose organization has the materials Bolt and Nut (unit pc).</summary>
     Private Shared Sub sbrNewDatabaseWithBoltAndNut(ByVal sPrefix As String)
         With MasterFormTests.fcnNewDatabase(sPrefix)
