@@ -18,30 +18,16 @@ Public Class RemittanceChequeTests
         Dim frm As New frmRemittance
         Dim sAmount As String = Nothing
         Dim bPreview As Boolean
-        ' The cheque printer is modal: what it got is read as it opens; it, and any message box, is then closed.
-        Dim alOpened As New List(Of String)
-        Dim tmrWatch As New Timer With {.Interval = 100}
-        AddHandler tmrWatch.Tick, Sub()
-                                      For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso Not f.InvokeRequired).ToList()
-                                          Dim frmCheque As frmChequePrinter = TryCast(frmOpen, frmChequePrinter)
-                                          If frmCheque IsNot Nothing Then
-                                              sAmount = frmCheque.numAmount.Text
-                                              bPreview = frmCheque.btnPreview.Enabled
-                                          End If
-                                          alOpened.Add(If(frmOpen.Name = "", frmOpen.Text, frmOpen.Name))
-                                          frmOpen.Close()
-                                      Next
-                                  End Sub
         frm.Show()
         frm.fcbFromAccountNo.SelectedValue = iBankID
         frm.radAll.Checked = True
         frm.fcbCompany.SelectedValue = iAcmeID
         frm.dcbFromTransactionDescription.Text = "Pay Acme"
         frm.numFromDebit.Text = "250"
-        tmrWatch.Start()
-        frm.btnCheque.PerformClick()
-        frm.Close()
-        tmrWatch.Stop()
+        Dim alOpened As List(Of String) = fcnPressCheque(frm, Sub(frmCheque)
+                                                                  sAmount = frmCheque.numAmount.Text
+                                                                  bPreview = frmCheque.btnPreview.Enabled
+                                                              End Sub)
 
         Assert.Equal("frmChequePrinter", alOpened.FirstOrDefault())
         Assert.Equal(250D, CDec(sAmount))
@@ -64,32 +50,17 @@ Public Class RemittanceChequeTests
         Dim frm As New frmRemittance
         Dim sDate As String = Nothing
         Dim dtePrintStart As Date = Now.AddSeconds(-1)
-        ' The cheque printer is modal: its date is read as it opens, and Print is pressed once this watch has
-        ' ended; it, and any other window, is closed by a later watch.
-        Dim alOpened As New List(Of String)
-        Dim tmrWatch As New Timer With {.Interval = 100}
-        AddHandler tmrWatch.Tick, Sub()
-                                      For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso Not f.InvokeRequired).ToList()
-                                          Dim frmCheque As frmChequePrinter = TryCast(frmOpen, frmChequePrinter)
-                                          If frmCheque IsNot Nothing AndAlso sDate Is Nothing Then
-                                              sDate = frmCheque.dteDate.Text
-                                              frmCheque.BeginInvoke(New Action(AddressOf frmCheque.btnPrint.PerformClick))
-                                              Continue For
-                                          End If
-                                          alOpened.Add(If(frmOpen.Name = "", frmOpen.Text, frmOpen.Name))
-                                          frmOpen.Close()
-                                      Next
-                                  End Sub
         frm.Show()
         frm.fcbFromAccountNo.SelectedValue = aAccountID(0)
         frm.fcbToAccountNo.SelectedValue = aAccountID(1)
         frm.numFromDebit.Text = "100"
         frm.dcbFromTransactionDescription.Text = "Cash withdrawal"
         frm.dcbToTransactionDescription.Text = "Cash from bank"
-        tmrWatch.Start()
-        frm.btnCheque.PerformClick()
-        frm.Close()
-        tmrWatch.Stop()
+        ' Print is pressed once the watch that found the printer has ended.
+        Dim alOpened As List(Of String) = fcnPressCheque(frm, Sub(frmCheque)
+                                                                  sDate = frmCheque.dteDate.Text
+                                                                  frmCheque.BeginInvoke(New Action(AddressOf frmCheque.btnPrint.PerformClick))
+                                                              End Sub)
 
         Assert.Equal(New String() {"frmChequePrinter"}, alOpened.ToArray)
         Assert.Equal(Today.ToShortDateString, sDate)
@@ -97,5 +68,31 @@ Public Class RemittanceChequeTests
         Dim fiPrinted As IO.FileInfo = New IO.DirectoryInfo(IO.Path.GetTempPath()).GetFiles("prCheque-*.txt").Where(Function(fi) fi.LastWriteTime >= dtePrintStart).Single()
         Assert.Contains(Today.ToShortDateString, IO.File.ReadAllText(fiPrinted.FullName).Replace(" ", ""))
     End Sub
+
+    ''' <summary>
+    ''' Presses Cheque on frm and closes frm. The cheque printer is modal: it is handed to actCheque as it opens; it, and
+    ''' any other window, is closed by a later watch. Returns the names of the windows closed.
+    ''' </summary>
+    Private Shared Function fcnPressCheque(ByVal frm As frmRemittance, ByVal actCheque As Action(Of frmChequePrinter)) As List(Of String)
+        Dim alOpened As New List(Of String)
+        Dim bHanded As Boolean
+        Dim tmrWatch As New Timer With {.Interval = 100}
+        AddHandler tmrWatch.Tick, Sub()
+                                      For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso Not f.InvokeRequired).ToList()
+                                          If TypeOf frmOpen Is frmChequePrinter AndAlso Not bHanded Then
+                                              bHanded = True
+                                              actCheque(CType(frmOpen, frmChequePrinter))
+                                              Continue For
+                                          End If
+                                          alOpened.Add(If(frmOpen.Name = "", frmOpen.Text, frmOpen.Name))
+                                          frmOpen.Close()
+                                      Next
+                                  End Sub
+        tmrWatch.Start()
+        frm.btnCheque.PerformClick()
+        frm.Close()
+        tmrWatch.Stop()
+        Return alOpened
+    End Function
 
 End Class
