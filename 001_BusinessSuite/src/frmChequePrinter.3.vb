@@ -443,8 +443,10 @@ Partial Public Class frmChequePrinter
 
     Private Sub dfbDateFormat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dfbDateFormat.SelectedIndexChanged
         ' Only dteDate follows the chosen format, while dteToRemitDate keeps sDateFormat from the
-        ' options. The first choice, the culture's short date, gives "", which Mono's DateTimePicker draws as nothing.
-        dteDate.CustomFormat = If(dfbDateFormat.psDateFormat = "", Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern, dfbDateFormat.psDateFormat)
+        ' options.
+        dteDate.CustomFormat = dfbDateFormat.psDateFormat
+        ' The first choice, the culture's short date, gives "", which Mono's DateTimePicker draws as nothing.
+        If dfbDateFormat.psDateFormat = "" Then dteDate.CustomFormat = Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern
     End Sub
 
     Private Sub tbcCheque_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbcCheque.SelectedIndexChanged
