@@ -254,6 +254,7 @@ Partial Public Class clsMDIClass
                     Else
                         sTipText = sTitle + sNote
                     End If
+                    Exit For
                 Else
                     sTipText = ""
                 End If
@@ -299,7 +300,7 @@ Partial Public Class clsMDIClass
             End If
 
             ' Controls whose names start with "inf" or "nbl" keep their design text.
-            If Array.IndexOf(typLabel, .GetType) >= 0 AndAlso (Not .Name.Substring(0, 3) = "inf" And Not .Name.Substring(0, 3) = "nbl") Then
+            If Array.IndexOf(typLabel, .GetType) >= 0 AndAlso (Not .Name.StartsWith("inf", StringComparison.Ordinal) AndAlso Not .Name.StartsWith("nbl", StringComparison.Ordinal)) Then
                 sUserText = 取用戶翻譯依物件名稱(dsContainerTranslate, clsNebula.除物件名重複種類碼(.Name))
                 If sUserText <> "" Then
                     ' The full text is used only when the control is wider than the estimate.
@@ -443,7 +444,7 @@ Partial Public Class clsMDIClass
                                 iDecimalPlace = 0
                             End Try
                             Select Case eReport
-                                Case eReport.General
+                                Case eReport.General, eReport.LetterHead
                                     bBackPage = False
                                 Case eReport.Cheque2Side
                                     ' On two-sided cheques only these four fields and the back
@@ -464,7 +465,7 @@ Partial Public Class clsMDIClass
                         objBlobFieldObject = CType(objReportObject, CrystalDecisions.CrystalReports.Engine.BlobFieldObject)
                         With objBlobFieldObject
                             Select Case eReport
-                                Case eReport.General
+                                Case eReport.General, eReport.LetterHead
                                     bBackPage = False
                                 Case eReport.Cheque2Side
                                     If .Name = "imgDocumentImageBack" Then
@@ -727,6 +728,7 @@ Partial Public Class clsMDIClass
         Dim rptReport As CrystalDecisions.CrystalReports.Engine.ReportDocument = 載入報告(_ReportFile)
 
         If Not rptReport Is Nothing Then
+            sReportVersiion = ""
             For Each objReportObject In rptReport.ReportDefinition.ReportObjects
                 If objReportObject.Kind = CrystalDecisions.Shared.ReportObjectKind.TextObject Then
                     objTextObject = CType(objReportObject, CrystalDecisions.CrystalReports.Engine.TextObject)
@@ -735,6 +737,8 @@ Partial Public Class clsMDIClass
                     End With
                 End If
             Next
+            rptReport.Close()
+            rptReport.Dispose()
 
             Return sReportVersiion
 
@@ -771,8 +775,8 @@ Partial Public Class clsMDIClass
                                         ' decimal places.
                                         sNewValue = .Left & "|" & .Top & "|" & .Width & "|" & .Height & "|" & sNewFontName & "|" & .Font.Size & "|" & .Font.Style.GetHashCode & "||" & .ObjectFormat.HorizontalAlignment.ToString & "|0|" & Not .ObjectFormat.EnableSuppress
                                     End If
+                                    clsNebula.維散列表(htReportObjectSetting, .Name, sNewValue)
                                 End If
-                                clsNebula.維散列表(htReportObjectSetting, .Name, sNewValue)
                             End With
                         Case CrystalDecisions.Shared.ReportObjectKind.FieldObject
                             objFieldObject = CType(objReportObject, CrystalDecisions.CrystalReports.Engine.FieldObject)
@@ -902,6 +906,7 @@ Partial Public Class clsMDIClass
         If htReportObjectSetting.ContainsKey(("imgSignature")) Then
             sNewValue = 改報告物件設定內容(htReportObjectSetting("imgSignature"), eObject.ShowObject, bShowSignature.ToString)
         Else
+            sNewValue = ""
             For Each robjObject In _TargetReport.ReportDefinition.ReportObjects
                 If robjObject.Kind = CrystalDecisions.Shared.ReportObjectKind.BlobFieldObject Then
                     objSignature = CType(robjObject, CrystalDecisions.CrystalReports.Engine.BlobFieldObject)
@@ -912,7 +917,7 @@ Partial Public Class clsMDIClass
             Next
         End If
 
-        clsNebula.維散列表(htReportObjectSetting, "imgSignature", sNewValue)
+        If sNewValue <> "" Then clsNebula.維散列表(htReportObjectSetting, "imgSignature", sNewValue)
 
         Return htReportObjectSetting
 
@@ -943,6 +948,11 @@ Partial Public Class clsMDIClass
                     Case CrystalDecisions.Shared.ReportObjectKind.FieldObject
                         objFieldObject = CType(objReportObject, CrystalDecisions.CrystalReports.Engine.FieldObject)
                         With objFieldObject
+                            Try
+                                iDecimalPlace = .FieldFormat.NumericFormat.DecimalPlaces
+                            Catch ex As Exception
+                                iDecimalPlace = 0
+                            End Try
                             If .Name = "fieOrganizationName" Or .Name = "fieRegistrationNo" Or .Name = "fieLocationContact" Then
                                 If bShowNameAddressRegNo Then
                                     Select Case .Name
@@ -1000,6 +1010,11 @@ Partial Public Class clsMDIClass
                     Case CrystalDecisions.Shared.ReportObjectKind.FieldObject
                         objFieldObject = CType(objReportObject, CrystalDecisions.CrystalReports.Engine.FieldObject)
                         With objFieldObject
+                            Try
+                                iDecimalPlace = .FieldFormat.NumericFormat.DecimalPlaces
+                            Catch ex As Exception
+                                iDecimalPlace = 0
+                            End Try
                             If .Name = "infTitle" Or .Name = "infOrganization" Or .Name = "infAddress" Then
                                 If bShowNameAddressRegNo Then
                                     Select Case .Name
@@ -1040,12 +1055,13 @@ Partial Public Class clsMDIClass
         Dim robjObject As CrystalDecisions.CrystalReports.Engine.ReportObject
         Dim objSignature As CrystalDecisions.CrystalReports.Engine.BlobFieldObject
 
-        If CBool(htReportObjectSetting("imgSignature")) Then
+        If CBool(取報告物件設定內容(htReportObjectSetting, "imgSignature", eObject.ShowObject)) Then
         End If
 
         If htReportObjectSetting.ContainsKey(("imgSignature")) Then
             sNewValue = 改報告物件設定內容(htReportObjectSetting("imgSignature"), eObject.ShowObject, bShowSignature.ToString)
         Else
+            sNewValue = ""
             For Each robjObject In _TargetReport.ReportDefinition.ReportObjects
                 If robjObject.Kind = CrystalDecisions.Shared.ReportObjectKind.BlobFieldObject Then
                     objSignature = CType(robjObject, CrystalDecisions.CrystalReports.Engine.BlobFieldObject)
@@ -1056,7 +1072,7 @@ Partial Public Class clsMDIClass
             Next
         End If
 
-        clsNebula.維散列表(htReportObjectSetting, "imgSignature", sNewValue)
+        If sNewValue <> "" Then clsNebula.維散列表(htReportObjectSetting, "imgSignature", sNewValue)
 
     End Function
 
@@ -1865,6 +1881,7 @@ ByVal htConfig As Hashtable)
                 End If
 
             Catch sqlerror As Exception
+                sPresentTask = "Update from " & sPresentDBVersion
                 ' The test is on message text. Any error whose message contains "not been
                 ' initialized" is shown as an absent update file. Every other error shows its own
                 ' message. Both messages give the last version reached.
@@ -1904,8 +1921,8 @@ ByVal htConfig As Hashtable)
         End With
 
         With clsEagle
-            If .取表格證("frmTransact") = 0 Then .刪表格(.取表格證("frmTransact"), EagleClass.ePOP.THROW_EX)
-            If .取表格證("frmWelcome") = 0 Then .刪表格(.取表格證("frmWelcome"), EagleClass.ePOP.THROW_EX)
+            If .取表格證("frmTransact") <> 0 Then .刪表格(.取表格證("frmTransact"), EagleClass.ePOP.THROW_EX)
+            If .取表格證("frmWelcome") <> 0 Then .刪表格(.取表格證("frmWelcome"), EagleClass.ePOP.THROW_EX)
             .維資料庫版本(1, 1, 0, EagleClass.ePOP.ALL)
         End With
     End Sub

@@ -346,6 +346,14 @@ Namespace CrystalDecisions.CrystalReports.Engine
             objPage.Print(nCopies)
         End Sub
 
+        ''' <summary>Releases the loaded report: its tables, sections and objects are dropped until a Load.</summary>
+        Public Sub Close()
+            _ReportDefinition = New ReportDefinition
+            _Database = New ReportDatabase
+            SortFields = New List(Of String)
+            FileName = Nothing
+        End Sub
+
         Public Sub ExportToDisk(ByVal eFormat As ExportFormatType, ByVal sFileName As String)
             Dim objPage As New ReportPage(Me)
             objPage.WritePdf(sFileName)
