@@ -389,6 +389,7 @@ Public Class frmAccount
                 End With
             End If
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -553,6 +554,7 @@ Public Class frmAccount
                 ' enabled state guards an account in use.
                 .刪戶口(iAccountID, EagleClass.ePOP.ALL)
                 If .pbSuccess Then
+                    dcbAccountName.LoadDistinctData()
                     grdAccount.LoadAccount()
                     sbrToText_AccountGrid()
                     bDataChanged = False
@@ -600,6 +602,7 @@ Public Class frmAccount
                 sbrVariable()
             End If
         End With
+        frmCompany.Dispose()
     End Sub
 
     Private Sub btnEditAccountTypeName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditAccountTypeName.Click
@@ -665,7 +668,7 @@ Public Class frmAccount
             ' currency box are enabled.
             bAccountUsed = clsEagle.查戶口已使用(iAccountID)
             txtAccountCode.Text = .psAccountCode
-            ' With ID 0 the currency is set to 0 rather than the default that batReset uses.
+            ' With ID 0 the currency is set to the default that batReset uses.
             If iAccountID > 0 Then
 
                 fcbCompany.SelectedValue = .piCompanyID
@@ -677,7 +680,7 @@ Public Class frmAccount
                 fcbCompany.SelectedValue = 0
                 dcbAccountName.ResetBox()
                 fcbAccountTypeName.ResetBox()
-                fcbCurrencyName.SelectedValue = 0
+                fcbCurrencyName.SelectedValue = mdiBusinessSuite.CURRENCY_ID
                 fcbDocumentName.SelectedValue = 0
             End If
             txtAccountNo.Text = .psAccountNo
