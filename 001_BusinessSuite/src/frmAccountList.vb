@@ -183,6 +183,7 @@ Public Class frmAccountList
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
         End With
+        frmChange.Dispose()
     End Sub
 
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -195,6 +196,7 @@ Public Class frmAccountList
             End With
             .ShowDialog()
         End With
+        frmHelp.Dispose()
     End Sub
 
 #End Region
@@ -216,6 +218,7 @@ Public Class frmAccountList
                         ' Without a per-organization file, the built-in report class is used.
                         ' Font, decimal places and object settings are applied only to that
                         ' built-in report, not to a loaded file.
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsAccountByCompany
 
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
@@ -237,6 +240,7 @@ Public Class frmAccountList
                     If IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsAccountByType.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsAccountByType.rpt")
                     Else
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsAccountByType
 
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
