@@ -201,7 +201,7 @@ Public Class frmBankList
         '''<Sum>
         '''   按右鍵選更改變數
         '''</Sum>
-        Dim frmChangeLabel As New frmChangeLabel()
+        Using frmChangeLabel As New frmChangeLabel()
         With frmChangeLabel
             .rfrmScannedForm = Me
             .ShowDialog()
@@ -212,6 +212,7 @@ Public Class frmBankList
             clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
             clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
         End With
+        End Using
     End Sub
 
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -229,6 +230,7 @@ Public Class frmBankList
             Dim lstStatus As ListBox.ObjectCollection = .lstStatus.Items
 
             .ShowDialog()
+            .Dispose()
 
         End With
     End Sub
@@ -250,6 +252,7 @@ Public Class frmBankList
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsBankDetail.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsBankDetail.rpt")
                     Else
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsBankDetail
 
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
@@ -271,6 +274,7 @@ Public Class frmBankList
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsBankIncharge.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsBankIncharge.rpt")
                     Else
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsBankIncharge
 
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
@@ -286,6 +290,7 @@ Public Class frmBankList
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsBankLabel.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsBankLabel.rpt")
                     Else
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsBankLabel
 
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
