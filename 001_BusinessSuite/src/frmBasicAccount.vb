@@ -288,6 +288,7 @@ Public Class frmBasicAccount
                 clsEagle.Translate = TRANSLATE_DATASET
                 If .rbReverse Then clsMDI.翻譯表格所有物件(Me, TRANSLATE_DATASET)
             End If
+            .Dispose()
 
         End With
     End Sub
@@ -302,6 +303,7 @@ Public Class frmBasicAccount
 
             End With
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 #End Region
@@ -452,6 +454,7 @@ Public Class frmBasicAccount
                     bAccountExist = False
                     MsgBox(dcbAccountName.Text & " (" & dcbAccountNo.Text & ")" & .譯句子(" successfully Deleted."))
                     dcbAccountName.LoadDistinctData()
+                    dcbAccountNo.LoadDistinctData()
                     bDataChanged = False
                     rbChanged = True
                     ' The reset comes after the success message, so the message still shows the
