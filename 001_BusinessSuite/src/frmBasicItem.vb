@@ -229,10 +229,8 @@ Public Class frmBasicItem
     End Sub
 
     Private Sub dcbItemNameNo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dcbItemName.TextChanged, dcbItemNo.TextChanged
-        ' Any typed change drops the resolved IDs. Only a selection or a successful add sets them
-        ' again.
-        iMaterialID = 0
-        iProductID = 0
+        ' Typing keeps the IDs of the last selection or add, so Correct and Delete still act on
+        ' that record.
         bDataChanged = True
         sbrDataGuard()
         sbrVariable()
