@@ -268,7 +268,7 @@ Public Class frmChangeLabel
         If Array.IndexOf(typLabelControl, ctlControl.GetType) >= 0 Then    '取有翻譯標籤物件
             ' Controls whose names start with "inf" or "nbl" are left out, so the notes on this
             ' dialog are never offered for renaming.
-            If ctlControl.Text <> "" And ctlControl.Name.Substring(0, 3) <> "inf" And ctlControl.Name.Substring(0, 3) <> "nbl" Then
+            If ctlControl.Text <> "" AndAlso Not ctlControl.Name.StartsWith("inf", StringComparison.Ordinal) AndAlso Not ctlControl.Name.StartsWith("nbl", StringComparison.Ordinal) Then
                 Call sbrAddListView(clsNebula.除句間符號(ctlControl.Text, "&"c), ctlControl.Name, clsMDI.取表格物件種類名(ctlContainer), CShort(ctlControl.Width))
             End If
         End If
