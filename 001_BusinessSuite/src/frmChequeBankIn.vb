@@ -195,7 +195,7 @@ Public Class frmChequeBankIn
                 ' Keys include the organization, form, report and account text, so each account
                 ' keeps its own offsets, printer, spacing and checkboxes. Offsets are stored in
                 ' points.
-                .維散列表(PARAMETER_HASHTABLE, clsEagle.編散列表匙(ORGANIZATION_ID, Me.Name, .取指定資料(rptTargetReport.ToString, 1, "."c), fcbToAccountNo.Text), clsEagle.編最後列印設定值碼(.變長度為點(nudLeftOffset.Value, sMeasurement), .變長度為點(nudTopOffset.Value, sMeasurement), True, False, cbxPrinter.Text))
+                .維散列表(PARAMETER_HASHTABLE, clsEagle.編散列表匙(ORGANIZATION_ID, Me.Name, .取最後資料(rptTargetReport.ToString, "."c), fcbToAccountNo.Text), clsEagle.編最後列印設定值碼(.變長度為點(nudLeftOffset.Value, sMeasurement), .變長度為點(nudTopOffset.Value, sMeasurement), True, False, cbxPrinter.Text))
                 .維散列表(PARAMETER_HASHTABLE, clsEagle.編散列表匙(ORGANIZATION_ID, Me.Name, nudAccountSpace.Name, fcbToAccountNo.Text), CStr(nudAccountSpace.Value))
                 .維散列表(PARAMETER_HASHTABLE, clsEagle.編散列表匙(ORGANIZATION_ID, Me.Name, chkIncludeLabel.Name, fcbToAccountNo.Text), CStr(chkIncludeLabel.Checked))
                 .維散列表(PARAMETER_HASHTABLE, clsEagle.編散列表匙(ORGANIZATION_ID, Me.Name, chkAddAfterPrint.Name, fcbToAccountNo.Text), CStr(chkAddAfterPrint.Checked))
