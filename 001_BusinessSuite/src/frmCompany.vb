@@ -581,6 +581,8 @@ Partial Public Class frmCompany
                     .FindByCompanyGroup = EagleControlLibrary.CompanyGrid.eCompanyGroup.Customer
                 Case "radOrganizationNameBranch"
                     .FindByCompanyGroup = EagleControlLibrary.CompanyGrid.eCompanyGroup.Organization
+                Case "radAll"
+                    .FindByCompanyGroup = EagleControlLibrary.CompanyGrid.eCompanyGroup.All
             End Select
             .LoadCompany()
         End With
