@@ -315,6 +315,7 @@ Public Class frmCompanyList
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsCompanyDetail.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsCompanyDetail.rpt")
                     Else
+                        rptTargetReport.Close()
                         rptTargetReport = New lsCompanyDetail
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         htReportObject = clsMDI.換所有報告物件字型(htReportObject, rptTargetReport, sFontName)
@@ -334,6 +335,7 @@ Public Class frmCompanyList
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsCompanyIncharge.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsCompanyIncharge.rpt")
                     Else
+                        rptTargetReport.Close()
                         rptTargetReport = New lsCompanyIncharge
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         htReportObject = clsMDI.換所有報告物件字型(htReportObject, rptTargetReport, sFontName)
@@ -351,6 +353,7 @@ Public Class frmCompanyList
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsCompanyLabel.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsCompanyLabel.rpt")
                     Else
+                        rptTargetReport.Close()
                         rptTargetReport = New lsCompanyLabel
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         htReportObject = clsMDI.換所有報告物件字型(htReportObject, rptTargetReport, sFontName)
