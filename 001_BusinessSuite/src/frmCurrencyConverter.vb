@@ -176,7 +176,7 @@ Partial Public Class frmCurrencyConverter
 
 #Region "Context Menu"
 
-    Private Sub cmnChangeLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmnChangeLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnChangeLabel.Click
 
         Dim frmChangeLabelForm As New frmChangeLabel
 
@@ -196,6 +196,8 @@ Partial Public Class frmCurrencyConverter
 
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
+
+            .Dispose()
 
         End With
 
@@ -223,6 +225,7 @@ Partial Public Class frmCurrencyConverter
             End With
 
             .ShowDialog()
+            .Dispose()
         End With
 
     End Sub
