@@ -630,6 +630,11 @@ Public Class frmCurrencyForex
         If mbrOkCancel = vbOK Then
             clsEagle.刪兌換(iRateID, iCurrencyID, EagleClass.ePOP.ALL)
             If clsEagle.pbSuccess Then
+                With grdCurrency
+                    .LoadCurrencyForex()
+                    If .VisibleRowCount > 0 Then .CurrentRowIndex = clsNebula.修超出為正整數(.RowIndex, .RowCount - 1)
+                End With
+
                 ' Re-queried after deletion because Delete must stay disabled once only one rate
                 ' remains for the currency.
                 bOneRateLeft = clsEagle.查唯一兌換(iCurrencyID)
