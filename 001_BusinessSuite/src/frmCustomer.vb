@@ -995,7 +995,7 @@ Public Class frmCustomer
                 fcbFieldName.ResetBox()
                 dcbCustomerName.ResetBox()
                 dcbCustomerBranch.ResetBox()
-                fcbCurrencyName.SelectedValue = 0
+                fcbCurrencyName.SelectedValue = CURRENCY_ID
                 fcbPaymentMode.SelectedValue = 0
             End If
 
