@@ -424,8 +424,8 @@ Partial Class frmCustomerInvoice
             End With
             Call batReloadView_grdDeliveryOrder_ByCustomerPayment_ViewDeliveryOrderNo()
             Call sbrToText_DeliveryOrderGrid()
-            fcbDeliveryNoToInvoice.ViewByCustomerID = -1
-            fcbOrderNoToInvoice.ViewByCustomerID = -1
+            fcbDeliveryNoToInvoice.ViewByInvoiceCusIDMid = -1
+            fcbOrderNoToInvoice.ViewByInvoiceCusIDMid = -1
             fcbInvoiceNo.ViewByCustomerID = -1
             fcbInvoiceAttention.ViewByCustomerIDMid = -1
             txtInvoiceAddress.ResetText()
