@@ -230,6 +230,7 @@ Partial Public Class frmCustomerInvoice
                 End If
             End If
         End With
+        換.Dispose()
     End Sub
 
 #End Region
@@ -281,6 +282,7 @@ Partial Public Class frmCustomerInvoice
 
             .ShowDialog()
         End With
+        幫.Dispose()
     End Sub
 
 #End Region
