@@ -207,8 +207,8 @@ Partial Public Class frmCustomerInvoice
     ''' decides whether Add By Order is enabled.
     ''' </summary>
     Private Function fxOrderInstIDIn_grdDeliveryOrder(ByVal iOrderInstID As Int32) As Boolean
+        bContainInDataSet = False
         If bNotInitialize = True And grdDeliveryOrder.RowCount > 0 Then
-            bContainInDataSet = False
             ' The loop variable is the form field rwDeliveryOrder, so after the call it holds the
             ' last row scanned. Every row is checked, with no early exit.
             For Each rwDeliveryOrder In grdDeliveryOrder.DataSet.Tables("dtDeliveryOrder_CustomerOrder").Rows
@@ -221,8 +221,8 @@ Partial Public Class frmCustomerInvoice
     End Function
 
     Private Function fxDeliveryInstIDIn_grdDeliveryOrder(ByVal iDeliveryInstID As Int32) As Boolean
+        bContainInDataSet = False
         If bNotInitialize = True And grdDeliveryOrder.RowCount > 0 Then
-            bContainInDataSet = False
             For Each rwDeliveryOrder In grdDeliveryOrder.DataSet.Tables("dtDeliveryOrder_CustomerOrder").Rows
                 If iDeliveryInstID = CInt(rwDeliveryOrder("DeliveryInstID")) Then
                     bContainInDataSet = True
