@@ -340,6 +340,8 @@ Public Class frmCustomerInvoiceList
                                             "lsCustomerInvoice.rpt")
                     Else
                         'Load Report Document
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsCustomerInvoice
                         'Report Object Translation
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
