@@ -148,6 +148,7 @@ Public Class frmCustomerList
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Drops this form's name from the shared list of open forms.
         FORM_OPEN_ARRAYLIST.Remove(Me.Name)
+        rptTargetReport.Close()
     End Sub
     Private Sub Form_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
         ' Keeps the form at least 1016 by 656.
@@ -176,6 +177,7 @@ Public Class frmCustomerList
                 clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
                 clsEagle.Translate = TRANSLATE_DATASET
             End If
+            .Dispose()
         End With
     End Sub
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -187,6 +189,7 @@ Public Class frmCustomerList
             .txtHelpNote.Text = clsEagle.psHelpTipNote
             objListBoxItem = .lstStatus.Items
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
     Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click
@@ -203,6 +206,7 @@ Public Class frmCustomerList
                     If System.IO.File.Exists(EAGLE_PROGRAM_DIRECTORY & ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsCustomerDetail.rpt") Then
                         rptTargetReport.Load(EAGLE_PROGRAM_DIRECTORY & ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsCustomerDetail.rpt")
                     Else
+                        rptTargetReport.Close()
                         rptTargetReport = New lsCustomerDetail()
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(ORGANIZATION_ID)
                         htChooseReport = clsMDI.換所有報告物件字型(htChooseReport, rptTargetReport, sFontName)
@@ -220,6 +224,7 @@ Public Class frmCustomerList
                     If System.IO.File.Exists(EAGLE_PROGRAM_DIRECTORY & ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsCustomerIncharge.rpt") Then
                         rptTargetReport.Load(EAGLE_PROGRAM_DIRECTORY & ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsCustomerIncharge.rpt")
                     Else
+                        rptTargetReport.Close()
                         rptTargetReport = New lsCustomerIncharge()
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(ORGANIZATION_ID)
                         htChooseReport = clsMDI.換所有報告物件字型(htChooseReport, rptTargetReport, sFontName)
@@ -233,6 +238,7 @@ Public Class frmCustomerList
                     If System.IO.File.Exists(EAGLE_PROGRAM_DIRECTORY & ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsCustomerLabel.rpt") Then
                         rptTargetReport.Load(EAGLE_PROGRAM_DIRECTORY & ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsCustomerLabel.rpt")
                     Else
+                        rptTargetReport.Close()
                         rptTargetReport = New lsCustomerLabel()
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(ORGANIZATION_ID)
                         htChooseReport = clsMDI.換所有報告物件字型(htChooseReport, rptTargetReport, sFontName)
