@@ -64,9 +64,9 @@ Partial Public Class frmCustomerOrder
             ' The attention and address refreshes are also called here directly, so they follow
             ' the new customer even if the delivery or invoice handler returns early on its own
             ' guards.
-            fcbInvoiceCustomer.SelectedValue = CInt(fcbCustomerWithOfferOrder.SelectedValue)
-            batView_fcbDeliveryAttention_GetDeliveryAddress_ByDeliveryCusID()
             fcbDeliveryCustomer.SelectedValue = CInt(fcbCustomerWithOfferOrder.SelectedValue)
+            batView_fcbDeliveryAttention_GetDeliveryAddress_ByDeliveryCusID()
+            fcbInvoiceCustomer.SelectedValue = CInt(fcbCustomerWithOfferOrder.SelectedValue)
             batView_fcbInvoiceAttention_GetInvoiceAddress_ByInvoiceCustomer()
         End If
         batReloadView_grdProductPriceByCustomerPaymentShip_ViewCategory()
@@ -360,7 +360,7 @@ Partial Public Class frmCustomerOrder
         If bNotInitialize = True And bReset = False And bToTextSub = False And bReadInstruction = False Then
             ' Totals are recalculated only for user input, not while fields are being filled.
             sbrCalculateExtendedDiscountSum()
-            If sender.ToString = "nudOrderDiscount" Then
+            If sender Is nudOrderDiscount Then
                 If bReadInstruction = False Then bInstructionChanged = True
             Else
                 ' Item edits are tracked only when an existing order is selected.
