@@ -368,6 +368,7 @@ Partial Public Class frmCustomerOrder
                 bDepositReceive = False
             End If
         End With
+        frmNewInstalment.Dispose()
 
         Call sbrDataGuard()
         Call sbrVariable()
