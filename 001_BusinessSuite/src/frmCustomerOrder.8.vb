@@ -53,6 +53,7 @@ Partial Public Class frmCustomerOrder
             sbrToText_CustomerOrderGrid()
 
         End If
+        fmCustomerOrderSheet.Dispose()
 
         ' After printing, the instruction is re-read. Each attention box with no person ID (0) is
         ' refilled with the free text stored on the instruction.
