@@ -426,6 +426,7 @@ Public Class frmCustomerOrderQuery
                 End If
             End If
         End With
+        frm.Dispose()
     End Sub
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
         Dim frm As New frmHelp, rlstDuty As System.Windows.Forms.ListBox.ObjectCollection
@@ -437,6 +438,7 @@ Public Class frmCustomerOrderQuery
             rlstDuty = Nothing
             .ShowDialog()
         End With
+        frm.Dispose()
     End Sub
 #End Region
     ''' <summary>
@@ -512,6 +514,12 @@ Public Class frmCustomerOrderQuery
         End With
         dteOrderDateFrom.Value = clsNebula.取時期之開始日(mdiBusinessSuite.DATA_PERIOD)
         dteOrderDateTill.Value = clsNebula.取時期之結束日(mdiBusinessSuite.DATA_PERIOD)
+        With pcbETAPeriod
+            .LoadPeriod()
+            .Text = mdiBusinessSuite.DATA_PERIOD '為了可以讓writePeriod reload old data
+        End With
+        dteETADateFrom.Value = clsNebula.取時期之開始日(mdiBusinessSuite.DATA_PERIOD)
+        dteETADateTill.Value = clsNebula.取時期之結束日(mdiBusinessSuite.DATA_PERIOD)
         batReload_grdCustomerOrderByPeriodCustomerProductID()
         sbrToText_CustomerOrderGrid()
         batReload_grdDeliveryOrderByOrderID()
