@@ -276,6 +276,7 @@ Public Class frmCustomerQuery
             .rbDisconPerIchEmp = chkShowDisconPerson.Checked
             .rbAllOrganization = False
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
     '***************************************************************************
@@ -297,6 +298,7 @@ Public Class frmCustomerQuery
                     Call batShowColumn_Translate() : clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If
+            .Dispose()
         End With
     End Sub
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -312,6 +314,7 @@ Public Class frmCustomerQuery
 
             End With
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
     '***************************************************************************
