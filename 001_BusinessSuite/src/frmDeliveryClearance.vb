@@ -324,7 +324,7 @@ Public Class frmDeliveryClearance
                     .ToolTipText = clsEagle.譯句子("Can't unclear if invoiced")
                 End With
 
-                With .pnlStatus1
+                With .pnlStatus2
                     If clsEagle.查產品交貨指示_已開發票(iDeliveryInstID) = True Then
                         .Text = clsEagle.譯句子("DO start Invoiced")
                     Else
