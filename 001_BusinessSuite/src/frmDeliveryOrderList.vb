@@ -457,6 +457,8 @@ Public Class frmDeliveryOrderList
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & CStr(mdiBusinessSuite.ORGANIZATION_ID).PadLeft(2, "0"c) & "lsDeliveryOrderByCustomer.rpt") = True Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & CStr(mdiBusinessSuite.ORGANIZATION_ID).PadLeft(2, "0"c) & "lsDeliveryOrderByCustomer.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsDeliveryOrderByCustomer
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         htReportObjectSetting = clsMDI.換所有報告物件字型(htReportObjectSetting, rptTargetReport, sFontName)
@@ -477,6 +479,8 @@ Public Class frmDeliveryOrderList
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & CStr(mdiBusinessSuite.ORGANIZATION_ID).PadLeft(2, "0"c) & "lsDeliveryOrderByProduct.rpt") = True Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & CStr(mdiBusinessSuite.ORGANIZATION_ID).PadLeft(2, "0"c) & "lsDeliveryOrderByProduct.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsDeliveryOrderByProduct
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         htReportObjectSetting = clsMDI.換所有報告物件字型(htReportObjectSetting, rptTargetReport, sFontName)
