@@ -356,6 +356,7 @@ Public Class frmDepartment
                 End If
             End If
         End With
+        frmChange.Dispose()
     End Sub
 
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -367,6 +368,7 @@ Public Class frmDepartment
             With .lstStatus.Items
             End With
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
