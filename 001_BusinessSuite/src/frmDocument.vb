@@ -222,6 +222,7 @@ Public Class frmDocument
                 clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
+            .Dispose()
         End With
     End Sub
 
@@ -254,6 +255,7 @@ Public Class frmDocument
                 End With
             End If
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -337,7 +339,9 @@ Public Class frmDocument
         End With
         If OpenFileDialog1.ShowDialog = DialogResult.OK Then
             With CType(_PictureBox, PictureBox)
-                .Image = Image.FromFile(OpenFileDialog1.FileName)
+                Dim oldImage As Image = .Image
+                .Image = Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(OpenFileDialog1.FileName)))
+                If Not oldImage Is Nothing Then oldImage.Dispose()
             End With
             bDataChanged = True
         End If
@@ -350,7 +354,7 @@ Public Class frmDocument
         If (_PictureBox.Image Is Nothing) Then Return gBlankImage
         Dim bin_reader As New System.IO.MemoryStream
         _PictureBox.Image.Save(bin_reader, _PictureBox.Image.RawFormat)
-        Return bin_reader.GetBuffer
+        Return bin_reader.ToArray
     End Function
 
     ''' <summary>
