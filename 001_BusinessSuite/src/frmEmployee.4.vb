@@ -336,7 +336,9 @@ Partial Public Class frmEmployee
       .ViewByCountryID = fcbSearchCountryName.SelectedValue
       .ViewByFullName = Trim(txtSearchFullName.Text)
     End With
-    sbrToText_EmployeeGrid()
+    If bReset = False Then
+      sbrToText_EmployeeGrid()
+    End If
   End Sub
 
   Private Sub radView_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radLocation.CheckedChanged, radContact.CheckedChanged, radParticular.CheckedChanged
@@ -369,7 +371,9 @@ Partial Public Class frmEmployee
 
   Private Sub chkSearchResignedEmployee_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkShowDisconEmployee.CheckedChanged
     batReloadView_grdEmployeeByResigned_ViewCountryFullName()
-    sbrToText_EmployeeGrid()
+    If bReset = False Then
+      sbrToText_EmployeeGrid()
+    End If
   End Sub
 
   '  Auto Fill dteDateLeft
