@@ -104,7 +104,7 @@ Partial Public Class frmEmployee
 
                 ' The cap of 300 was reached. .pbSuccess below still decides whether the new
                 ' employee is taken up.
-                If iCountAdd = 300 Then
+                If iCountAdd = 300 AndAlso .pbExist Then
                     MsgBox(.譯句子("Error when attempt to create Employee No"))
                 End If
 
@@ -521,8 +521,12 @@ Partial Public Class frmEmployee
         End With
 
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            ' Image.FromFile keeps the file open for as long as the Image is in use.
-            _PictureBox.Image = Image.FromFile(OpenFileDialog1.FileName)
+            ' The file is read into memory so it is not held open while the Image is in use.
+            Dim lOldImage As Image = _PictureBox.Image
+            _PictureBox.Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(OpenFileDialog1.FileName)))
+            If lOldImage IsNot Nothing Then
+                lOldImage.Dispose()
+            End If
             bDataChanged = True
         End If
     End Sub
@@ -537,7 +541,7 @@ Partial Public Class frmEmployee
         Dim lMemoryStream As New System.IO.MemoryStream()
         ' Saving in RawFormat keeps the encoding the image was loaded with.
         _PictureBox.Image.Save(lMemoryStream, _PictureBox.Image.RawFormat)
-        fxReadPictureBoxToImage = lMemoryStream.GetBuffer
+        fxReadPictureBoxToImage = lMemoryStream.ToArray
     End Function
 
     Private Sub sbrPutImageToPictureBox(ByVal _PictureBox As PictureBox, _
