@@ -353,6 +353,7 @@ Public Class frmEmployeeList
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
         End With
+        FormChangeLabel.Dispose()
 
     End Sub
     '------------------------------------------------------------------------------
@@ -371,6 +372,7 @@ Public Class frmEmployeeList
 
             .ShowDialog()
         End With
+        FormHelp.Dispose()
 
     End Sub
     '------------------------------------------------------------------------------
@@ -391,6 +393,8 @@ Public Class frmEmployeeList
                     If File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsEmployeeDetail.rpt") = True Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsEmployeeDetail.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsEmployeeDetail
 
                         'Apply Translation
@@ -421,6 +425,8 @@ Public Class frmEmployeeList
                     If File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsEmployeeByPosition.rpt") = True Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsEmployeeByPosition.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsEmployeeByPosition
 
                         'Apply Translation
@@ -453,6 +459,8 @@ Public Class frmEmployeeList
                     If File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsEmployeeLabel.rpt") = True Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsEmployeeLabel.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsEmployeeLabel
                         'Apply translation
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
