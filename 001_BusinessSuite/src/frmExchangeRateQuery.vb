@@ -346,6 +346,9 @@ Public Class frmExchangeRateQuery
         ' below give only the single reload at the end.
         bReset = True
         dteRateAsAt.Value = Today
+        grdCurrencyForex.FindByRateAsAt = dteRateAsAt.Value
+        grdCurrencyForex.LoadCurrencyForex()
+        sbrToText_CurrencyForexGrid()
         With pcbPeriod
             .LoadPeriod()
             .Text = DATA_PERIOD
@@ -372,7 +375,7 @@ Public Class frmExchangeRateQuery
 
         With grdForexHistory
             .TransferToVariable()
-            .CaptionText = clsEagle.譯句子("History for ") & .psCurrencyName
+            .CaptionText = clsEagle.譯句子("History for ") & grdCurrencyForex.psCurrencyName
         End With
     End Sub
 End Class
