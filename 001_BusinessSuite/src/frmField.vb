@@ -200,6 +200,7 @@ Public Class frmField
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If
+            .Dispose()
         End With
     End Sub
     Private Sub cmnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -216,6 +217,7 @@ Public Class frmField
             '資加物
             lstStatus = Nothing
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
