@@ -163,8 +163,8 @@ Partial Public Class frmGroupEmail
                     Call sbrReadDataSet_CompanyEmail()
                 Case eMaster.Company
                     If rbAllOrganization Then
-                        ' rbAllOrganization swaps mdiBusinessSuite.ORGANIZATION_ID for -1. Every
-                        ' other call passes the current organization.
+                        ' rbAllOrganization swaps mdiBusinessSuite.ORGANIZATION_ID for -1, here and in
+                        ' the Person branch. Every other call passes the current organization.
                         dsCompanyEmail = .選公司電郵(riFieldID, riCountryID, -1, rsCompanyNameBranch, rbDisconBnkSupCusOrg, .ePOP.ALL)
                     Else
                         dsCompanyEmail = .選公司電郵(riFieldID, riCountryID, mdiBusinessSuite.ORGANIZATION_ID, rsCompanyNameBranch, rbDisconBnkSupCusOrg, .ePOP.ALL)
@@ -180,7 +180,7 @@ Partial Public Class frmGroupEmail
                 Case eMaster.Person
                     chkInchargePerson.Checked = True
                     chkInchargePerson.Visible = False
-                    dsPersonEmail = .選人物電郵(riCountryID, mdiBusinessSuite.ORGANIZATION_ID, rsFullName, rbDisconPerIchEmp, fs濾CompanyGroup, .ePOP.ALL)
+                    dsPersonEmail = .選人物電郵(riCountryID, If(rbAllOrganization, -1S, mdiBusinessSuite.ORGANIZATION_ID), rsFullName, rbDisconPerIchEmp, fs濾CompanyGroup, .ePOP.ALL)
                     Call sbrReadDataSet_PersonEmail()
             End Select
         End With
@@ -360,7 +360,9 @@ Partial Public Class frmGroupEmail
                         ' the last company's in-charge rows.
                         dsPersonEmail = .選負責人電郵(CInt(rwCompanyEmail("CompanyID")), rbDisconPerIchEmp, .ePOP.ALL)
                         For Each rwPersonEmail In dsPersonEmail.Tables("dtInchargeEmail").Rows
-                            sPersonEmail = sPersonEmail + CType(rwPersonEmail("Email"), String) + "; "
+                            If CType(rwPersonEmail("Email"), String).Trim <> "" Then
+                                sPersonEmail = sPersonEmail + CType(rwPersonEmail("Email"), String) + "; "
+                            End If
                         Next
                     Next
                 Case eMaster.Supplier
@@ -369,7 +371,9 @@ Partial Public Class frmGroupEmail
                     For Each rwCompanyEmail In dsCompanyEmail.Tables("dtSupplierEmail").Rows
                         dsPersonEmail = .選負責人電郵(CInt(rwCompanyEmail("CompanyID")), rbDisconPerIchEmp, .ePOP.ALL)
                         For Each rwPersonEmail In dsPersonEmail.Tables("dtInchargeEmail").Rows
-                            sPersonEmail = sPersonEmail + CType(rwPersonEmail("Email"), String) + "; "
+                            If CType(rwPersonEmail("Email"), String).Trim <> "" Then
+                                sPersonEmail = sPersonEmail + CType(rwPersonEmail("Email"), String) + "; "
+                            End If
                         Next
                     Next
                 Case eMaster.Customer
@@ -378,7 +382,9 @@ Partial Public Class frmGroupEmail
                     For Each rwCompanyEmail In dsCompanyEmail.Tables("dtCustomerEmail").Rows
                         dsPersonEmail = .選負責人電郵(CInt(rwCompanyEmail("CompanyID")), rbDisconPerIchEmp, .ePOP.ALL)
                         For Each rwPersonEmail In dsPersonEmail.Tables("dtInchargeEmail").Rows
-                            sPersonEmail = sPersonEmail + CType(rwPersonEmail("Email"), String) + "; "
+                            If CType(rwPersonEmail("Email"), String).Trim <> "" Then
+                                sPersonEmail = sPersonEmail + CType(rwPersonEmail("Email"), String) + "; "
+                            End If
                         Next
                     Next
                 Case eMaster.Company
@@ -387,7 +393,9 @@ Partial Public Class frmGroupEmail
                     For Each rwCompanyEmail In dsCompanyEmail.Tables("dtCompanyEmail").Rows
                         dsPersonEmail = .選負責人電郵(CInt(rwCompanyEmail("CompanyID")), rbDisconPerIchEmp, .ePOP.ALL)
                         For Each rwPersonEmail In dsPersonEmail.Tables("dtInchargeEmail").Rows
-                            sPersonEmail = sPersonEmail + CType(rwPersonEmail("Email"), String) + "; "
+                            If CType(rwPersonEmail("Email"), String).Trim <> "" Then
+                                sPersonEmail = sPersonEmail + CType(rwPersonEmail("Email"), String) + "; "
+                            End If
                         Next
                     Next
                 ' Employee and Person reuse the dataset filled in the form's Load, so no query
