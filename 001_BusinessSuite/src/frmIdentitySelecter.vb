@@ -259,9 +259,9 @@ Public Class frmIdentitySelecter
                 pnlFromCurrency.Text = .譯句子("From: ") & .取貨幣符號(riFromCurID)
                 pnlExchangeRate.Text = .譯句子("Rate: ") & Format(rmExchangeRate, sExchangeRateFormat)
             End With
-            Call sbrDataGuard()
-            Call sbrVariable()
         End If
+        Call sbrDataGuard()
+        Call sbrVariable()
     End Sub
     Private Sub chkCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkCheckBox.CheckedChanged
         With fcbIdentityNo
