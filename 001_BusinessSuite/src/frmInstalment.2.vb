@@ -115,7 +115,7 @@ Partial Public Class frmInstalment
                     numFromExchangeRate.Text = Format(.算日期之貨幣兌換率(CShort(fcbSymbol.SelectedValue), CShort(fcbFromSymbol.SelectedValue), grdInstalment.pyFromTransactDate), sExchangeRateFormat)
                     numToExchangeRate.Text = Format(.算日期之貨幣兌換率(CShort(fcbSymbol.SelectedValue), CShort(fcbToSymbol.SelectedValue), grdInstalment.pyToTransactDate), sExchangeRateFormat)
                 End If
-                If Not bToTextSub Then
+                If Not bToTextSub And numPayCollect.IsNumber Then
                     batConvertDebitCredit()
                 End If
             End With
