@@ -396,6 +396,7 @@ Public Class frmInvoiceCollection
             End If
 
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 #End Region
@@ -610,6 +611,7 @@ Public Class frmInvoiceCollection
                     sbrToText_InvoiceCollectionGrid()
                     batCalculateSummaryToTextBox()
                 End With
+                frmInstalment.Dispose()
                 '- NORMAL COLLECT PAYMENT - FINANCE TOOL NOT ACTIVE
             Else
                 With Me.clsEagle
