@@ -140,7 +140,7 @@ Partial Public Class frmMaterialBuy
 
 			batView_fcbReceptionAttention_GetReceptionAddress_ByReceptionOrganization()
 			If Not bReadInstruction Then
-				bInstructionChanged = False
+				bInstructionChanged = True
 			End If
 			sbrDataGuard()
 			sbrVariable()
@@ -228,7 +228,7 @@ Partial Public Class frmMaterialBuy
 			' Tax, GST and discount are order-level values, so they mark the order as changed. Any
 			' other number marks the line item as changed, but only when an existing order is
 			' selected.
-			If sender.ToString = "nudBuyDiscount" Or sender.ToString = "nudBuyTax" Or sender.ToString = "nudBuyGST" Then
+			If sender Is nudBuyDiscount Or sender Is nudBuyTax Or sender Is nudBuyGST Then
 				bInstructionChanged = True
 			Else
                 If CInt(fcbBuyNo.SelectedValue) > 0 Then
