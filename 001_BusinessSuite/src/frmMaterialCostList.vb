@@ -306,6 +306,12 @@ Public Class frmMaterialCostList
 
     End Sub
 
+    Private Sub Form_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+
+        rptTargetReport.Dispose()
+
+    End Sub
+
     ''********************************************************************************
     ''********************************************************************************
     ''* Project Name:  Business Suite                                                 **
@@ -439,6 +445,7 @@ Public Class frmMaterialCostList
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
         End With
+        frmChangeLabel.Dispose()
 
     End Sub
 
@@ -465,6 +472,7 @@ Public Class frmMaterialCostList
             lstItems = .lstStatus.Items
             lstItems = Nothing
             .ShowDialog()
+            .Dispose()
         End With
 
     End Sub
@@ -488,6 +496,7 @@ Public Class frmMaterialCostList
                     Else
                         ' The font, decimal places and translated text are applied only to the
                         ' built-in report class.
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsMaterialCostByCategory
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         hstReportObject = clsMDI.換所有報告物件字型(hstReportObject, rptTargetReport, sFontName)
@@ -522,6 +531,7 @@ Public Class frmMaterialCostList
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & _
                             mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsMaterialCostBySupplier.rpt")
                     Else
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsMaterialCostBySupplier
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         hstReportObject = clsMDI.換所有報告物件字型(hstReportObject, rptTargetReport, sFontName)
