@@ -529,6 +529,7 @@ Public Class frmMaterialCostQuery
                 End If
 
             End If
+            .Dispose()
         End With
     End Sub
 
@@ -544,6 +545,7 @@ Public Class frmMaterialCostQuery
             lstStatusItems = Nothing
 
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -628,6 +630,7 @@ Public Class frmMaterialCostQuery
                 .CurrentRowIndex = .RowCount - 1
             End If
             .TransferToVariable()
+            .CaptionText = clsEagle.譯句子("Cost History: ") & .psMaterialNameNo
         End With
 
     End Sub
