@@ -161,6 +161,11 @@ Public Class frmMaterialList
 		mdiBusinessSuite.FORM_OPEN_ARRAYLIST.Remove(Me.Name)
 	End Sub
 
+	Private Sub Form_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+		rptTargetReport.Close()
+		rptTargetReport.Dispose()
+	End Sub
+
 	Private Sub Form_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
 		' Keeps the form at least 1016 by 656 even when resized below the designer minimum.
 		If Me.Width < 1016 Then
@@ -228,6 +233,8 @@ Public Class frmMaterialList
                     Else
                         ' A new instance replaces the field, so a report loaded by an earlier
                         ' preview is not reused here.
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsMaterialDetail '報表物件資料類別
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID) '讀至散列表_用戶翻譯
 
@@ -252,6 +259,8 @@ Public Class frmMaterialList
                     If IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsMaterialPhoto.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsMaterialPhoto.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsMaterialPhoto '報表物件資料類別
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID) '讀至散列表_用戶翻譯
                         htEagleReportObjectSetting = clsMDI.換所有報告物件字型(htEagleReportObjectSetting, Me.rptTargetReport, sFontName)
