@@ -248,6 +248,7 @@ Partial Public Class frmMaterialQuery
                 End If
             End If
         End With
+        frmChangeLabel.Dispose()
 
     End Sub
 
@@ -264,6 +265,7 @@ Partial Public Class frmMaterialQuery
             End With
             .ShowDialog()
         End With
+        frmHelp.Dispose()
 
     End Sub
 
@@ -346,7 +348,9 @@ Partial Public Class frmMaterialQuery
         ' The stream is left open, because an image from Image.FromStream needs its stream for as
         ' long as the image is used.
         Dim MyMemoryStream As New IO.MemoryStream(_Image)
+        Dim oldImage As Image = _PictureBox.Image
         _PictureBox.Image = Image.FromStream(MyMemoryStream)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
 End Class
