@@ -164,6 +164,7 @@ Partial Public Class frmMaterialQuote
 		End If
 		' The fields were just filled by code, so nothing is pending to save.
 		bInstructionChanged = False
+		bItemChanged = False
 		sbrDataGuard()
 		sbrVariable()
     End Sub
