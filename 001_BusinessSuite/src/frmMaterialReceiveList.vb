@@ -227,6 +227,8 @@ Public Class frmMaterialReceiveList
     ''' </summary>
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         網管.FORM_OPEN_ARRAYLIST.Remove(Me.Name)
+        rptTargetReport.Close()
+        rptTargetReport.Dispose()
     End Sub
 
     Private Sub Form_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
@@ -404,6 +406,8 @@ Public Class frmMaterialReceiveList
                     If File.Exists(網管.EAGLE_PROGRAM_DIRECTORY & 網管.ORGANIZATION_ID.ToString().PadLeft(2, "0"c) & "lsMaterialReceiveBySupplier.rpt") = True Then
                         rptTargetReport.Load(網管.EAGLE_PROGRAM_DIRECTORY & 網管.ORGANIZATION_ID.ToString().PadLeft(2, "0"c) & "lsMaterialReceiveBySupplier.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsMaterialReceiveBySupplier
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(網管.ORGANIZATION_ID)
                         f_AffectedObject = clsMDI.換所有報告物件字型(f_AffectedObject, rptTargetReport, sFontName)
@@ -427,6 +431,8 @@ Public Class frmMaterialReceiveList
                     If File.Exists(網管.EAGLE_PROGRAM_DIRECTORY & 網管.ORGANIZATION_ID.ToString().PadLeft(2, "0"c) & "lsMaterialReceiveByMaterial.rpt") = True Then
                         rptTargetReport.Load(網管.EAGLE_PROGRAM_DIRECTORY & 網管.ORGANIZATION_ID.ToString().PadLeft(2, "0"c) & "lsMaterialReceiveByMaterial.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsMaterialReceiveByMaterial
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(網管.ORGANIZATION_ID)
                         f_AffectedObject = clsMDI.換所有報告物件字型(f_AffectedObject, rptTargetReport, sFontName)
