@@ -390,6 +390,7 @@ Public Class frmMaterialReceiveQuery
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If
+            .Dispose()
         End With
     End Sub
 
@@ -405,6 +406,7 @@ Public Class frmMaterialReceiveQuery
             With .lstStatus.Items
             End With
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
