@@ -292,6 +292,7 @@ Partial Public Class frmMaterialStockList
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
         End With
+        frm.Dispose()
 
     End Sub
 
@@ -309,6 +310,7 @@ Partial Public Class frmMaterialStockList
 
             .ShowDialog()
         End With
+        frm.Dispose()
     End Sub
     Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click
         ' This local hides the form-level hashtable, so each preview starts from an empty setting
@@ -321,6 +323,8 @@ Partial Public Class frmMaterialStockList
                     If File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsMaterialStockAverageValue.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsMaterialStockAverageValue.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsMaterialStockAverageValue
 
                         ' Performance in C.R. have to change
@@ -351,6 +355,8 @@ Partial Public Class frmMaterialStockList
                     If File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsMaterialStockStandardValue.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsMaterialStockStandardValue.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsMaterialStockStandardValue
 
                         ' Performance in C.R. have to change
@@ -374,6 +380,8 @@ Partial Public Class frmMaterialStockList
                     If File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsMaterialStock.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsMaterialStock.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsMaterialStock
 
                         ' Performance in C.R. have to change
@@ -397,6 +405,8 @@ Partial Public Class frmMaterialStockList
                     If File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsMaterialInOut.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsMaterialInOut.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsMaterialInOut
 
                         ' Performance in C.R. have to change
