@@ -140,7 +140,6 @@ Partial Public Class frmOption
         Else
             mdiBusinessSuite.FORM_OPEN_ARRAYLIST.Remove(Me.Name)
         End If
-        mdiBusinessSuite.DATA_PERIOD = pcbPeriod.Text
     End Sub
 
     Private Sub nudQuantityDecimal_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudQuantityDecimal.TextChanged
@@ -369,6 +368,7 @@ Partial Public Class frmOption
 
     Private Sub pcbPeriod_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles pcbPeriod.SelectedIndexChanged
         infPeriod.Text = "Period: " & clsNebula.取時期之開始日(pcbPeriod.Text) & " ~ " & clsNebula.取時期之結束日(pcbPeriod.Text)
+        btnOK.Enabled = True
         If bNotInitialize Then bDataChanged = True
     End Sub
 
@@ -459,6 +459,7 @@ Partial Public Class frmOption
                 clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
+            .Dispose()
         End With
     End Sub
 
@@ -472,6 +473,7 @@ Partial Public Class frmOption
                 .Text = clsEagle.取組織名稱(mdiBusinessSuite.ORGANIZATION_ID)
             End With
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -487,6 +489,7 @@ Partial Public Class frmOption
             Next
         Catch ex As Exception
             MsgBox(clsEagle.譯句子("Error during update Option.") & Chr(13) & Chr(10) & ex.Message)
+            Exit Sub
         End Try
 
         ' Cleared before Me.Close so frmOption_Closing does not ask about discarding the edits
