@@ -555,6 +555,7 @@ Partial Public Class frmOrganization
                 ' The grid columns are rebuilt and translated again only when rbReverse is set.
                 If .rbReverse Then batShowColumn_Translate()
             End If
+            .Dispose()
         End With
     End Sub
 
@@ -598,6 +599,7 @@ Partial Public Class frmOrganization
             End If
 
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
