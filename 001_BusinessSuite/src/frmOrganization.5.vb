@@ -436,6 +436,7 @@ Partial Public Class frmOrganization
             fcbCityName.LoadDataSet()
             fcbCityName.SelectedValue = iLastCityID
         End If
+        CityEditor.Dispose()
     End Sub
 
 End Class
