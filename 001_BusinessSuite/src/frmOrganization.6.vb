@@ -63,6 +63,7 @@ Partial Public Class frmOrganization
             fcbStateName.LoadDataSet()
             fcbStateName.SelectedValue = iLastStateID
         End If
+        _State.Dispose()
     End Sub
 
     Private Sub btnEditCountryName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditCountryName.Click
@@ -80,6 +81,7 @@ Partial Public Class frmOrganization
             fcbCountryName.LoadDataSet()
             fcbCountryName.SelectedValue = iLastCountryID
         End If
+        _Country.Dispose()
     End Sub
 
     Private Sub btnEditFieldName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditFieldName.Click
@@ -97,6 +99,7 @@ Partial Public Class frmOrganization
             fcbFieldName.LoadDataSet()
             fcbFieldName.SelectedValue = iLastFieldID
         End If
+        _Field.Dispose()
     End Sub
 
     Private Sub btnImport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnImport.Click
@@ -117,6 +120,7 @@ Partial Public Class frmOrganization
                 sbrCreateLocationContact()
             End If
         End With
+        _Import.Dispose()
         ' The flag is cleared before sbrDataGuard so the buttons are re-evaluated for the imported
         ' data.
         bImport = False
@@ -283,7 +287,9 @@ Partial Public Class frmOrganization
         End With
 
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            _PictureBox.Image = Image.FromFile(OpenFileDialog1.FileName)
+            Dim _OldImage As Image = _PictureBox.Image
+            _PictureBox.Image = Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(OpenFileDialog1.FileName)))
+            If _OldImage IsNot Nothing Then _OldImage.Dispose()
             bDataChanged = True
         End If
     End Sub
@@ -296,7 +302,7 @@ Partial Public Class frmOrganization
             Dim _Memory As New System.IO.MemoryStream
             ' Saves the image in the format it was loaded in.
             _PictureBox.Image.Save(_Memory, _PictureBox.Image.RawFormat)
-            Return _Memory.GetBuffer()
+            Return _Memory.ToArray()
         End If
     End Function
 
@@ -311,7 +317,9 @@ Partial Public Class frmOrganization
         Dim _Memory As New System.IO.MemoryStream(_Image)
         ' The stream is deliberately not closed, because GDI+ needs the source stream open for as
         ' long as the image built from it is in use.
+        Dim _OldImage As Image = _PictureBox.Image
         _PictureBox.Image = Image.FromStream(_Memory)
+        If _OldImage IsNot Nothing Then _OldImage.Dispose()
     End Sub
 
     Private Sub sbrImageResize()
