@@ -497,9 +497,9 @@ Partial Public Class frmOrganizationInformation
         If txtWebSite.Text.Trim <> "" And clsNebula.查網址格式(txtWebSite.Text, True) = True Then
             ' The first parameter added opens with "?" and any later ones join with "&".
             If sQueryString = "" Then
-                sQueryString = "?URL=" & Uri.EscapeDataString(CStr(IIf(txtWebSite.Text.Trim.StartsWith("http://"), txtWebSite.Text.Trim, "http://" & txtWebSite.Text.Trim)))
+                sQueryString = "?URL=" & Uri.EscapeDataString(CStr(IIf(txtWebSite.Text.Trim.StartsWith("http://") OrElse txtWebSite.Text.Trim.StartsWith("https://"), txtWebSite.Text.Trim, "http://" & txtWebSite.Text.Trim)))
             Else
-                sQueryString = sQueryString & "&URL=" & Uri.EscapeDataString(CStr(IIf(txtWebSite.Text.Trim.StartsWith("http://"), txtWebSite.Text.Trim, "http://" & txtWebSite.Text.Trim)))
+                sQueryString = sQueryString & "&URL=" & Uri.EscapeDataString(CStr(IIf(txtWebSite.Text.Trim.StartsWith("http://") OrElse txtWebSite.Text.Trim.StartsWith("https://"), txtWebSite.Text.Trim, "http://" & txtWebSite.Text.Trim)))
             End If
 
         End If
@@ -534,6 +534,7 @@ Partial Public Class frmOrganizationInformation
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
 
+            .Dispose()
         End With
     End Sub
 
@@ -547,6 +548,7 @@ Partial Public Class frmOrganizationInformation
             .txtHelpNote.Text = clsEagle.psHelpTipNote
 
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
