@@ -16,6 +16,7 @@ Partial Public Class frmOrganizationInformation
 
         ' bSupportAdd is True only while the lookup, communication and company writes run.
         bSupportAdd = True
+        bErrorCaught = False
         Try
             ' sSupportName is set before each step so the catch message names the step that
             ' failed.
@@ -54,10 +55,12 @@ Partial Public Class frmOrganizationInformation
             ' iCompanyID = 0 means no company row exists yet, so both rows are inserted and their
             ' new IDs kept. Any other value updates the existing pair.
             If iCompanyID = 0 Then
+                sSupportName = "Communication"
                 clsEagle.增通訊(txtPlace.Text, txtPostalCode.Text, fcbCityName.SelectedValue, fcbStateName.SelectedValue, _
                     fcbCountryName.SelectedValue, txtWebSite.Text, txtPhoneNo.Text, txtHandphone.Text, txtFaxNo.Text, _
                     txtEmail.Text, tMailAddress, iAddressFormat, EagleClass.ePOP.SYSTEM)
                 iCommunicationID = clsEagle.piCommunicationID
+                sSupportName = "Company"
                 clsEagle.增公司(iCommunicationID, fcbFieldName.SelectedValue, txtOrganizationCode.Text, _
                     txtOrganizationName.Text, txtOrganizationBranch.Text, txtRegistrationNo.Text, _
                     txtOrganizationNote.Text, False, EagleClass.ePOP.SYSTEM)
@@ -124,6 +127,7 @@ Partial Public Class frmOrganizationInformation
             fcbCityName.LoadDataSet()
             fcbCityName.SelectedValue = iLastCityID
         End If
+        _frmCommonEditor.Dispose()
     End Sub
 
     Private Sub btnEditStateName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditStateName.Click
@@ -142,6 +146,7 @@ Partial Public Class frmOrganizationInformation
             fcbStateName.LoadDataSet()
             fcbStateName.SelectedValue = iLastStateID
         End If
+        _frmCommonEditor.Dispose()
     End Sub
 
     Private Sub btnEditCountryName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditCountryName.Click
@@ -160,6 +165,7 @@ Partial Public Class frmOrganizationInformation
             fcbCountryName.LoadDataSet()
             fcbCountryName.SelectedValue = iLastCountryID
         End If
+        _frmCommonEditor.Dispose()
     End Sub
 
     Private Sub btnEditFieldName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditFieldName.Click
@@ -178,6 +184,7 @@ Partial Public Class frmOrganizationInformation
             fcbFieldName.LoadDataSet()
             fcbFieldName.SelectedValue = iLastFieldID
         End If
+        _frmCommonEditor.Dispose()
     End Sub
 
     ''' <summary>
@@ -237,7 +244,9 @@ Partial Public Class frmOrganizationInformation
             .FilterIndex = 1
         End With
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            _PictureBox.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
+            Dim _OldImage As System.Drawing.Image = _PictureBox.Image
+            _PictureBox.Image = System.Drawing.Image.FromStream(New System.IO.MemoryStream(File.ReadAllBytes(OpenFileDialog1.FileName)))
+            If _OldImage IsNot Nothing Then _OldImage.Dispose()
             bDataChanged = True
         End If
     End Sub
@@ -253,7 +262,7 @@ Partial Public Class frmOrganizationInformation
             _MemoryStream = New System.IO.MemoryStream
             ' Saving with RawFormat keeps the image's original encoding instead of converting it.
             _PictureBox.Image.Save(_MemoryStream, _PictureBox.Image.RawFormat)
-            Return _MemoryStream.GetBuffer
+            Return _MemoryStream.ToArray
         End If
     End Function
 
@@ -273,7 +282,9 @@ Partial Public Class frmOrganizationInformation
         ' The stream is not disposed because GDI+ needs it open for the whole life of the image
         ' created from it.
         MemStream = New System.IO.MemoryStream(_Image)
+        Dim _OldImage As System.Drawing.Image = _PictureBox.Image
         _PictureBox.Image = System.Drawing.Image.FromStream(MemStream)
+        If _OldImage IsNot Nothing Then _OldImage.Dispose()
     End Sub
 
     ''' <summary>
