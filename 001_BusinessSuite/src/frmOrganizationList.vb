@@ -199,6 +199,8 @@ Partial Public Class frmOrganizationList
    Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
       ' The list entry is keyed by the form's Name, not by the instance.
       mdiBusinessSuite.FORM_OPEN_ARRAYLIST.Remove(Me.Name)
+      rptTargetReport.Close()
+      rptTargetReport.Dispose()
    End Sub
 
    Private Sub Form_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
@@ -235,6 +237,7 @@ Partial Public Class frmOrganizationList
             ' updated dataset.
             clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
          End If
+         .Dispose()
       End With
    End Sub
 
@@ -263,6 +266,8 @@ Partial Public Class frmOrganizationList
                   '-----------------------------------------------------------
                   '選擇報表
                   '-----------------------------------------------------------
+                  rptTargetReport.Close()
+                  rptTargetReport.Dispose()
                   rptTargetReport = New lsOrganizationDetail
                   '-----------------------------------------------------------
                   '從Dataset取出使用者翻譯, 然後貼進報表物件
@@ -303,6 +308,8 @@ Partial Public Class frmOrganizationList
                   '-----------------------------------------------------------
                   '選擇報表
                   '-----------------------------------------------------------
+                  rptTargetReport.Close()
+                  rptTargetReport.Dispose()
                   rptTargetReport = New lsOrganizationLabel
                   '-----------------------------------------------------------
                   '從Dataset取出使用者翻譯, 然後貼進報表物件
