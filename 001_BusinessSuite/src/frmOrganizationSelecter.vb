@@ -122,7 +122,11 @@ Public Class frmOrganizationSelecter
     Private Sub btnImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImport.Click
         ' The value comes from the OrganizationID column, the combo's ValueMember, and is stored
         ' as a Short.
-        riImportFromOrgID = fcbOrganizationWithPerson.SelectedValue
+        If fcbOrganizationWithPerson.SelectedValue Is Nothing OrElse IsDBNull(fcbOrganizationWithPerson.SelectedValue) Then
+            riImportFromOrgID = -1
+        Else
+            riImportFromOrgID = fcbOrganizationWithPerson.SelectedValue
+        End If
         rsOrganizationNameBranch = fcbOrganizationWithPerson.Text
 
         Me.Close()
