@@ -258,6 +258,7 @@ Public Class frmPayment
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If
+            .Dispose()
         End With
     End Sub
 
@@ -302,6 +303,7 @@ Public Class frmPayment
             End If
 
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -462,7 +464,9 @@ Public Class frmPayment
                     btnCorrect.Enabled = True
                 End If
                 ' Delete stays disabled for any payment method already in use.
-                If bPaymentUsed Then
+                If bPaymentUsed Or (chkPaySameHQ.Checked _
+                                                    And mdiBusinessSuite.ORGANIZATION_ID <> 0 _
+                                                    And bGlobalUser = False) Then
                     btnDelete.Enabled = False
                 Else
                     btnDelete.Enabled = True
