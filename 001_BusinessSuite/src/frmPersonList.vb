@@ -133,6 +133,11 @@ Public Class frmPersonList
         FORM_OPEN_ARRAYLIST.Remove(Me.Name)
     End Sub
 
+    Private Sub Form_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        rptTargetReport.Close()
+        rptTargetReport.Dispose()
+    End Sub
+
     Private Sub Form_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
         ' Keeps the form at least 1016 by 656, whatever the user drags it to.
         If Me.Width < 1016 Then Me.Width = 1016
@@ -164,6 +169,7 @@ Public Class frmPersonList
                 ' change.
                 clsEagle.Translate = TRANSLATE_DATASET
             End If
+            .Dispose()
         End With
     End Sub
 
@@ -179,6 +185,7 @@ Public Class frmPersonList
             lsbHelpContent = .lstStatus.Items
 
             .ShowDialog()
+            .Dispose()
         End With
 
 
@@ -199,6 +206,8 @@ Public Class frmPersonList
                     Else
                         ' This replaces the ReportDocument, so a later Load in any branch loads
                         ' into this new instance.
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsPersonDetail
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(ORGANIZATION_ID)
                         hashPara = clsMDI.換所有報告物件字型(hashPara, rptTargetReport, sFontName)
@@ -216,6 +225,8 @@ Public Class frmPersonList
                     If System.IO.File.Exists(EAGLE_PROGRAM_DIRECTORY & ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsPersonLabel.rpt") Then
                         rptTargetReport.Load(EAGLE_PROGRAM_DIRECTORY & ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsPersonLabel.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsPersonLabel
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(ORGANIZATION_ID)
                         hashPara = clsMDI.換所有報告物件字型(hashPara, rptTargetReport, sFontName)
