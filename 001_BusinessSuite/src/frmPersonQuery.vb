@@ -308,7 +308,7 @@ Public Class frmPersonQuery
             .rsFullName = txtSearchFullName.Text.Trim
             .rbDisconBnkSupCusOrg = False
             .rbDisconPerIchEmp = chkShowDisconPerson.Checked
-            .rbAllOrganization = False
+            .rbAllOrganization = chkAllOrganization.Checked
 
             ' This mapping must stay in step with the one in
             ' batLoad_grdPersonByDiscon_Organization so the email goes to the same company group
@@ -337,6 +337,8 @@ Public Class frmPersonQuery
 
         End With
 
+        frm.Dispose()
+
     End Sub
 
 #End Region
@@ -362,6 +364,8 @@ Public Class frmPersonQuery
 
         End With
 
+        frm.Dispose()
+
     End Sub
 
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -378,6 +382,8 @@ Public Class frmPersonQuery
             ' 顯示
             .ShowDialog()
         End With
+
+        frm.Dispose()
 
     End Sub
 
