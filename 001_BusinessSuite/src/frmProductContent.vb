@@ -212,7 +212,7 @@ Partial Public Class frmProductContent
         grdProduct.LoadProduct()
         sbrToText_ProductGrid()
         batReload_grdProductContentByProduct()
-        sbrToText_ProductContentGrid()
+        If grdProductContent.VisibleRowCount > 0 Then sbrToText_ProductContentGrid()
         grdMaterial.LoadMaterial()
         sbrToText_MaterialGrid()
         ' The cost is worked out for iProductID, which sbrToText_ProductGrid has just set.
@@ -393,7 +393,7 @@ Partial Public Class frmProductContent
                 .CaptionText = clsEagle.譯句子("Average Product Cost: ") & sLocalSymbol & Format(clsEagle.算今日產品成本(iProductID, mdiBusinessSuite.CURRENCY_ID, mdiBusinessSuite.ORGANIZATION_ID), sCurrencyFormat)
             End With
             batReload_grdProductContentByProduct()
-            sbrToText_ProductContentGrid()
+            If grdProductContent.VisibleRowCount > 0 Then sbrToText_ProductContentGrid()
             sbrDataGuard()
             sbrVariable()
         End If
@@ -457,6 +457,7 @@ Partial Public Class frmProductContent
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If
+            .Dispose()
         End With
     End Sub
 
@@ -484,6 +485,7 @@ Partial Public Class frmProductContent
             End If
 
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -572,6 +574,7 @@ Partial Public Class frmProductContent
                 ' Removes every content row for the current product.
                 .刪去產品成分(iProductID, EagleClass.ePOP.ALL)
                 If .pbSuccess Then batReload_grdProductContentByProduct()
+                grdProduct.CaptionText = .譯句子("Average Product Cost: ") & sLocalSymbol & Format(.算今日產品成本(iProductID, mdiBusinessSuite.CURRENCY_ID, mdiBusinessSuite.ORGANIZATION_ID), sCurrencyFormat)
                 bDataChanged = False
                 sbrDataGuard()
                 sbrVariable()
