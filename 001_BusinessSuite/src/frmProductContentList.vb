@@ -132,6 +132,7 @@ Public Class frmProductContentList
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Keeps the list of open forms in step with this form's lifetime.
         mdiBusinessSuite.FORM_OPEN_ARRAYLIST.Remove(Me.Name) 'remove arraylist
+        rptTargetReport.Close()
     End Sub
     Private Sub Form_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
         ' Keeps the window at least 1016 by 656 so the fixed-position controls across the top stay
@@ -162,6 +163,7 @@ Public Class frmProductContentList
                 clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
+            .Dispose()
         End With
     End Sub
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -173,6 +175,7 @@ Public Class frmProductContentList
             With .lstStatus.Items
             End With
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
     Private Sub btnPreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPreview.Click
@@ -186,7 +189,10 @@ Public Class frmProductContentList
                     ' settings are applied only to the built-in report.
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsProductContent.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsProductContent.rpt")
+                        .ReportObjectText = New Hashtable
+                        .ReportObjectSetting = htReportObjectSetting
                     Else
+                        rptTargetReport.Close()
                         rptTargetReport = New lsProductContent
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         htReportObjectSetting = clsMDI.換所有報告物件字型(htReportObjectSetting, rptTargetReport, sFontName) '將所以報告押記錄數日以的item, subReport的objectName,位置和大小儲起, 換字型
@@ -214,6 +220,7 @@ Public Class frmProductContentList
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsProductContentPhoto.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsProductContentPhoto.rpt")
                     Else
+                        rptTargetReport.Close()
                         rptTargetReport = New lsProductContentPhoto
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         htReportObjectSetting = clsMDI.換所有報告物件字型(htReportObjectSetting, rptTargetReport, sFontName) '將所以報告押記錄數日以的item, subReport的objectName,位置和大小儲起, 換字型
