@@ -409,7 +409,7 @@ Public Class frmProductContentQuery
 	Private Sub grdProductContentl_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdProductContent.SizeChanged
 		With grdProductContent
 			If bNotInitialize = True Then
-				.ShowColumn = EagleControlLibrary.ProductContentGrid.eGridStyle.Product
+				.ShowColumn = .ShowColumn
 			End If
 		End With
 	End Sub
@@ -615,6 +615,7 @@ Public Class frmProductContentQuery
 
 			End If
 
+			.Dispose()
 		End With
 
 	End Sub
