@@ -149,6 +149,8 @@ Public Class frmProductList
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
         MDI.FORM_OPEN_ARRAYLIST.Remove(Me.Name)
+        rptTargetReport.Close()
+        rptTargetReport.Dispose()
 
     End Sub
 
@@ -193,6 +195,7 @@ Public Class frmProductList
                 clsEagle.Translate = MDI.TRANSLATE_DATASET
             End If
         End With
+        fcnChangeLabelForm.Dispose()
     End Sub
 
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -208,6 +211,7 @@ Public Class frmProductList
 
             .ShowDialog()
         End With
+        S.Dispose()
     End Sub
 
     Private Sub btnPreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPreview.Click
@@ -222,7 +226,11 @@ Public Class frmProductList
                     ' built-in report.
                     If System.IO.File.Exists(MDI.EAGLE_PROGRAM_DIRECTORY & MDI.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsProductDetail.rpt") Then
                         rptTargetReport.Load(MDI.EAGLE_PROGRAM_DIRECTORY & MDI.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsProductDetail.rpt")
+                        .ReportObjectText = New Hashtable
+                        .ReportObjectSetting = htReportObjectSetting
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsProductDetail
                         'Set Column Tranlate
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(MDI.ORGANIZATION_ID)
@@ -252,6 +260,8 @@ Public Class frmProductList
                     If System.IO.File.Exists(MDI.EAGLE_PROGRAM_DIRECTORY & MDI.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsProductPhoto.rpt") Then
                         rptTargetReport.Load(MDI.EAGLE_PROGRAM_DIRECTORY & MDI.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsProductPhoto.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsProductPhoto
                         'Set Column Tranlate
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(MDI.ORGANIZATION_ID)
