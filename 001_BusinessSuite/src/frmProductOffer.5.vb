@@ -156,6 +156,7 @@ Partial Public Class frmProductOffer
             sbrVariable()
             grdProduct.Focus()
         End If
+        infP.Dispose()
     End Sub
 
     Private Sub btnEditCompany_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditCompany.Click
@@ -181,6 +182,7 @@ Partial Public Class frmProductOffer
             sbrVariable()
             btnNew.Focus()
         End If
+        infC.Dispose()
     End Sub
 
     ''' <summary>
@@ -243,6 +245,7 @@ Partial Public Class frmProductOffer
                 sbrVariable()
             End If
         End With
+        inf.Dispose()
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
@@ -270,6 +273,7 @@ Partial Public Class frmProductOffer
                 .fcbOfferNo.Enabled = False
                 .ShowDialog()
             End With
+            inf.Dispose()
             With clsEagle
                 ' The offer is read again after printing; when piOfferPerID is 0, the attention
                 ' box is cleared and shows the text in psOfferAttention instead.
@@ -419,7 +423,11 @@ Partial Public Class frmProductOffer
                             .Text = 0
                             .Value = CShort(rwProductPrice("DeliveryIn"))
                         End With
-                        dtePriceWEFrom.Value = rwProductPrice("PriceWEFrom")
+                        If CDate(rwProductPrice("PriceWEFrom")) > dtePriceWEFrom.MinDate Then
+                            dtePriceWEFrom.Value = rwProductPrice("PriceWEFrom")
+                        Else
+                            dtePriceWEFrom.Value = dtePriceWEFrom.MinDate
+                        End If
                         bOldPrice = rwProductPrice("OldPrice")
                         bPriceUsed = clsEagle.查產品價格已使用(iPriceID)
                     End If
