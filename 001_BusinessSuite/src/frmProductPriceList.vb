@@ -280,6 +280,8 @@ Public Class frmProductPriceList
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
         mdiBusinessSuite.FORM_OPEN_ARRAYLIST.Remove(Me.Name)
+        rptTargetReport.Close()
+        rptTargetReport.Dispose()
 
     End Sub
 
@@ -394,6 +396,7 @@ Public Class frmProductPriceList
                 clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
+            .Dispose()
         End With
 
     End Sub
@@ -408,6 +411,7 @@ Public Class frmProductPriceList
             .txtHelpNote.Text = clsEagle.psHelpTipNote
             Dim lstboxItems As ListBox.ObjectCollection = .lstStatus.Items
             .ShowDialog()
+            .Dispose()
         End With
 
     End Sub
@@ -437,6 +441,8 @@ Public Class frmProductPriceList
                         ' The built-in layout gets the report font, the number decimal places
                         ' and the stored per-organization object settings, applied in that
                         ' order on the same HashTable.
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsProductPriceByCategory
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         HashTable = clsMDI.換所有報告物件字型(HashTable, rptTargetReport, Me.sFontName)
@@ -485,6 +491,8 @@ Public Class frmProductPriceList
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & _
                             mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsProductPriceByCustomer.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsProductPriceByCustomer()
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         HashTable = clsMDI.換所有報告物件字型(HashTable, rptTargetReport, Me.sFontName)
