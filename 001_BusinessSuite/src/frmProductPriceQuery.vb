@@ -467,6 +467,7 @@ Public Class frmProductPriceQuery
                     Me.clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If
+            .Dispose()
         End With
     End Sub
     Private Sub cmnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -546,6 +547,7 @@ Public Class frmProductPriceQuery
 
 
             .TransferToVariable()
+            .CaptionText = Me.clsEagle.譯句子("Price History: ") & .psProductNameNo
         End With
     End Sub
 
