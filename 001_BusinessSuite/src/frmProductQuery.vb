@@ -194,6 +194,7 @@ Public Class frmProductQuery
                     grdProduct.ShowColumn = EagleControlLibrary.ProductGrid.eGridStyle.Filter
                 End If
             End If
+            .Dispose()
         End With
     End Sub
     Private Sub cmnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -205,6 +206,7 @@ Public Class frmProductQuery
             With .lstStatus.Items
             End With
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
     ''' <summary>
@@ -275,6 +277,8 @@ Public Class frmProductQuery
         Dim _ImportedImage As System.IO.MemoryStream = New System.IO.MemoryStream(_Image)
         ' GDI+ needs the source stream open for the Image's whole life, so the MemoryStream must
         ' not be closed or disposed here.
+        Dim _OldImage As Image = _PictureBox.Image
         _PictureBox.Image = Image.FromStream(_ImportedImage)
+        If _OldImage IsNot Nothing Then _OldImage.Dispose()
     End Sub
 End Class
