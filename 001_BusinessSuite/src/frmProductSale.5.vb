@@ -48,6 +48,7 @@ Partial Public Class frmProductSale
             sbrVariable()
             btnNew.Focus()
         End If
+        clsSub.Dispose()
     End Sub
 
     'Print by Instruction
@@ -74,6 +75,7 @@ Partial Public Class frmProductSale
             End With
             sbrToText_ProductSaleGrid()
         End If
+        clsSub.Dispose()
         With clsEagle
             .讀產品銷售指示(fcbSaleNo.SelectedValue)
             With fcbSaleAttention
@@ -428,7 +430,7 @@ Partial Public Class frmProductSale
                     If iProductID = CInt(rwProductSale("ProductID")) _
                             And CDec(numSalePrice.Text) = CDec(rwProductSale("SalePrice")) _
                             And CDec(numSaleFee.Text) = CDec(rwProductSale("SaleFee")) _
-                            And nudSaleCharge.Value = CDec(rwProductSale("SaleCharge")) _
+                            And nudSaleCharge.Value = CDec(rwProductSale("SaleCharge")) * 100 _
                             And chkShipFromStock.Checked = CBool(rwProductSale("ShipFromStock")) Then
                         bProductInSale = True
                         iSaleID = CInt(rwProductSale("SaleID"))
