@@ -235,6 +235,8 @@ Public Class frmProductSaleList
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
         mdiBusinessSuite.FORM_OPEN_ARRAYLIST.Remove(Me.Name)
+        rptTargetReport.Close()
+        rptTargetReport.Dispose()
 
     End Sub
 
@@ -389,6 +391,7 @@ Public Class frmProductSaleList
                 clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
+            .Dispose()
         End With
     End Sub
 
@@ -419,6 +422,8 @@ Public Class frmProductSaleList
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsProductSaleByCategory.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsProductSaleByCategory.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsProductSaleByCategory
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         Parameters = clsMDI.換所有報告物件字型(Parameters, rptTargetReport, sFontName)
@@ -442,6 +447,8 @@ Public Class frmProductSaleList
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsProductSaleByCustomer.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsProductSaleByCustomer.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsProductSaleByCustomer
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         Parameters = clsMDI.換所有報告物件字型(Parameters, rptTargetReport, sFontName)
@@ -459,6 +466,8 @@ Public Class frmProductSaleList
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsProductSaleByEmployee.rpt")
 
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsProductSaleByEmployee
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         Parameters = clsMDI.換所有報告物件字型(Parameters, rptTargetReport, sFontName)
@@ -477,6 +486,8 @@ Public Class frmProductSaleList
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsProductSaleSummary.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0") & "lsProductSaleSummary.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsProductSaleSummary
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         Parameters = clsMDI.換所有報告物件字型(Parameters, rptTargetReport, sFontName)
