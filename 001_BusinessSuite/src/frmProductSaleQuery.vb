@@ -298,6 +298,7 @@ Public Class frmProductSaleQuery
 
             Me.dteDateFrom.Value = Me.pcbPeriod.pyDateFrom
             Me.dteDateTill.Value = Me.pcbPeriod.pyDateTill
+            batReload_fcbSaleNoByDate()
             batReloadView_grdProductSaleByPeriodCustomerProductID()
 
             bPeriodChange = False
@@ -323,6 +324,7 @@ Public Class frmProductSaleQuery
                 End If
             End If
 
+            batReload_fcbSaleNoByDate()
             batReloadView_grdProductSaleByPeriodCustomerProductID()
             sbrVariable()
         End If
@@ -374,6 +376,7 @@ Public Class frmProductSaleQuery
                 End If
             End If
         End With
+        frmNewWord.Dispose()
     End Sub
 #End Region
 
@@ -395,6 +398,7 @@ Public Class frmProductSaleQuery
             'Step 4: 顯示整個幫助表單給使用者看
             .ShowDialog()
         End With
+        fH.Dispose()
     End Sub
 
 #End Region
@@ -436,6 +440,16 @@ Public Class frmProductSaleQuery
             ' A change of customer always clears the chosen sale.
             .SelectedValue = 0
         End With
+    End Sub
+
+    Private Sub batReload_fcbSaleNoByDate()
+        With Me.fcbSaleNo
+            .FindFromDate = Me.dteDateFrom.Value
+            .FindTillDate = Me.dteDateTill.Value
+            .DisplayField = FieldComboBox.eField.SaleNo
+            .LoadDataSet()
+        End With
+        batView_fcbSaleNo_ByCustomer()
     End Sub
 
 
@@ -515,6 +529,7 @@ Public Class frmProductSaleQuery
 
         ' Rebuilt with Fully Paid cleared and field 0, before the single grid reload.
         batReloadView_fcbCustomerWithSaleByCollectedField()
+        batReload_fcbSaleNoByDate()
         batReloadView_grdProductSaleByPeriodCustomerProductID()
         bReset = False
     End Sub
