@@ -199,6 +199,8 @@ Public Class frmProductStockList
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Takes this form out of the shared list of open forms.
         mdiBusinessSuite.FORM_OPEN_ARRAYLIST.Remove(Me.Name)
+        rptTargetReport.Close()
+        rptTargetReport.Dispose()
     End Sub
 
 
@@ -293,6 +295,7 @@ Public Class frmProductStockList
                 clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
+            .Dispose()
         End With
     End Sub
 
@@ -313,6 +316,9 @@ Public Class frmProductStockList
     ''' </summary>
     Private Sub btnPreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPreview.Click
         Dim htRHfont As New Hashtable
+        rptTargetReport.Close()
+        rptTargetReport.Dispose()
+        rptTargetReport = New ReportDocument
         ' Each list prefers an organization-specific .rpt in the program directory, with the ID
         ' padded to two digits; organization 3 gives "03lsProductStock.rpt". Only the built-in
         ' report class gets the translated text, the report font, the decimal places and the saved
