@@ -459,6 +459,7 @@ Partial Public Class frmPurchaseOrderQuery
             End If
         End With
 
+        nfrmChangeLabel.Dispose()
         nfrmChangeLabel = Nothing
     End Sub
 
@@ -475,6 +476,8 @@ Partial Public Class frmPurchaseOrderQuery
 
             .ShowDialog()
         End With
+
+        nfrmHelp.Dispose()
     End Sub
 
     Private Sub batReload_grdPurchaseOrderByPeriodSupplierMaterialID()
