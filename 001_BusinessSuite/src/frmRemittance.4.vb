@@ -186,6 +186,7 @@ Partial Public Class frmRemittance
                 End If
             End If
         End With
+        objNewLabel.Dispose()
     End Sub
 
     Private Sub cmnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -231,6 +232,7 @@ Partial Public Class frmRemittance
 
             .ShowDialog()
         End With
+        objHelpForm.Dispose()
     End Sub
 
     Private Sub batReload_fcbToAccountTypeNo_ByRemitOrganization()
@@ -434,7 +436,7 @@ Partial Public Class frmRemittance
                 End If
             Loop
             ' The last generated number stays in txtFromTransactNo even when this message shows.
-            If iSecondAdd = 300 Then MsgBox(clsEagle.譯句子("Error when attempt to generate Transaction No"))
+            If iSecondAdd = 300 And bTransactNoUsed Then MsgBox(clsEagle.譯句子("Error when attempt to generate Transaction No"))
         End If
 
         If CShort(fcbToAccountNo.SelectedValue) > 0 Then
@@ -448,7 +450,7 @@ Partial Public Class frmRemittance
                         Exit Do
                     End If
                 Loop
-                If iSecondAdd = 300 Then MsgBox(clsEagle.譯句子("Error when attempt to generate Transaction No"))
+                If iSecondAdd = 300 And bTransactNoUsed Then MsgBox(clsEagle.譯句子("Error when attempt to generate Transaction No"))
             Else
                 ' A To number already typed is not checked here and clears the flag, replacing the
                 ' result of the From loop.
