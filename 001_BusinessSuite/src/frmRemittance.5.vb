@@ -247,7 +247,7 @@ Partial Public Class frmRemittance
                 .dteToRemitDate.MinDate = dteFromRemitDate.MinDate
                 .dteToRemitDate.Value = dteToRemitDate.Value
                 .rsTransactNo = txtFromTransactNo.Text
-                .numAmount.Text = numCreditTo.Text
+                .numAmount.Text = numFromDebit.Text
                 .txtRemark.Text = dcbFromTransactionDescription.Text & vbCrLf & txtRemitNote.Text
                 ' The group, account, payee and amount are locked so the cheque records exactly
                 ' what this form holds.
@@ -287,7 +287,7 @@ Partial Public Class frmRemittance
                 .dteDate.MinDate = dteFromRemitDate.MinDate
                 .dteDate.Value = dteFromRemitDate.Value
                 .rsDescription = dcbFromTransactionDescription.Text
-                .txtChequeNo.Text = txtToTransactNo.Text
+                .txtChequeNo.Text = txtFromTransactNo.Text
                 .numTransactCredit.Text = numFromCredit.Text
                 .txtRemark.Text = txtRemitNote.Text
                 .chkAddAfterPrint.Enabled = False
