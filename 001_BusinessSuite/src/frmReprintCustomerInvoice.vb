@@ -90,11 +90,11 @@ Public Class frmReprintCustomerInvoice
         Dim clsEagle As EagleClass = Me.clsEagle
         clsEagle.讀自動號碼("Invoice No", mdiBusinessSuite.ORGANIZATION_ID)
         If clsEagle.pbDataRead Then
-            ' When pbDataRead is set, the first number is built here rather than read. For
+            sFirstInvoiceNo = clsEagle.psFirstNo
+        Else
+            ' When pbDataRead is not set, the first number is built here rather than read. For
             ' example, ORGANIZATION_ID 7 gives "I07000001".
             sFirstInvoiceNo = "I" & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "000001"
-        Else
-            sFirstInvoiceNo = clsEagle.psFirstNo
         End If
         iPrefixLen = clsEagle.piPrefixLength
         iDigitLen = clsEagle.piDigitLength
@@ -176,7 +176,7 @@ Public Class frmReprintCustomerInvoice
 #Region "Context Menu Control"
 
     Private Sub cmnChangeLabel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnChangeLabel.Click
-        Dim frm As New frmChangeLabel
+        Using frm As New frmChangeLabel
         With frm
             .rfrmScannedForm = Me
             .ShowDialog()
@@ -185,10 +185,11 @@ Public Class frmReprintCustomerInvoice
             clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
             clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
         End With
+        End Using
     End Sub
  
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
-        Dim frm As New frmHelp
+        Using frm As New frmHelp
         With frm
             clsEagle.讀幫助(Me.Name, Me.Name)
             .txtHelpTitle.Text = clsEagle.psHelpTipTitle
@@ -199,6 +200,7 @@ Public Class frmReprintCustomerInvoice
 
             .ShowDialog()
         End With
+        End Using
     End Sub
 
 #End Region
@@ -212,7 +214,11 @@ Public Class frmReprintCustomerInvoice
                 clsEagle.標客戶發票指示已列印(CInt(.SelectedValue), False)
                 .DisplayField = eField.InvoiceNo
                 .LoadDataSet()
-                .ViewByCustomerID = CInt(fcbCustomerWithInvoice.SelectedValue)
+                If CInt(fcbCustomerWithInvoice.SelectedValue) = 0 Then
+                    .ViewByCustomerID = -1
+                Else
+                    .ViewByCustomerID = CInt(fcbCustomerWithInvoice.SelectedValue)
+                End If
             End With
 
             sbrDataGuard()
