@@ -174,6 +174,7 @@ Partial Public Class frmReprintCustomerOrder
                 clsEagle.Translate = TRANSLATE_DATASET
             End If
         End With
+        frmChangeLabel.Dispose()
     End Sub
 
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -188,6 +189,7 @@ Partial Public Class frmReprintCustomerOrder
             End With
             .ShowDialog()
         End With
+        frmHelp.Dispose()
     End Sub
 
     Private Sub btnAllowRePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAllowRePrint.Click
@@ -199,7 +201,11 @@ Partial Public Class frmReprintCustomerOrder
                 clsEagle.標客戶訂單指示已列印(CInt(.SelectedValue), False)
                 .DisplayField = eField.OrderNo
                 .LoadDataSet()
-                .ViewByCustomerID = CInt(fcbCustomerWithOrder.SelectedValue)
+                If CInt(fcbCustomerWithOrder.SelectedValue) = 0 Then
+                    .ViewByCustomerID = -1
+                Else
+                    .ViewByCustomerID = CInt(fcbCustomerWithOrder.SelectedValue)
+                End If
             End With
             sbrDataGuard()
             sbrVariable()
