@@ -117,11 +117,11 @@ Public Class frmReprintDeliveryOrder
         With clsEagle
             .讀自動號碼("Delivery No", mdiBusinessSuite.ORGANIZATION_ID)
             If .pbDataRead Then
+                sFirstDeliveryNo = .psFirstNo
+            Else
                 ' The organisation id is padded to two digits, so organisation 5 gives
                 ' "D05000001".
                 sFirstDeliveryNo = "D" & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "000001"
-            Else
-                sFirstDeliveryNo = .psFirstNo
             End If
             iPrefixLen = .piPrefixLength
             iDigitLen = .piDigitLength
@@ -233,6 +233,7 @@ Public Class frmReprintDeliveryOrder
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
         End With 'frmChangeLabel
+        frmChangeLabel.Dispose()
 
     End Sub
 
@@ -253,6 +254,7 @@ Public Class frmReprintDeliveryOrder
             .ShowDialog()
 
         End With 'frmHelp
+        frmHelp.Dispose()
 
     End Sub
 
@@ -269,7 +271,7 @@ Public Class frmReprintDeliveryOrder
                 .LoadDataSet()
                 ' The customer view is applied again after the reload so the list stays limited to
                 ' the chosen customer.
-                .ViewByCustomerID = fcbCustomerWithDelivery.SelectedValue
+                .ViewByCustomerID = IIf(CInt(fcbCustomerWithDelivery.SelectedValue) = 0, -1, CInt(fcbCustomerWithDelivery.SelectedValue))
             End With
             ' The reload changes the selection, so the button state is checked again.
             Call sbrDataGuard()
