@@ -210,6 +210,7 @@ Public Class frmReprintDiscrepancyDebitNote
             End If
 
         End With
+        frmChangeLabelForm.Dispose()
     End Sub
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
         Dim wkfrmHelpForm As New frmHelp
@@ -225,6 +226,7 @@ Public Class frmReprintDiscrepancyDebitNote
 
             .ShowDialog()
         End With
+        wkfrmHelpForm.Dispose()
     End Sub
 
     Private Sub btnAllowRePrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAllowRePrint.Click
@@ -240,7 +242,11 @@ Public Class frmReprintDiscrepancyDebitNote
 
                 ' The supplier filter is set again after the reload so that the list stays limited
                 ' to the chosen supplier.
-                .ViewBySupplierID = fcbSupplierWithDebit.SelectedValue
+                If CInt(fcbSupplierWithDebit.SelectedValue) = 0 Then
+                    .ViewBySupplierID = -1
+                Else
+                    .ViewBySupplierID = CInt(fcbSupplierWithDebit.SelectedValue)
+                End If
             End With
             sbrDataGuard()
             sbrVariable()
