@@ -140,7 +140,7 @@ Public Class frmReprintDiscrepancyReturn
             fcbSupplierWithReturn.SelectedValue = clsEagle.piSupplierID
             ' This must come after the supplier assignment, because the supplier handler resets
             ' the return selection to 0.
-            fcbReturnNo.SelectedValue = iLastReturnInstID
+            If clsEagle.pbReturnInstPrint Then fcbReturnNo.SelectedValue = iLastReturnInstID
             sbrDataGuard()
             sbrVariable()
         End If
@@ -156,6 +156,7 @@ Public Class frmReprintDiscrepancyReturn
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
         End With
+        frmChangeLabel.Dispose()
     End Sub
     Private Sub cmnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
         Dim frmHelp As New frmHelp
@@ -167,6 +168,7 @@ Public Class frmReprintDiscrepancyReturn
             itm = Nothing
             .ShowDialog()
         End With
+        frmHelp.Dispose()
     End Sub
     Private Sub btnAllowRePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAllowRePrint.Click
         mbrOkCancel = MsgBox(clsEagle.譯句子("Return # '") & fcbReturnNo.Text & clsEagle.譯句子("' will allow to Re-Print!"), MsgBoxStyle.OKCancel, clsEagle.譯句子("Reprint Discrepancy Return"))
@@ -179,7 +181,11 @@ Public Class frmReprintDiscrepancyReturn
                 .LoadDataSet()
                 ' The supplier filter is re-applied after reloading so the list still shows only
                 ' that supplier's returns.
-                .ViewBySupplierID = CType(fcbSupplierWithReturn.SelectedValue, Integer)
+                If CType(fcbSupplierWithReturn.SelectedValue, Integer) = 0 Then
+                    .ViewBySupplierID = -1
+                Else
+                    .ViewBySupplierID = CType(fcbSupplierWithReturn.SelectedValue, Integer)
+                End If 'SupplierID = 0
             End With
             sbrDataGuard()
             sbrVariable()
