@@ -110,7 +110,7 @@ Public Class frmReprintProductSale
         With Me.clsEagle
             .讀自動號碼("Sale No", mdiBusinessSuite.ORGANIZATION_ID)
             '如果讀不到資料則,使用預設值(Program)
-            If .pbDataRead Then
+            If Not .pbDataRead Then
                 Me.sFirstSaleNo = "S" & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "000001"
             Else : Me.sFirstSaleNo = .psFirstNo
             End If
@@ -193,6 +193,7 @@ Public Class frmReprintProductSale
                 Me.clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
                 Me.clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
+            .Dispose()
         End With
     End Sub
 
@@ -205,6 +206,7 @@ Public Class frmReprintProductSale
             .txtHelpNote.Text = Me.clsEagle.psHelpTipNote
 
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
