@@ -80,7 +80,7 @@ Public Class frmReprintVoucher
         With clsEagle
             'receipt is actually use as receipt and payment voucher since these 2 item have same pattern
             .讀自動號碼("Receipt No", mdiBusinessSuite.ORGANIZATION_ID)
-            If .pbDataRead = True Then
+            If .pbDataRead = False Then
                 ' For example, organisation 5 gives "R05000001".
                 sFirstReceiptNo = "R" & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "000001"
             Else
@@ -163,6 +163,7 @@ Public Class frmReprintVoucher
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
         End With
+        frmEditForm.Dispose()
     End Sub
     Private Sub cmnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
         Dim frmHelp As New frmHelp
@@ -174,6 +175,7 @@ Public Class frmReprintVoucher
             LstBoxObjCollection = Nothing
             .ShowDialog()
         End With
+        frmHelp.Dispose()
     End Sub
     Private Sub btnAllowRePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAllowRePrint.Click
         mbrOkCancel = MsgBox(clsEagle.譯句子("Receipt # '") & fcbVoucherNo.Text & clsEagle.譯句子("' will allow to Re-Print!"), MsgBoxStyle.OKCancel, clsEagle.譯句子("Reprint Receipt"))
