@@ -240,6 +240,7 @@ Public Class frmShip
                     clsMDI.翻譯表格所有物件(Me, mdiBusinessSuite.TRANSLATE_DATASET)
                 End If
             End If
+            .Dispose()
         End With
     End Sub
 
@@ -273,6 +274,7 @@ Public Class frmShip
             End If
 
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 #End Region
@@ -289,7 +291,6 @@ Public Class frmShip
         txtShipNote.ResetText()
 
         bShipUsed = False
-        bNonStdShipUsed = False
 
         bDataChanged = False
         bReset = False
@@ -445,7 +446,7 @@ Public Class frmShip
                 End If
 
                 ' A method that is already used cannot be deleted.
-                If bShipUsed Then
+                If bShipUsed Or (chkShipSameHQ.Checked And mdiBusinessSuite.ORGANIZATION_ID <> 0 And Not bGlobalUser) Then
                     btnDelete.Enabled = False
                 Else
                     btnDelete.Enabled = True
