@@ -150,6 +150,7 @@ Public Class frmSignature
                 End If
             End If
         End With
+        frmChangeLabel.Dispose()
     End Sub
 
     Private Sub cmnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -164,14 +165,13 @@ Public Class frmSignature
 
             .ShowDialog()
         End With
+        frmCurrentForm.Dispose()
     End Sub
 
     Private Sub btnLoadImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoadImage.Click
         'Running a OpenFileDialog to open an image
         'And Put the Image to picSignature
         sbrOpenImageToPictureBox()
-
-        bDataChanged = True
     End Sub
 
     Private Sub btnClearImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearImage.Click
@@ -214,8 +214,10 @@ Public Class frmSignature
         End With
 
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            picSignature.Image = Image.FromFile(OpenFileDialog1.FileName)
-            bDataChanged = False
+            Dim objOldImage As Image = picSignature.Image
+            picSignature.Image = Image.FromStream(New System.IO.MemoryStream(File.ReadAllBytes(OpenFileDialog1.FileName)))
+            If objOldImage IsNot Nothing Then objOldImage.Dispose()
+            bDataChanged = True
         End If
     End Sub
 
@@ -232,7 +234,7 @@ Public Class frmSignature
             picSignature.Image.Save(objImageStream, picSignature.Image.RawFormat)
 
             'Return that Image
-            fxReadPictureBoxToImage = objImageStream.GetBuffer()
+            fxReadPictureBoxToImage = objImageStream.ToArray()
         End If
     End Function
 
