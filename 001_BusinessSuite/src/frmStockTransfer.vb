@@ -361,6 +361,7 @@ Public Class frmStockTransfer
                 End If
             End If
         End With
+        frmChangeLabel.Dispose()
     End Sub
 
     Private Sub cmnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -380,6 +381,7 @@ Public Class frmStockTransfer
             End With
             .ShowDialog()
         End With
+        frmHelp.Dispose()
     End Sub
 
 #End Region
@@ -396,6 +398,11 @@ Public Class frmStockTransfer
             If .pbSuccess Then
                 'Transfer in to product store.
                 .增產品貨倉(iToProductID, mdiBusinessSuite.EMPLOYEE_ID, mdiBusinessSuite.ORGANIZATION_ID, dteTransferDate.Value, numMaterialToTransfer.Text, 0, txtReferenceNo.Text, txtProductStoreNote.Text, bDateMustSequent, EagleClass.ePOP.ALL)
+                If Not .pbSuccess Then
+                    'Book the quantity back into the warehouse.
+                    .增材料倉庫(iMaterialID, mdiBusinessSuite.EMPLOYEE_ID, mdiBusinessSuite.ORGANIZATION_ID, dteTransferDate.Value, numMaterialToTransfer.Text, 0, txtReferenceNo.Text, txtWarehouseNote.Text, bDateMustSequent, EagleClass.ePOP.ALL)
+                    Exit Sub
+                End If
 
                 With grdWarehouse
                     .LoadWarehouse()
@@ -431,6 +438,11 @@ Public Class frmStockTransfer
             If .pbSuccess Then
                 'Transfer to warehouse.
                 .增材料倉庫(iToMaterialID, mdiBusinessSuite.EMPLOYEE_ID, mdiBusinessSuite.ORGANIZATION_ID, dteTransferDate.Value, numProductToTransfer.Text, 0, txtReferenceNo.Text, txtWarehouseNote.Text, bDateMustSequent, EagleClass.ePOP.ALL)
+                If Not .pbSuccess Then
+                    'Book the quantity back into the product store.
+                    .增產品貨倉(iProductID, mdiBusinessSuite.EMPLOYEE_ID, mdiBusinessSuite.ORGANIZATION_ID, dteTransferDate.Value, numProductToTransfer.Text, 0, txtReferenceNo.Text, txtProductStoreNote.Text, bDateMustSequent, EagleClass.ePOP.ALL)
+                    Exit Sub
+                End If
 
                 With grdWarehouse
                     .LoadWarehouse()
