@@ -309,6 +309,10 @@ Public Class frmSupplier
                 ' supplier in this organization, a positive iSupplierID makes sbrDataGuard offer
                 ' Correct instead of Add.
                 If iSupplierID = 0 Then
+                    If iCompanyID > 0 Then
+                        iCommunicationID = 0
+                        bDisconCompanyPerson = False
+                    End If
                     iCompanyID = .取公司證(dcbSupplierName.Text, dcbSupplierBranch.Text)
                     If iCompanyID > 0 Then
                         iSupplierID = .取公司供應商證(iCompanyID, mdiBusinessSuite.ORGANIZATION_ID)
@@ -321,6 +325,7 @@ Public Class frmSupplier
                         txtSupplierNote.Text = .ptCompanyNote
                         tCompanyNote = .ptCompanyNote
                         chkDisconSupplier.Checked = .pbDisconCompany
+                        bDisconCompanyPerson = .pbDisconCompany
 
                         iCommunicationID = .piCommunicationID
 
@@ -446,6 +451,7 @@ Public Class frmSupplier
                 End If
             End If
         End With
+        frmChangeLabel.Dispose()
     End Sub
 
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -504,6 +510,7 @@ Public Class frmSupplier
 
             .ShowDialog()
         End With
+        frmHelp.Dispose()
     End Sub
 
     ''' <summary>
@@ -912,7 +919,7 @@ Public Class frmSupplier
                 fcbFieldName.ResetBox()
                 dcbSupplierName.ResetBox()
                 dcbSupplierBranch.ResetBox()
-                fcbCurrencyName.SelectedValue = 0
+                fcbCurrencyName.SelectedValue = mdiBusinessSuite.CURRENCY_ID
                 fcbPaymentMode.SelectedValue = 0
             End If
 
