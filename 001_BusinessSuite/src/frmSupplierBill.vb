@@ -361,7 +361,7 @@ Public Class frmSupplierBill
     ''' </summary>
     Private Sub frmSupplierBill_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         With clsEagle
-            If CInt(fcbBillNo.SelectedValue) > 0 And grdSupplierBill.VisibleRowCount = 0 Then
+            If CInt(fcbBillNo.SelectedValue) > 0 And grdSupplierBill.DataSet.Tables("dtSupplierBill_MaterialReceive").Rows.Count = 0 Then
                 mbrOkCancel = MsgBox(.譯句子("Bill No '") & fcbBillNo.Text & .譯句子("' have no item, it must be Removed before exit!"), MsgBoxStyle.OkCancel, .譯句子("Exit " & Me.Text))
                 If mbrOkCancel = MsgBoxResult.Cancel Then
                     e.Cancel = True
@@ -748,6 +748,7 @@ Public Class frmSupplierBill
                 End If
             End If
         End With
+        frmChangeLabel.Dispose()
     End Sub
 
     Private Sub cmnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -781,6 +782,7 @@ Public Class frmSupplierBill
             .ShowDialog()
 
         End With
+        HelpForm.Dispose()
     End Sub
 #End Region
 #Region " Sub / Function - Data Related "
@@ -1333,8 +1335,8 @@ Public Class frmSupplierBill
     ''' lists.
     ''' </summary>
     Private Function fxPuchaseInstIDIn_grdMaterialReceive(ByVal iPuchaseInstID As Integer) As Boolean
+        bContainInDataSet = False
         If bNotInitialize And grdMaterialReceive.RowCount > 0 Then
-            bContainInDataSet = False
             For Each rwMaterialReceive In grdMaterialReceive.DataSet.Tables("dtMaterialReceive_PurchaseOrder").Rows
                 If iPuchaseInstID = CInt(rwMaterialReceive.Item("PurchaseInstID")) Then
                     bContainInDataSet = True
@@ -1348,8 +1350,8 @@ Public Class frmSupplierBill
     ''' DO version of the check above, used to enable Add By DO.
     ''' </summary>
     Private Function fxReceiveInstIDIn_grdMaterialReceive(ByVal iReceiveInstID As Integer) As Boolean
+        bContainInDataSet = False
         If bNotInitialize And grdMaterialReceive.RowCount > 0 Then
-            bContainInDataSet = False
             For Each rwMaterialReceive In grdMaterialReceive.DataSet.Tables("dtMaterialReceive_PurchaseOrder").Rows
                 If iReceiveInstID = CInt(rwMaterialReceive.Item("ReceiveInstID")) Then
                     bContainInDataSet = True
