@@ -197,6 +197,8 @@ Public Class frmSupplierBillList
     Private Sub Form_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Entries in the shared open-form list are keyed by the form Name.
         mdiBusinessSuite.FORM_OPEN_ARRAYLIST.Remove(Me.Name)
+        rptTargetReport.Close()
+        rptTargetReport.Dispose()
     End Sub
 
     Private Sub Form_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
@@ -307,6 +309,7 @@ Public Class frmSupplierBillList
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
         End With
+        frmChangeLabel.Dispose()
     End Sub
 
     Private Sub cmnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -320,6 +323,7 @@ Public Class frmSupplierBillList
             End With
             .ShowDialog()
         End With
+        frmHelp.Dispose()
     End Sub
 
     Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click
@@ -333,6 +337,8 @@ Public Class frmSupplierBillList
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, CChar("0")) & "lsSupplierBill.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, CChar("0")) & "lsSupplierBill.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsSupplierBill()
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         hsMap = clsMDI.換所有報告物件字型(hsMap, rptTargetReport, sFontName)
