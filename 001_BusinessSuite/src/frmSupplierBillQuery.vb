@@ -360,6 +360,7 @@ Partial Public Class frmSupplierBillQuery
 				End If
 			End If
 		End With
+		frmChange.Dispose()
 	End Sub
 	Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
 		Dim objList As System.Windows.Forms.ListBox.ObjectCollection, frmHelp As New frmHelp
@@ -372,6 +373,7 @@ Partial Public Class frmSupplierBillQuery
 			End With
 			.ShowDialog()
 		End With
+		frmHelp.Dispose()
 	End Sub
 #End Region
 
@@ -465,6 +467,10 @@ Partial Public Class frmSupplierBillQuery
 		fcbSupplierWithBillDebit.SelectedValue = 0
 		fcbReceiveNo.ViewBySupplierID = -1
 		fcbBillDebitNo.ViewBySupplierID = -1
+		With pcbBillPeriod
+			.LoadPeriod()
+			.Text = mdiBusinessSuite.DATA_PERIOD
+		End With
 		dteBillDateFrom.Value = clsNebula.取時期之開始日(mdiBusinessSuite.DATA_PERIOD)
 		dteBillDateTill.Value = clsNebula.取時期之結束日(mdiBusinessSuite.DATA_PERIOD)
 		With pcbPaymentPeriod
