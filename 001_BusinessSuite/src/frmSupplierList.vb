@@ -240,6 +240,7 @@ Public Class frmSupplierList
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
         End With
+        fcrfrmChangeLabel.Dispose()
     End Sub
 #End Region
 
@@ -256,6 +257,7 @@ Public Class frmSupplierList
 
             .ShowDialog()
         End With
+        fcrfrmHelp.Dispose()
     End Sub
 #End Region
 
@@ -271,6 +273,8 @@ Public Class frmSupplierList
                     If IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsSupplierDetail.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsSupplierDetail.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsSupplierDetail
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         hstRealFormula = clsMDI.換所有報告物件字型(hstRealFormula, rptTargetReport, sFontName)
@@ -289,6 +293,8 @@ Public Class frmSupplierList
                     If IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsSupplierIncharge.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsSupplierIncharge.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsSupplierIncharge
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         hstRealFormula = clsMDI.換所有報告物件字型(hstRealFormula, rptTargetReport, sFontName)
@@ -304,6 +310,8 @@ Public Class frmSupplierList
                     If IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsSupplierLabel.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsSupplierLabel.rpt")
                     Else
+                        rptTargetReport.Close()
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsSupplierLabel
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         hstRealFormula = clsMDI.換所有報告物件字型(hstRealFormula, rptTargetReport, sFontName)
