@@ -245,6 +245,7 @@ Public Class frmSupplierQuery
             .rbDisconPerIchEmp = chkShowDisconPerson.Checked
             .rbAllOrganization = False
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
     Private Sub cmnChangeLabel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnChangeLabel.Click
@@ -262,6 +263,7 @@ Public Class frmSupplierQuery
                     Call clsMDI.翻譯表格所有物件(Me, MDI.TRANSLATE_DATASET)
                 End If
             End If
+            .Dispose()
         End With
     End Sub
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -272,6 +274,7 @@ Public Class frmSupplierQuery
             With .lstStatus.Items
             End With
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
