@@ -192,6 +192,7 @@ Public Class frmSwitchOrganization
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
         End With
+        frmChangeLabel.Dispose()
     End Sub
 #End Region
 
@@ -208,6 +209,7 @@ Public Class frmSwitchOrganization
             .txtHelpNote.Text = clsEagle.psHelpTipNote
 
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 #End Region
