@@ -285,6 +285,7 @@ Public Class frmTransactList
                 clsMDI.翻譯影響的物件(Me, .rsAffectedControl, .rsNewText, .rsShortForm, .rbReverse)
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET     '控制項名稱回復原來
             End If
+            .Dispose()
         End With
 
     End Sub
@@ -299,6 +300,7 @@ Public Class frmTransactList
             With .lstStatus.Items
             End With
             .ShowDialog()
+            .Dispose()
         End With
 
     End Sub
@@ -319,6 +321,7 @@ Public Class frmTransactList
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsTransactByAccount.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsTransactByAccount.rpt")
                     Else
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsTransactByAccount
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         htReportObjectSetting = clsMDI.換所有報告物件字型(htReportObjectSetting, rptTargetReport, sFontName)
@@ -341,6 +344,7 @@ Public Class frmTransactList
                     If System.IO.File.Exists(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsTransactByCompany.rpt") Then
                         rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "lsTransactByCompany.rpt")
                     Else
+                        rptTargetReport.Dispose()
                         rptTargetReport = New lsTransactByCompany
                         .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
                         htReportObjectSetting = clsMDI.換所有報告物件字型(htReportObjectSetting, rptTargetReport, sFontName)
