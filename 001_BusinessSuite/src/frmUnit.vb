@@ -100,12 +100,12 @@ Public Class frmUnit
 
     End Sub
     Private Sub frmUnitLite_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        mdiBusinessSuite.FORM_OPEN_ARRAYLIST.Remove(Me.Name)
         ' Asks only when unsaved edits exist; answering No keeps the form open.
         If bDataChanged = True Then
             mbrYesNo = MsgBox(clsEagle.譯句子("Some change had made, are you sure you want to quit without save?"), MsgBoxStyle.YesNo, clsEagle.譯句子("Exit " & Me.Text))
             If mbrYesNo = MsgBoxResult.No Then e.Cancel = True
         End If
+        If e.Cancel = False Then mdiBusinessSuite.FORM_OPEN_ARRAYLIST.Remove(Me.Name)
 
     End Sub
     Private Sub fcbUnitSign_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fcbUnitSign.SelectedIndexChanged
@@ -145,6 +145,7 @@ Public Class frmUnit
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
         End With
+        frmChangeLabel.Dispose()
     End Sub
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
         Dim frmHelp As New frmHelp
@@ -153,7 +154,7 @@ Public Class frmUnit
             .txtHelpTitle.Text = clsEagle.psHelpTipTitle
             .txtHelpNote.Text = clsEagle.psHelpTipNote
             ' Unit name and used state are shown only when a unit id is set.
-            If iUnitID >= 0 Then
+            If iUnitID > 0 Then
                 With .pnlName
                     .Text = fcbUnitSign.Text
                 End With
@@ -168,6 +169,7 @@ Public Class frmUnit
             End If
             .ShowDialog()
         End With
+        frmHelp.Dispose()
     End Sub   '按下幫助表時
     Private Sub btnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         clsEagle.增單位(fcbUnitSign.Text, txtUnitName.Text, EagleClass.ePOP.ALL)
