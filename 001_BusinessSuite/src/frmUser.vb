@@ -489,6 +489,7 @@ Public Class frmUser
                 End If
             End If
         End With
+        frmChangeLabel.Dispose()
     End Sub
 
     Private Sub cmnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -530,6 +531,7 @@ Public Class frmUser
                 .ToolTipText = clsEagle.譯句子("Can't Update for Person without any relation with the Organization.")
             End With
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -623,12 +625,15 @@ Public Class frmUser
                         clsNebula.刪場合登入(sLastLoginUserName)
                         bSQLLoginUserDeleted = True
                     End If
+                Else
+                    Exit Sub
                 End If
             End If
 
             ' The highest level chosen across the module combos picks one of four account set-ups
             ' below. For example, levels 1, 3 and 0 give 3.
             bTemp = fxTotalAccessID()
+            txtLoginUserName.Text = txtLoginUserName.Text.Trim
             ' 5 passes True as the last login argument. 3 and 4 pass True as the fourth user
             ' argument, 1 and 2 pass False there, and 0 passes False throughout. sbrDataGuard
             ' keeps Update disabled at 0.
@@ -689,6 +694,13 @@ Public Class frmUser
 
                     sbrDataGuard()
                     sbrVariable()
+                Else
+                    If grdUser.psUserName = "" Or bSQLLoginUserDeleted = True Then
+                        clsEagle.刪資料庫用戶(txtLoginUserName.Text, EagleClass.ePOP.ALL)
+                        clsNebula.刪資料庫用戶(txtLoginUserName.Text)
+                        clsNebula.刪場合登入(txtLoginUserName.Text)
+                    End If
+                    MsgBox(clsEagle.譯句子("User fail to Update."))
                 End If
             Else
                 MsgBox("User fail to Update." & vbCrLf & clsNebula.psMessage)
