@@ -181,6 +181,8 @@ Partial Public Class frmUserList
   End Sub
   Private Sub Form_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
     FORM_OPEN_ARRAYLIST.Remove(Me.Name)
+    rptTargetReport.Close()
+    rptTargetReport.Dispose()
 
   End Sub
   Private Sub Form_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
@@ -215,6 +217,7 @@ Partial Public Class frmUserList
         clsEagle.Translate = TRANSLATE_DATASET
       End If
     End With
+    infChangeLabel.Dispose()
 
   End Sub
   Private Sub cmnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -230,10 +233,14 @@ Partial Public Class frmUserList
 
       .ShowDialog()
     End With
+    infHelp.Dispose()
   End Sub
   Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click
     ' This local hides the field of the same name, so each preview starts from an empty table.
     Dim htReportObjectSetting As New Hashtable
+    rptTargetReport.Close()
+    rptTargetReport.Dispose()
+    rptTargetReport = New ReportDocument
     With crvReportViewer
       Select Case sListBy
         Case "radUserAccess"
