@@ -48,6 +48,8 @@ Public Class frmUserOption
         End If
         infPeriodRange.Text = clsEagle.譯句子("Period: ") & clsNebula.取時期之開始日(pcbPeriod.Text) & " ~ " & clsNebula.取時期之結束日(pcbPeriod.Text)
         chkShowToolTip.Checked = SHOW_TOOL_TIP
+        radMainSite.Checked = (DOMAIN = "http://main-site.example")
+        radSpareSite.Checked = (DOMAIN = "http://spare-site.example")
     End Sub
     Private Sub sbrControlSetting()
         For Each ctlForm In Me.Controls
@@ -80,8 +82,10 @@ Public Class frmUserOption
         FORM_OPEN_ARRAYLIST.Remove(Me.Name)
         ' All choices are written back to the shared settings whenever the form closes, not only
         ' through OK.
-        DATA_PERIOD = pcbPeriod.Text
-        ' The radio buttons are not loaded from DOMAIN, so Main starts checked on each open; if
+        If pcbPeriod.Items.Contains(Trim(pcbPeriod.Text)) And Trim(pcbPeriod.Text) <> "" Then
+            DATA_PERIOD = pcbPeriod.Text
+        End If
+        ' The radio buttons are loaded from DOMAIN on each open; if
         ' neither is checked, DOMAIN stays as it was.
         If radMainSite.Checked() = True Then
             DOMAIN = "http://main-site.example"
@@ -120,6 +124,7 @@ Public Class frmUserOption
             Listmnu = .lstStatus.Items
             Listmnu = Nothing
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
