@@ -433,6 +433,7 @@ Public Class frmVoucher : Inherits System.Windows.Forms.Form
                 End If
             End If
         End With
+        ChangeLabel.Dispose()
     End Sub
 
     Private Sub cmnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -457,6 +458,7 @@ Public Class frmVoucher : Inherits System.Windows.Forms.Form
             End If
             .ShowDialog()
         End With
+        frmHelp.Dispose()
     End Sub
 
 #End Region
@@ -607,6 +609,7 @@ Public Class frmVoucher : Inherits System.Windows.Forms.Form
                 End With
                 sbrToText_VoucherGrid()
                 bDataChanged = False
+                sbrDataGuard()
                 btnPrint.Focus()
             End If
 
