@@ -260,6 +260,8 @@ Public Class frmVoucherSheet
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' This drops this form's entry from the shared open-form list.
         mdiBusinessSuite.FORM_OPEN_ARRAYLIST.Remove(Name)
+        rptTargetReport.Close()
+        rptTargetReport.Dispose()
     End Sub
 
 
@@ -312,6 +314,7 @@ Public Class frmVoucherSheet
                 clsEagle.Translate = mdiBusinessSuite.TRANSLATE_DATASET
             End If
         End With
+        objfrmChangeLabel.Dispose()
     End Sub
 
     Private Sub cmnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnHelp.Click
@@ -326,6 +329,7 @@ Public Class frmVoucherSheet
             lstStatus = Nothing
             .ShowDialog()
         End With
+        objfrmHelp.Dispose()
     End Sub
 
     Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click
@@ -396,6 +400,8 @@ Public Class frmVoucherSheet
                 Else
                     ' The built-in report is a new instance each time and replaces any custom
                     ' report loaded earlier.
+                    rptTargetReport.Close()
+                    rptTargetReport.Dispose()
                     rptTargetReport = New shReceipt
                     ' Construct report object text
                     .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
@@ -418,6 +424,8 @@ Public Class frmVoucherSheet
                     rptTargetReport.Load(mdiBusinessSuite.EAGLE_PROGRAM_DIRECTORY & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "shPaymentVoucher.rpt")
                     htReport = clsEagle.維散列表_標誌報告物件設定(htReport, mdiBusinessSuite.ORGANIZATION_ID, rptTargetReport)
                 Else
+                    rptTargetReport.Close()
+                    rptTargetReport.Dispose()
                     rptTargetReport = New shPaymentVoucher
                     ' Construct report object text
                     .ReportObjectText = clsEagle.讀至散列表_用戶翻譯(mdiBusinessSuite.ORGANIZATION_ID)
