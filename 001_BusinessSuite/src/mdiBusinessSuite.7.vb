@@ -25,6 +25,7 @@ Partial Public Class mdiBusinessSuite
                 ' The caption reported comes from the fresh, unshown instance. It is the caption
                 ' the form starts with, not whatever the open window may show now.
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -42,6 +43,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -59,6 +61,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -76,6 +79,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -96,6 +100,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -112,6 +117,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -128,6 +134,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -144,6 +151,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -165,6 +173,7 @@ Partial Public Class mdiBusinessSuite
                     .Show()
                 Else
                     sbrFormAlreadyOpen(.Text)
+                    .Dispose()
                 End If
             End With
         Else
@@ -188,6 +197,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -207,6 +217,7 @@ Partial Public Class mdiBusinessSuite
                     .Show()
                 Else
                     sbrFormAlreadyOpen(.Text)
+                    .Dispose()
                 End If
             End With
         Else
@@ -230,6 +241,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -246,6 +258,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -262,6 +275,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -278,6 +292,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -294,6 +309,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -312,6 +328,7 @@ Partial Public Class mdiBusinessSuite
                     .Show()
                 Else
                     sbrFormAlreadyOpen(.Text)
+                    .Dispose()
                 End If
             End With
         Else
@@ -334,6 +351,7 @@ Partial Public Class mdiBusinessSuite
                     .Show()
                 Else
                     sbrFormAlreadyOpen(.Text)
+                    .Dispose()
                 End If
             End With
         Else
@@ -361,6 +379,7 @@ Partial Public Class mdiBusinessSuite
                     .Show()
                 Else
                     sbrFormAlreadyOpen(.Text)
+                    .Dispose()
                 End If
             End With
         Else
@@ -383,6 +402,7 @@ Partial Public Class mdiBusinessSuite
                     .Show()
                 Else
                     sbrFormAlreadyOpen(.Text)
+                    .Dispose()
                 End If
             End With
         Else
@@ -408,6 +428,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -424,6 +445,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -445,6 +467,7 @@ Partial Public Class mdiBusinessSuite
                     .Show()
                 Else
                     sbrFormAlreadyOpen(.Text)
+                    .Dispose()
                 End If
             End With
         Else
@@ -468,6 +491,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -484,6 +508,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -505,6 +530,7 @@ Partial Public Class mdiBusinessSuite
                     .Show()
                 Else
                     sbrFormAlreadyOpen(.Text)
+                    .Dispose()
                 End If
             End With
         Else
@@ -525,6 +551,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -543,6 +570,7 @@ Partial Public Class mdiBusinessSuite
                     .Show()
                 Else
                     sbrFormAlreadyOpen(.Text)
+                    .Dispose()
                 End If
             End With
         Else
@@ -563,6 +591,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -582,6 +611,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -602,6 +632,7 @@ Partial Public Class mdiBusinessSuite
                     .Show()
                 Else
                     sbrFormAlreadyOpen(.Text)
+                    .Dispose()
                 End If
             End With
         Else
@@ -628,6 +659,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -644,6 +676,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -660,6 +693,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -676,6 +710,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -692,6 +727,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -708,6 +744,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -724,6 +761,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -740,6 +778,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -756,6 +795,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -772,6 +812,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
@@ -788,6 +829,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
 
