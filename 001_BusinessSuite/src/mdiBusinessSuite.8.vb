@@ -55,6 +55,7 @@ Partial Public Class mdiBusinessSuite
                 ' Text is the caption the user sees, while Name is only the internal key. The
                 ' message therefore names the screen the way the user knows it.
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -73,6 +74,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -91,6 +93,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -109,6 +112,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -132,6 +136,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -150,6 +155,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -168,6 +174,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -187,6 +194,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -205,6 +213,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -223,6 +232,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -241,6 +251,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -258,6 +269,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -283,8 +295,10 @@ Partial Public Class mdiBusinessSuite
                 ' cannot be used in the meantime. When it returns, the name is still in the list,
                 ' because this handler never takes it out.
                 .ShowDialog()
+                .Dispose()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -299,6 +313,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -317,6 +332,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -335,6 +351,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -353,6 +370,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -373,6 +391,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -387,6 +406,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -405,6 +425,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -427,6 +448,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -441,6 +463,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -455,6 +478,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -477,6 +501,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -495,6 +520,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -513,6 +539,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -531,6 +558,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -553,6 +581,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -571,6 +600,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -589,6 +619,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -607,6 +638,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -625,6 +657,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -647,6 +680,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -665,6 +699,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -683,6 +718,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -701,6 +737,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -719,6 +756,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -737,6 +775,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -755,6 +794,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -773,6 +813,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -787,6 +828,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -805,6 +847,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -823,6 +866,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -841,6 +885,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -859,6 +904,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -877,6 +923,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -900,6 +947,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 Me.sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
