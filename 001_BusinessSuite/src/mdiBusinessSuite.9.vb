@@ -31,6 +31,7 @@ Partial Public Class mdiBusinessSuite
                 ' In this branch the new instance is never shown. Only its Text is used to name
                 ' the window in the message.
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -48,6 +49,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -65,6 +67,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -86,6 +89,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -108,6 +112,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -125,6 +130,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -142,6 +148,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -159,6 +166,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -176,6 +184,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -193,6 +202,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -209,6 +219,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -225,6 +236,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -246,6 +258,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -263,6 +276,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -280,6 +294,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -317,6 +332,7 @@ Partial Public Class mdiBusinessSuite
                 ' Re-run after the dialog closes so the panel shows whatever DATA_PERIOD holds
                 ' once Option has finished.
                 sbrDataPeriodPanel(DATA_PERIOD)
+                .Dispose()
             End With
         Else
             MsgBox("Please close all open form(s) before setting Option.")
@@ -374,6 +390,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -413,6 +430,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -429,6 +447,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -468,6 +487,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -489,6 +509,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -506,6 +527,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -523,6 +545,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -541,6 +564,7 @@ Partial Public Class mdiBusinessSuite
 #If conNew = 0 Then
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
 #End If
         End With
@@ -720,7 +744,7 @@ Partial Public Class mdiBusinessSuite
                 If CBool(CONFIG_HASHTABLE.Item("Free Version")) And CBool(CONFIG_HASHTABLE.Item("Client")) Then
                     bProgramReady = False
                 Else
-                    bProgramReady = True
+                    bProgramReady = .rbProgramReady
                 End If
             End With
         End If
