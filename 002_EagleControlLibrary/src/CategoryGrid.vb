@@ -204,14 +204,13 @@ Public Class CategoryGrid
         Else
             sEagleControlString = "Server=" & _ServerName & "; " & _
                             "DataBase =" & _Database & "; " & _
-                            "User ID=" & _UserID & "; " & _
-                            "Password=" & _Password & "; "
+                            "User ID=" & 取連線字串值(_UserID) & "; " & _
+                            "Password=" & 取連線字串值(_Password) & "; "
         End If
 
-        scn = New SqlConnection(sEagleControlString)
-        cmd = New SqlCommand
-
         Try    ' クリティカルルーチン (例外・エラー発生の可能性がある処理)
+            scn = New SqlConnection(sEagleControlString)
+            cmd = New SqlCommand
 
             ' With FindByCategoryID = 5 and SortBy = CategoryName_DESC this gives "SELECT * FROM
             ' Category WHERE  CategoryID = 5  ORDER BY  CategoryName DESC ".
@@ -225,6 +224,7 @@ Public Class CategoryGrid
             ' alongside the new ones.
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsCategory.Clear()
+            iRowCount = 0
             ' The table name dtCategory must match the MappingName set in ShowColumn, or the grid
             ' ignores that style and shows default columns.
             da.Fill(dsCategory, "dtCategory")
@@ -240,7 +240,7 @@ Public Class CategoryGrid
         Catch ex    ' 例外・エラー発生時の処理
             MsgBox(ex.Message)
         Finally ' 例外・エラー発生しても発生しなくても、この個所は必ず実行される。
-            scn.Close()
+            If Not scn Is Nothing Then scn.Close()
         End Try
 
     End Sub
@@ -257,9 +257,9 @@ Public Class CategoryGrid
                         ' Column indexes 0 to 3 follow the order the columns are added in
                         ' ShowColumn. The ID must convert to Short, -32768 to 32767.
                         piCategoryID = CType(Item(iRowIndex, 0), Short)
-                        psCategoryName = CType(Item(iRowIndex, 1), String)
-                        ptCategoryNote = CType(Item(iRowIndex, 2), String)
-                        pgCategoryIcon = CType(Item(iRowIndex, 3), Byte())
+                        psCategoryName = CType(IIf(IsDBNull(Item(iRowIndex, 1)), "", Item(iRowIndex, 1)), String)
+                        ptCategoryNote = CType(IIf(IsDBNull(Item(iRowIndex, 2)), "", Item(iRowIndex, 2)), String)
+                        pgCategoryIcon = CType(IIf(IsDBNull(Item(iRowIndex, 3)), Nothing, Item(iRowIndex, 3)), Byte())
                 End Select
             Else
                 piCategoryID = 0
