@@ -239,12 +239,12 @@ Public Class DeliveryOrderGrid
         Else
             sEagleControlString = "Server=" & _ServerName & _
                     "; DataBase =" & _Database & _
-                    "; User ID=" & _UserID & _
-                    "; Password=" & _Password & "; "
+                    "; User ID=" & 取連線字串值(_UserID) & _
+                    "; Password=" & 取連線字串值(_Password) & "; "
         End If
 
         ' create connection
-        sqlconEagleControl = New SqlClient.SqlConnection(sEagleControlString)
+        sqlconEagleControl = New SqlClient.SqlConnection()
 
         ' create command
         sqlcmd = New SqlClient.SqlCommand
@@ -269,11 +269,12 @@ Public Class DeliveryOrderGrid
         ' The dataset was cleared just above, because Fill adds rows to an existing table rather
         ' than replacing it. Without the Clear, each load would append to the previous result.
         Try
+            sqlconEagleControl.ConnectionString = sEagleControlString
             ' Fill opens the closed connection and closes it again, so no explicit Open or Close
             ' is needed. The table name here must match the MappingName in ShowColumn, or the
             ' column styles will not apply.
             adapDeliveryOrder.Fill(dsDeliveryOrder, "dtDeliveryOrder_CustomerOrder")
-            ' Only reached when Fill succeeds; after a failure RowCount keeps its previous value.
+            ' Only reached when Fill succeeds; after a failure RowCount is set to 0 below.
             iRowCount = dsDeliveryOrder.Tables("dtDeliveryOrder_CustomerOrder").Rows.Count
 
             ' create data view
@@ -287,6 +288,7 @@ Public Class DeliveryOrderGrid
         Catch ex As Exception
             ' Errors are shown to the user and not rethrown, so LoadDeliveryOrder returns normally
             ' after a failed query.
+            iRowCount = 0
             MsgBox(ex.Message)
         End Try
 
@@ -300,7 +302,7 @@ Public Class DeliveryOrderGrid
         ' CurrentRowIndex is -1 when the grid has no rows.
         iRowIndex = Me.CurrentRowIndex
         If iRowIndex >= 0 Then
-            ' Only the DeliveryID cell is tested for DBNull. A null there is treated like no
+            ' A null DeliveryID cell is treated like no
             ' selection.
             If Not IsDBNull(Me.Item(iRowIndex, 0)) Then
                 With _ShowColumn
@@ -317,38 +319,38 @@ Public Class DeliveryOrderGrid
                     piPaymentID = Item(iRowIndex, 7)
                     piEmployeeID = Item(iRowIndex, 8)
                     piOrganizationID = Item(iRowIndex, 9)
-                    psCompanyNameBranch = Item(iRowIndex, 10)
-                    psOrderNo = Item(iRowIndex, 11)
-                    psDeliveryNo = Item(iRowIndex, 12)
-                    pyDeliveryDate = Item(iRowIndex, 13)
-                    psProductNameNo = Item(iRowIndex, 14)
+                    psCompanyNameBranch = foCellOrDefault(10, "")
+                    psOrderNo = foCellOrDefault(11, "")
+                    psDeliveryNo = foCellOrDefault(12, "")
+                    pyDeliveryDate = foCellOrDefault(13, Today)
+                    psProductNameNo = foCellOrDefault(14, "")
                     ' With Option Strict Off, the other cells convert from Object by implicit
                     ' conversion to each field's type.
-                    pdOrderQuantity = CType(Item(iRowIndex, 15), Decimal)
-                    pdDeliveryQuantity = CType(Item(iRowIndex, 16), Decimal)
-                    pdOrderBalance = CType(Item(iRowIndex, 17), Decimal)
-                    pdClearQuantity = CType(Item(iRowIndex, 18), Decimal)
-                    pcProductTolerance = CType(Item(iRowIndex, 19), Decimal)
-                    psUnitSign = Item(iRowIndex, 20)
-                    psSymbol = Item(iRowIndex, 21)
-                    pmDeliveryExtended = CType(Item(iRowIndex, 22), Decimal)
-                    pmDeliveryDiscountSum = CType(Item(iRowIndex, 23), Decimal)
-                    pcOfferTax = CType(Item(iRowIndex, 24), Decimal)
-                    pcOfferGST = CType(Item(iRowIndex, 25), Decimal)
-                    ptDeliveryNote = Item(iRowIndex, 26)
-                    psPaymentMode = Item(iRowIndex, 27)
-                    piPaymentTerm = Item(iRowIndex, 28)
+                    pdOrderQuantity = CType(foCellOrDefault(15, 0), Decimal)
+                    pdDeliveryQuantity = CType(foCellOrDefault(16, 0), Decimal)
+                    pdOrderBalance = CType(foCellOrDefault(17, 0), Decimal)
+                    pdClearQuantity = CType(foCellOrDefault(18, 0), Decimal)
+                    pcProductTolerance = CType(foCellOrDefault(19, 0), Decimal)
+                    psUnitSign = foCellOrDefault(20, "")
+                    psSymbol = foCellOrDefault(21, "")
+                    pmDeliveryExtended = CType(foCellOrDefault(22, 0), Decimal)
+                    pmDeliveryDiscountSum = CType(foCellOrDefault(23, 0), Decimal)
+                    pcOfferTax = CType(foCellOrDefault(24, 0), Decimal)
+                    pcOfferGST = CType(foCellOrDefault(25, 0), Decimal)
+                    ptDeliveryNote = foCellOrDefault(26, "")
+                    psPaymentMode = foCellOrDefault(27, "")
+                    piPaymentTerm = foCellOrDefault(28, 0)
                     piInvoicePerID = Item(iRowIndex, 29)
-                    psInvoiceAttention = Item(iRowIndex, 30)
-                    psInvoiceTo = Item(iRowIndex, 31)
-                    ptInvoiceAddress = Item(iRowIndex, 32)
-                    pbShipFromStock = Item(iRowIndex, 33)
-                    pbOrderClear = Item(iRowIndex, 34)
-                    pbDeliveryClear = Item(iRowIndex, 35)
-                    pbInvoiceDone = Item(iRowIndex, 36)
-                    pbInvoiceAfterInstClear = Item(iRowIndex, 37)
-                    pbOrderInstClear = Item(iRowIndex, 38)
-                    pbIntangibleItem = Item(iRowIndex, 39)
+                    psInvoiceAttention = foCellOrDefault(30, "")
+                    psInvoiceTo = foCellOrDefault(31, "")
+                    ptInvoiceAddress = foCellOrDefault(32, "")
+                    pbShipFromStock = foCellOrDefault(33, False)
+                    pbOrderClear = foCellOrDefault(34, False)
+                    pbDeliveryClear = foCellOrDefault(35, False)
+                    pbInvoiceDone = foCellOrDefault(36, False)
+                    pbInvoiceAfterInstClear = foCellOrDefault(37, False)
+                    pbOrderInstClear = foCellOrDefault(38, False)
+                    pbIntangibleItem = foCellOrDefault(39, False)
                 End With
 
             Else
@@ -441,6 +443,29 @@ Public Class DeliveryOrderGrid
             pbIntangibleItem = False
         End If
     End Sub
+    ''' <summary>
+    ''' Returns the cell of the current row, or the given default when the cell is null.
+    ''' </summary>
+    Private Function foCellOrDefault(ByVal iColumn As Integer, ByVal oDefault As Object) As Object
+        If IsDBNull(Item(iRowIndex, iColumn)) Then Return oDefault
+        Return Item(iRowIndex, iColumn)
+    End Function
+
+    ''' <summary>
+    ''' Wraps LIKE wildcard and bracket characters in brackets so they match literally.
+    ''' </summary>
+    Private Function fsEscapeLike(ByVal sValue As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In sValue
+            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString
+    End Function
+
     ''' <summary>
     ''' Applies the ViewBy filters to the loaded rows without querying the database. The
     ''' DeliveryInstID filter is never empty and leads the expression, so the other pieces can each
@@ -716,10 +741,10 @@ Public Class DeliveryOrderGrid
         Set(ByVal Value As Date)
             _FindByDeliveryDate = Value
             If Value <> #12:00:00 AM# Then
-                ' The literal is month first. The "/" in the format is the current culture's date
-                ' separator, and "yyy" prints at least three year digits. Example: 3 March 2024
-                ' gives '3/3/2024'.
-                fsFindDeliveryPeriod = " AND DeliveryDate = '" & Value.Date.ToString("M/d/yyy") & "'"
+                ' The literal is ISO 8601 (format "s", always invariant), which the server reads
+                ' the same way under any date order. Example: 3 March 2024
+                ' gives '2024-03-03T00:00:00'.
+                fsFindDeliveryPeriod = " AND DeliveryDate = '" & Value.Date.ToString("s") & "'"
             Else
                 fsFindDeliveryPeriod = ""
             End If
@@ -733,14 +758,14 @@ Public Class DeliveryOrderGrid
             _FindFromDeliveryDate = Value
             If Value <> #12:00:00 AM# Then
                 ' When Till is unset it becomes 12/31/2078. Example: From 1/5/2024 with no Till
-                ' gives BETWEEN '1/5/2024' AND '12/31/2078'. When Till is set but earlier than
-                ' From, it is moved up to From, giving a one-day range.
+                ' gives BETWEEN '2024-01-05T00:00:00' AND '2078-12-31T00:00:00'. When Till is
+                ' set but earlier than From, it is moved up to From, giving a one-day range.
                 If _FindTillDeliveryDate < _FindFromDeliveryDate Then
                     If _FindTillDeliveryDate = #12:00:00 AM# Then _FindTillDeliveryDate = #12/31/2078# Else _FindTillDeliveryDate = _FindFromDeliveryDate
                 End If
                 fsFindDeliveryPeriod = " AND DeliveryDate BETWEEN '" _
-                    & _FindFromDeliveryDate.Date.ToString("M/d/yyy") & "' AND '" _
-                    & _FindTillDeliveryDate.Date.ToString("M/d/yyy") & "'"
+                    & _FindFromDeliveryDate.Date.ToString("s") & "' AND '" _
+                    & _FindTillDeliveryDate.Date.ToString("s") & "'"
             Else
                 ' A zero From removes the whole period but keeps the stored Till value.
                 fsFindDeliveryPeriod = ""
@@ -754,13 +779,14 @@ Public Class DeliveryOrderGrid
             _FindTillDeliveryDate = Value
             If Value <> #12:00:00 AM# Then
                 ' When From is later than Till, From is pulled back to Till. Example: From
-                ' 5/10/2024, then Till 5/1/2024 gives BETWEEN '5/1/2024' AND '5/1/2024'.
-                If _FindFromDeliveryDate > _FindTillDeliveryDate Then
+                ' 5/10/2024, then Till 5/1/2024 gives BETWEEN '2024-05-01T00:00:00' AND
+                ' '2024-05-01T00:00:00'.
+                If _FindFromDeliveryDate > _FindTillDeliveryDate OrElse _FindFromDeliveryDate = #12:00:00 AM# Then
                     If _FindFromDeliveryDate = #12:00:00 AM# Then _FindFromDeliveryDate = #1/1/1920# Else _FindFromDeliveryDate = _FindTillDeliveryDate
                 End If
                 fsFindDeliveryPeriod = " AND DeliveryDate BETWEEN '" _
-                    & _FindFromDeliveryDate.Date.ToString("M/d/yyy") & "' AND '" _
-                    & _FindTillDeliveryDate.Date.ToString("M/d/yyy") & "'"
+                    & _FindFromDeliveryDate.Date.ToString("s") & "' AND '" _
+                    & _FindTillDeliveryDate.Date.ToString("s") & "'"
             Else
                 fsFindDeliveryPeriod = ""
             End If
@@ -829,7 +855,7 @@ Public Class DeliveryOrderGrid
             If Value <> "" Then
                 ' Single quotes are doubled so the value stays inside the filter's string literal.
                 ' The % on both sides makes it a contains match.
-                vsFilterProductNameNo = " AND ProductNameNo LIKE '%" & Replace(Value, "'", "''") & "%' "
+                vsFilterProductNameNo = " AND ProductNameNo LIKE '%" & fsEscapeLike(Replace(Value, "'", "''")) & "%' "
             Else
                 vsFilterProductNameNo = ""
             End If
@@ -1330,7 +1356,7 @@ Public Class DeliveryOrderGrid
                     Case eGridStyle.DeliveryClearance_Auto
 
                         ' declare Product
-                        tcProduct_Product.Width = (Me.Width - iRowHeaderWidth - 380) * 0.5
+                        tcProduct_Product.Width = (Me.Width - iRowHeaderWidth - 370) * 0.5
                         ' declare OrderNo
                         tcOrder_OrderNo.Width = 90
                         ' declare DeliveryDate
