@@ -204,14 +204,13 @@ Public Class DepartmentGrid
         Else
             sEagleControlString = "Server=" & _ServerName & "; " & _
                             "DataBase =" & _Database & "; " & _
-                            "User ID=" & _UserID & "; " & _
-                            "Password=" & _Password & "; "
+                            "User ID=" & 取連線字串值(_UserID) & "; " & _
+                            "Password=" & 取連線字串值(_Password) & "; "
         End If
 
-        scn = New SqlConnection(sEagleControlString)
-        cmd = New SqlCommand
-
         Try    ' クリティカルルーチン (例外・エラー発生の可能性がある処理)
+            scn = New SqlConnection(sEagleControlString)
+            cmd = New SqlCommand
 
             ' With FindByDepartmentID = 3 and SortBy = DepartmentName this gives "SELECT * FROM
             ' Department WHERE  DepartmentID = 3  ORDER BY  DepartmentName ".
@@ -225,6 +224,7 @@ Public Class DepartmentGrid
             ' alongside the new ones.
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsDepartment.Clear()
+            iRowCount = 0
             ' The table name dtDepartment must match the MappingName set in ShowColumn, or the
             ' grid ignores that style and shows default columns.
             da.Fill(dsDepartment, "dtDepartment")
@@ -240,7 +240,7 @@ Public Class DepartmentGrid
         Catch ex    ' 例外・エラー発生時の処理
             MsgBox(ex.Message)
         Finally ' 例外・エラー発生しても発生しなくても、この個所は必ず実行される。
-            scn.Close()
+            If Not scn Is Nothing Then scn.Close()
         End Try
 
     End Sub
@@ -258,8 +258,8 @@ Public Class DepartmentGrid
                         ' ShowColumn. The ID must convert to Short, -32768 to 32767.
                         piDepartmentID = CType(Item(iRowIndex, 0), Short)
                         psDepartmentName = CType(Item(iRowIndex, 1), String)
-                        ptDepartmentNote = CType(Item(iRowIndex, 2), String)
-                        pgDepartmentIcon = CType(Item(iRowIndex, 3), Byte())
+                        ptDepartmentNote = CType(IIf(IsDBNull(Item(iRowIndex, 2)), "", Item(iRowIndex, 2)), String)
+                        pgDepartmentIcon = CType(IIf(IsDBNull(Item(iRowIndex, 3)), Nothing, Item(iRowIndex, 3)), Byte())
                 End Select
             Else
                 piDepartmentID = 0
