@@ -153,15 +153,14 @@ Public Class FieldGrid
             'Use SQL Server Authentication
             sEagleControlString = "Server=" & _ServerName & "; " & _
             "DataBase =" & Me._Database & "; " & _
-            "User ID=" & Me._UserID & "; " & _
-            "Password=" & Me._Password & "; "
+            "User ID=" & 取連線字串值(Me._UserID) & "; " & _
+            "Password=" & 取連線字串值(Me._Password) & "; "
         End If
 
         ' An empty or never-set UserID selects Windows authentication above.
-        DBconnection = New SqlConnection(sEagleControlString)
-        Dbcmd = New SqlCommand
-
         Try
+            DBconnection = New SqlConnection(sEagleControlString)
+            Dbcmd = New SqlCommand
             ' The WHERE and ORDER BY fragments are set only by the constructor, FindByFieldID and
             ' SortBy, so changing either takes effect on the next LoadField.
             SqlString = "SELECT * FROM Field WHERE " & fsFindFieldID & " ORDER BY " & osSortField
@@ -171,6 +170,7 @@ Public Class FieldGrid
             ' piling up across loads.
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsField.Clear()
+            Me.iRowCount = 0
             da.Fill(dsField, "dtField")
 
             Me.iRowCount = dsField.Tables("dtField").Rows.Count
@@ -186,7 +186,7 @@ Public Class FieldGrid
             MsgBox(ex.Message)
 
         Finally
-            DBconnection.Close()
+            If Not DBconnection Is Nothing Then DBconnection.Close()
         End Try
     End Sub
 
@@ -201,11 +201,12 @@ Public Class FieldGrid
                 End Select
 
                 ' Columns are read by position, so 0 to 3 must stay ID, name, note and icon. Only
-                ' FieldID is checked for DBNull, and the ID is narrowed to Short.
+                ' FieldID decides whether the row is read, NULL name, note or icon give empty values,
+                ' and the ID is narrowed to Short.
                 Me.piFieldID = Me.Item(iRowIndex, 0)
-                Me.psFieldName = Me.Item(iRowIndex, 1)
-                Me.ptFieldNote = Me.Item(iRowIndex, 2)
-                Me.pgFieldIcon = Me.Item(iRowIndex, 3)
+                Me.psFieldName = IIf(IsDBNull(Me.Item(iRowIndex, 1)), "", Me.Item(iRowIndex, 1))
+                Me.ptFieldNote = IIf(IsDBNull(Me.Item(iRowIndex, 2)), "", Me.Item(iRowIndex, 2))
+                Me.pgFieldIcon = IIf(IsDBNull(Me.Item(iRowIndex, 3)), Nothing, Me.Item(iRowIndex, 3))
             Else
                 Me.piFieldID = 0
                 Me.psFieldName = ""
