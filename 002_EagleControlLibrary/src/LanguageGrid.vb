@@ -166,17 +166,18 @@ Public Class LanguageGrid
         If _UserID = "" Then
             sEagleControlString = "Server=" & _ServerName & ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
-            sEagleControlString = "Server=" & _ServerName & "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+            sEagleControlString = "Server=" & _ServerName & "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
-        vConn = New SqlConnection(sEagleControlString)
-        vComm = New SqlCommand
         Try
+            vConn = New SqlConnection(sEagleControlString)
+            vComm = New SqlCommand
             ' If FindByUserChange is never set, the field is Nothing, which concatenates as empty,
             ' so every row is loaded.
             vFill = "SELECT * FROM Language " & fsFindUserChange & " ORDER BY " & osSortLanguage
             vAdapter = New SqlDataAdapter(vFill, vConn)
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsLanguage.Clear()
+            iRowCount = 0
             vAdapter.Fill(dsLanguage, "dtLanguage")
             iRowCount = dsLanguage.Tables("dtLanguage").Rows.Count
             ' The fresh view drops any earlier row filter until a ViewBy property is set again.
@@ -187,7 +188,7 @@ Public Class LanguageGrid
         Catch vException
             MsgBox(vException.Message)
         Finally
-            vConn.Close()
+            If Not vConn Is Nothing Then vConn.Close()
         End Try
     End Sub
     ''' <summary>
@@ -264,7 +265,7 @@ Public Class LanguageGrid
             If Value <> "" Then
                 ' A prefix match, unlike the contains-matches on control name and English text.
                 ' Empty restores the base term.
-                vsFilterClassName = " ClassName LIKE '" & Value.Replace("'", "''") & "%' "
+                vsFilterClassName = " ClassName LIKE '" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
             Else
                 vsFilterClassName = " ClassName <> '' "
             End If
@@ -285,7 +286,7 @@ Public Class LanguageGrid
     Public WriteOnly Property ViewByControlName() As String
         Set(ByVal Value As String)
             If Value <> "" Then
-                vsFilterControlName = " AND ControlName LIKE '%" & Value.Replace("'", "''") & "%' "
+                vsFilterControlName = " AND ControlName LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
             Else
                 vsFilterControlName = ""
             End If
@@ -296,7 +297,7 @@ Public Class LanguageGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Matches the text anywhere in the English column.
-                vsFilterEnglish = " AND English LIKE '%" & Value.Replace("'", "''") & "%' "
+                vsFilterEnglish = " AND English LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
             Else
                 vsFilterEnglish = ""
             End If
