@@ -235,11 +235,12 @@ Public Class MaterialCostGrid
                    & "Trusted_Connection=yes; "
         Else
             'Use SQL Server authentication
-            sEagleControlString = "Server=" & _ServerName _
-                & "; DataBase =" & _Database _
-                & "; User ID=" & _UserID _
-                & "; Password=" & _Password _
-                & "; "
+            Dim csbEagle As New SqlConnectionStringBuilder()
+            csbEagle.DataSource = If(_ServerName, "")
+            csbEagle.InitialCatalog = If(_Database, "")
+            csbEagle.UserID = _UserID
+            csbEagle.Password = If(_Password, "")
+            sEagleControlString = csbEagle.ConnectionString
         End If
 
         Dim objConnection As New SqlConnection(sEagleControlString)
@@ -270,9 +271,10 @@ Public Class MaterialCostGrid
 
             ' Clearing removes the rows of earlier loads so that Fill does not append to them; the
             ' table keeps its schema. If Fill fails, the message is shown, the table stays
-            ' cleared, and RowCount keeps its previous value.
+            ' cleared, and RowCount reads 0.
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsMaterialCost.Clear()
+            iRowCount = 0
 
             ' populate a DataTable from a Sql Statement
             objDataAdapter.Fill(dsMaterialCost, "dtMaterial_Cost_Warehouse")
@@ -584,9 +586,9 @@ Public Class MaterialCostGrid
             If Value <> CDate(Nothing) Then
                 ' Keeps rows whose effective window includes the date, with both ends inclusive.
                 fsFindCostAsAt = " AND (CostWEFrom <= '" _
-                            & Value.Date.ToString("M/d/yyy") _
+                            & Value.Date.ToString("s") _
                             & "' AND CostWETill >= '" _
-                            & Value.Date.ToString("M/d/yyy") _
+                            & Value.Date.ToString("s") _
                             & "') "
             Else
                 fsFindCostAsAt = ""
@@ -599,7 +601,7 @@ Public Class MaterialCostGrid
             _FindByQuoteDate = Value
 
             If Value <> CDate(Nothing) Then
-                fsFindQuotePeriod = " AND QuoteDate = '" & Value.Date.ToString("M/d/yyy") & "'"
+                fsFindQuotePeriod = " AND QuoteDate = '" & Value.Date.ToString("s") & "'"
             Else
                 fsFindQuotePeriod = ""
             End If
@@ -619,8 +621,8 @@ Public Class MaterialCostGrid
                 ' An unset till date is DateTime.MinValue, so it is always earlier than a real
                 ' from date. It is then opened up to 12/31/2078. A till date set earlier than the
                 ' from date is moved to the from date, which gives a one-day range. Example: from
-                ' 3/1/2024 with no till gives " AND QuoteDate BETWEEN '3/1/2024' AND
-                ' '12/31/2078'".
+                ' 3/1/2024 with no till gives " AND QuoteDate BETWEEN '2024-03-01T00:00:00' AND
+                ' '2078-12-31T00:00:00'".
                 If _FindTillQuoteDate < _FindFromQuoteDate Then
                     If _FindTillQuoteDate = CDate(Nothing) Then
                         _FindTillQuoteDate = #12/31/2078#
@@ -629,9 +631,9 @@ Public Class MaterialCostGrid
                     End If
                 End If
                 fsFindQuotePeriod = " AND QuoteDate BETWEEN '" _
-                    & _FindFromQuoteDate.Date.ToString("M/d/yyy") _
+                    & _FindFromQuoteDate.Date.ToString("s") _
                     & "' AND '" _
-                    & _FindTillQuoteDate.Date.ToString("M/d/yyy") _
+                    & _FindTillQuoteDate.Date.ToString("s") _
                     & "'"
             Else
                 fsFindQuotePeriod = ""
@@ -659,9 +661,9 @@ Public Class MaterialCostGrid
                     End If
                 End If
                 fsFindQuotePeriod = " AND QuoteDate BETWEEN '" _
-                    & _FindFromQuoteDate.Date.ToString("M/d/yyy") _
+                    & _FindFromQuoteDate.Date.ToString("s") _
                     & "' AND '" _
-                    & _FindTillQuoteDate.Date.ToString("M/d/yyy") _
+                    & _FindTillQuoteDate.Date.ToString("s") _
                     & "'"
             Else
                 fsFindQuotePeriod = ""
@@ -690,13 +692,26 @@ Public Class MaterialCostGrid
             If Value <> "" Then
                 ' Doubling single quotes keeps the value inside the LIKE literal. Example: O'Neil
                 ' becomes '%O''Neil%'.
-                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & Value.Replace("'", "''") & "%' "
+                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & EscapeLikeText(Value.Replace("'", "''")) & "%' "
             Else
                 vsFilterMaterialNameNo = ""
             End If
             sbrViewMaterialCost()
         End Set
     End Property
+
+    Private Function EscapeLikeText(ByVal sText As String) As String
+        ' Wildcard and bracket characters are enclosed in brackets so RowFilter reads them literally.
+        Dim sb As New System.Text.StringBuilder()
+        For Each c As Char In sText
+            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
+                sb.Append("["c).Append(c).Append("]"c)
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString()
+    End Function
 
     Public Property SortBy() As eSortOrder
         Get
