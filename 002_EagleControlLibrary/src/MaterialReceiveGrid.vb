@@ -58,9 +58,9 @@ Partial Public Class MaterialReceiveGrid
         If _UserID = "" Then
             sEagleControlString = "Server=" & _ServerName & ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
-            sEagleControlString = "Server=" & _ServerName & "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+            sEagleControlString = "Server=" & _ServerName & "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
-        Dim AWConn As SqlConnection = New SqlConnection(sEagleControlString)
+        Dim AWConn As SqlConnection = New SqlConnection()
         Dim AWCmd As SqlCommand = New SqlCommand()
 
         ' fsFindReceiveID is the only fragment without a leading " AND ". It is never empty, being
@@ -86,6 +86,7 @@ Partial Public Class MaterialReceiveGrid
         Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
         Me.dsMaterialReceive.Clear()
         Try
+            AWConn.ConnectionString = sEagleControlString
             ' The table name must stay equal to the MappingName set in ShowColumn, or the table
             ' style no longer applies to the loaded rows.
             AWDataAdaptor.Fill(dsMaterialReceive, "dtMaterialReceive_PurchaseOrder")
@@ -99,8 +100,9 @@ Partial Public Class MaterialReceiveGrid
             Me.DataSource = dvMaterialReceive
             sbrNoFocusWhenEmpty(Me, dvMaterialReceive)
         Catch e As Exception
-            ' When Fill fails, the DataSet has already been cleared, and iRowCount and DataSource
-            ' are not updated.
+            ' When Fill fails, the DataSet has already been cleared, so iRowCount is reset to 0;
+            ' DataSource is not updated.
+            iRowCount = 0
             MsgBox(e.Message)
         End Try
     End Sub
@@ -766,11 +768,10 @@ Partial Public Class MaterialReceiveGrid
         Set(ByVal Value As Date)
             _FindByReceiveDate = Value
             If Not Value = Nothing Then
-                ' Month comes first, and "/" in a custom format is replaced by the current
-                ' culture's date separator. "yyy" writes at least three year digits, so a
-                ' four-digit year is written in full. Setting an exact date clears both period
-                ' bounds.
-                fsFindReceivePeriod = " AND ReceiveDate = '" & Value.Date.ToString("M/d/yyy") & "'"
+                ' The date is written in ISO 8601 (format "s", always invariant), which SQL Server
+                ' reads the same way under any language or date setting. Setting an exact date
+                ' clears both period bounds.
+                fsFindReceivePeriod = " AND ReceiveDate = '" & Value.Date.ToString("s") & "'"
             Else
                 fsFindReceivePeriod = ""
             End If
@@ -793,7 +794,7 @@ Partial Public Class MaterialReceiveGrid
                 End If
                 ' The period is rebuilt from both stored bounds. Setting FindFrom and FindTill in
                 ' either order gives the same range, provided neither bound is adjusted above.
-                fsFindReceivePeriod = " AND ReceiveDate BETWEEN '" & _FindFromReceiveDate.Date.ToString("M/d/yyy") & "' AND '" & _FindTillReceiveDate.Date.ToString("M/d/yyy") & "'"
+                fsFindReceivePeriod = " AND ReceiveDate BETWEEN '" & _FindFromReceiveDate.Date.ToString("s") & "' AND '" & _FindTillReceiveDate.Date.ToString("s") & "'"
             Else
                 ' Clearing the from date removes the whole period fragment even when a till date
                 ' is still stored. That stored till date is reused by the next FindFrom.
@@ -809,13 +810,13 @@ Partial Public Class MaterialReceiveGrid
             If Not Value = Nothing Then
                 ' A from date later than the new till date is pulled down to it, giving a one-day
                 ' range.
-                If _FindFromReceiveDate > _FindTillReceiveDate Then
+                If _FindFromReceiveDate > _FindTillReceiveDate OrElse _FindFromReceiveDate = Nothing Then
                     If _FindFromReceiveDate = Nothing Then
                         _FindFromReceiveDate = #1/1/1920#
                     Else : _FindFromReceiveDate = _FindTillReceiveDate
                     End If
                 End If
-                fsFindReceivePeriod = " AND ReceiveDate BETWEEN '" & _FindFromReceiveDate.Date.ToString("M/d/yyy") & "' AND '" & _FindTillReceiveDate.Date.ToString("M/d/yyy") & "'"
+                fsFindReceivePeriod = " AND ReceiveDate BETWEEN '" & _FindFromReceiveDate.Date.ToString("s") & "' AND '" & _FindTillReceiveDate.Date.ToString("s") & "'"
             Else
                 ' Clearing the till date removes the whole period fragment, including the from
                 ' bound.
@@ -882,7 +883,7 @@ Partial Public Class MaterialReceiveGrid
             If Not Value = "" Then
                 ' Single quotes are doubled so the value stays inside the LIKE literal; ab'c
                 ' becomes '%ab''c%'.
-                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & Value.Replace("'", "''") & "%' "
+                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
             Else
                 vsFilterMaterialNameNo = ""
             End If
