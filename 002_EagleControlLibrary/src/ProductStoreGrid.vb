@@ -170,10 +170,10 @@ Public Class ProductStoreGrid
         If _UserID = "" Then
             sEagleControlString = "Server=" & _ServerName & ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
-            sEagleControlString = "Server=" & _ServerName & "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+            sEagleControlString = "Server=" & _ServerName & "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
 
-        connProductStore = New SqlConnection(sEagleControlString)
+        connProductStore = New SqlConnection()
         cmdProductStore = New SqlCommand
 
         ' fsFindProductID must come first because it is the only fragment without a leading "
@@ -183,12 +183,13 @@ Public Class ProductStoreGrid
 
         adptProductStore = New SqlDataAdapter(sSQL, connProductStore)
 
-        ' The DataSet is cleared before the Try. If Fill fails, the old rows are gone but
-        ' RowCount keeps its previous value, and the error is only shown in a message box, not
+        ' The DataSet is cleared before the Try. If Fill fails, the old rows are gone,
+        ' RowCount is set to 0, and the error is only shown in a message box, not
         ' raised to the caller.
         Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
         dsProductStore.Clear()
         Try
+            connProductStore.ConnectionString = sEagleControlString
             adptProductStore.Fill(dsProductStore, "dtProductStore_Product")
             ' RowCount is the number of loaded rows. ViewBy filters applied later do not
             ' change it.
@@ -198,6 +199,7 @@ Public Class ProductStoreGrid
             Me.DataSource = dvProductStore
             sbrNoFocusWhenEmpty(Me, dvProductStore)
         Catch eProductStore As Exception
+            iRowCount = 0
             MsgBox(eProductStore.Message)
         End Try
     End Sub
@@ -410,9 +412,10 @@ Public Class ProductStoreGrid
         Set(ByVal Value As DateTime)
             _FindByProductStoreDate = Value
             ' A DateTime compared with Nothing is compared with DateTime.MinValue, so MinValue
-            ' clears the date condition. Setting an exact date forgets any From/Till range.
+            ' clears the date condition. Setting an exact date forgets any From/Till range. Dates
+            ' are written in ISO 8601 (format "s", always invariant), read alike under any date order.
             If Not Value = Nothing Then
-                fsFindProductStorePeriod = " AND ProductStoreDate = '" & Value.Date.ToString("M/d/yyy") & "'"
+                fsFindProductStorePeriod = " AND ProductStoreDate = '" & Value.Date.ToString("s") & "'"
             Else
                 fsFindProductStorePeriod = ""
             End If
@@ -439,7 +442,7 @@ Public Class ProductStoreGrid
                 ' Both bounds are written with Date, so the time of day is dropped. Setting
                 ' From to MinValue clears the period but keeps the stored Till for a later
                 ' From.
-                fsFindProductStorePeriod = " AND ProductStoreDate BETWEEN '" & CDate(_FindFromProductStoreDate).Date.ToString("M/d/yyy") & "' AND '" & CDate(_FindTillProductStoreDate).Date.ToString("M/d/yyy") & "'"
+                fsFindProductStorePeriod = " AND ProductStoreDate BETWEEN '" & CDate(_FindFromProductStoreDate).Date.ToString("s") & "' AND '" & CDate(_FindTillProductStoreDate).Date.ToString("s") & "'"
             Else
                 fsFindProductStorePeriod = ""
             End If
@@ -450,17 +453,17 @@ Public Class ProductStoreGrid
         Set(ByVal Value As DateTime)
             _FindTillProductStoreDate = Value
             If Not Value = Nothing Then
-                ' An unset From is MinValue, so this test is false and the fixed start date
-                ' below is not applied. A From later than Till is moved down to Till, giving a
+                ' An unset From is MinValue and is replaced with the fixed start date
+                ' below. A From later than Till is moved down to Till, giving a
                 ' one-day range.
-                If _FindFromProductStoreDate > _FindTillProductStoreDate Then
+                If _FindFromProductStoreDate > _FindTillProductStoreDate Or _FindFromProductStoreDate = Nothing Then
                     If _FindFromProductStoreDate = Nothing Then
                         _FindFromProductStoreDate = #1/1/1920#
                     Else
                         _FindFromProductStoreDate = _FindTillProductStoreDate
                     End If
                 End If
-                fsFindProductStorePeriod = " AND ProductStoreDate BETWEEN '" & CDate(_FindFromProductStoreDate).Date.ToString("M/d/yyy") & "' AND '" & CDate(_FindTillProductStoreDate).Date.ToString("M/d/yyy") & "'"
+                fsFindProductStorePeriod = " AND ProductStoreDate BETWEEN '" & CDate(_FindFromProductStoreDate).Date.ToString("s") & "' AND '" & CDate(_FindTillProductStoreDate).Date.ToString("s") & "'"
             Else
                 fsFindProductStorePeriod = ""
             End If
@@ -499,7 +502,7 @@ Public Class ProductStoreGrid
             If Value <> "" Then
                 ' Single quotes are doubled so the value stays inside the RowFilter string
                 ' literal. The % on both sides matches the text anywhere in ProductNameNo.
-                vsFilterProductNameNo = " AND ProductNameNo LIKE '%" & CStr(Value).Replace("'", "''") & "%' "
+                vsFilterProductNameNo = " AND ProductNameNo LIKE '%" & System.Text.RegularExpressions.Regex.Replace(CStr(Value).Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
             Else
                 vsFilterProductNameNo = ""
             End If
@@ -511,7 +514,7 @@ Public Class ProductStoreGrid
     WriteOnly Property ViewByProductStoreReference() As String
         Set(ByVal Value As String)
             If Value <> "" Then
-                vsFilterProductStoreReference = " AND ProductStoreReference LIKE '%" & CStr(Value).Replace("'", "''") & "%' "
+                vsFilterProductStoreReference = " AND ProductStoreReference LIKE '%" & System.Text.RegularExpressions.Regex.Replace(CStr(Value).Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
             Else
                 vsFilterProductStoreReference = ""
             End If
