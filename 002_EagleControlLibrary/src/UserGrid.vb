@@ -135,12 +135,12 @@ Public Class UserGrid
                 ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
             sEagleControlString = "Server=" & _ServerName & _
-                "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+                "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
 
-        ocnnEagleControl = New Data.SqlClient.SqlConnection(sEagleControlString)
-        ocmdLookup = New Data.SqlClient.SqlCommand
         Try
+            ocnnEagleControl = New Data.SqlClient.SqlConnection(sEagleControlString)
+            ocmdLookup = New Data.SqlClient.SqlCommand
             ' fsFindPersonID always holds a condition, so every other fragment can start with AND.
             ' Fragments never set are Nothing, which VB concatenates as empty.
             sSelectSQL = "SELECT DISTINCT PersonID, FullName, UserName, IdentityNo, Online FROM vPerson_Incharge_Employee WHERE " & _
@@ -151,6 +151,7 @@ Public Class UserGrid
             ' Without this, Fill would add the new rows to the ones already in dtUser.
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsUser.Clear()
+            iRowCount = 0
             odadUser.Fill(dsUser, "dtUser")
             iRowCount = dsUser.Tables("dtUser").Rows.Count
 
@@ -163,7 +164,7 @@ Public Class UserGrid
         Catch ex
             MsgBox(ex.Message)
         Finally
-            ocnnEagleControl.Close()
+            If Not ocnnEagleControl Is Nothing Then ocnnEagleControl.Close()
         End Try
     End Sub
     ''' <summary>
@@ -177,7 +178,7 @@ Public Class UserGrid
                 With _ShowColumn
                     piPersonID = Item(iRowIndex, 0)
                     psFullName = Item(iRowIndex, 1)
-                    psUserName = Item(iRowIndex, 2)
+                    If IsDBNull(Item(iRowIndex, 2)) Then psUserName = "" Else psUserName = Item(iRowIndex, 2)
                     psIdentityNo = Item(iRowIndex, 3)
                     pbOnline = Item(iRowIndex, 4)
                     ' For example, "Ann Lee (123)", or just "Ann Lee" when IdentityNo is blank.
@@ -368,7 +369,7 @@ Public Class UserGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Quotes are doubled so a name such as O'Neil keeps the filter expression valid.
-                vsFilterFullName = " AND FullName LIKE '%" & Value.Replace("'", "''") & "%' "
+                vsFilterFullName = " AND FullName LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
             Else
                 vsFilterFullName = ""
             End If
