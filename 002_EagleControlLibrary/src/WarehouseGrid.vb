@@ -276,9 +276,9 @@ Public Class WarehouseGrid
             ' From or Till starts fresh.
             _FindByWarehouseDate = Value
             If Value <> Nothing Then
-                ' The date literal is written month first; "yyy" prints the full year for
-                ' four-digit years.
-                fsFindWarehousePeriod = " AND WarehouseDate = '" & Value.Date.ToString("M/d/yyy") & "'"
+                ' The date literal is written in ISO 8601 (format "s", always invariant), which
+                ' the server reads alike under any date order.
+                fsFindWarehousePeriod = " AND WarehouseDate = '" & Value.Date.ToString("s") & "'"
             Else
                 fsFindWarehousePeriod = ""
             End If
@@ -304,7 +304,7 @@ Public Class WarehouseGrid
                     End If
 
                 End If
-                fsFindWarehousePeriod = " AND WarehouseDate BETWEEN '" & _FindFromWarehouseDate.Date.ToString("M/d/yyy") & "' AND '" & _FindTillWarehouseDate.Date.ToString("M/d/yyy") & "'"
+                fsFindWarehousePeriod = " AND WarehouseDate BETWEEN '" & _FindFromWarehouseDate.Date.ToString("s") & "' AND '" & _FindTillWarehouseDate.Date.ToString("s") & "'"
             Else
                 fsFindWarehousePeriod = ""
             End If
@@ -319,7 +319,7 @@ Public Class WarehouseGrid
             If Value <> Nothing Then
                 ' Mirror of FindFromWarehouseDate: a missing start takes the open lower bound, and
                 ' a start later than the end collapses the range to the end day.
-                If _FindFromWarehouseDate > _FindTillWarehouseDate Then
+                If _FindFromWarehouseDate = Nothing OrElse _FindFromWarehouseDate > _FindTillWarehouseDate Then
                     If _FindFromWarehouseDate = Nothing Then
                         _FindFromWarehouseDate = #1/1/1920#   'if only Value then get smaller date
                     Else
@@ -327,7 +327,7 @@ Public Class WarehouseGrid
                     End If
 
                 End If
-                fsFindWarehousePeriod = " AND WarehouseDate BETWEEN '" & _FindFromWarehouseDate.Date.ToString("M/d/yyy") & "' AND '" & _FindTillWarehouseDate.Date.ToString("M/d/yyy") & "'"
+                fsFindWarehousePeriod = " AND WarehouseDate BETWEEN '" & _FindFromWarehouseDate.Date.ToString("s") & "' AND '" & _FindTillWarehouseDate.Date.ToString("s") & "'"
             Else
                 fsFindWarehousePeriod = ""
             End If
@@ -368,7 +368,7 @@ Public Class WarehouseGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Doubling single quotes keeps the typed text inside the LIKE literal.
-                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & Value.Replace("'", "''") & "%' "
+                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
             Else
                 vsFilterMaterialNameNo = ""
             End If
@@ -380,7 +380,7 @@ Public Class WarehouseGrid
     WriteOnly Property ViewByWarehouseReference() As String
         Set(ByVal Value As String)
             If Value <> "" Then
-                vsFilterWarehouseReference = " AND WarehouseReference LIKE '%" & Value.Replace("'", "''") & "%' "
+                vsFilterWarehouseReference = " AND WarehouseReference LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
             Else
                 vsFilterWarehouseReference = ""
             End If
@@ -666,9 +666,9 @@ Public Class WarehouseGrid
             ' with the given password.
             sEagleControlString = "Server=" & _ServerName & ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
-            sEagleControlString = "Server=" & _ServerName & "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+            sEagleControlString = "Server=" & _ServerName & "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
-        Dim CnItemGrid As New SqlConnection(sEagleControlString)
+        Dim CnItemGrid As New SqlConnection()
         Dim comItem As New SqlClient.SqlCommand
         Dim sSql As String
         Dim daItem As SqlDataAdapter
@@ -684,6 +684,7 @@ Public Class WarehouseGrid
         Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
         dsWarehouse.Clear()
         Try
+            CnItemGrid.ConnectionString = sEagleControlString
             daItem.Fill(dsWarehouse, "dtWarehouse_Material")
             iRowCount = dsWarehouse.Tables("dtWarehouse_Material").Rows.Count
             ' A new DataView replaces the old one, so any RowFilter set through the ViewBy
@@ -693,9 +694,10 @@ Public Class WarehouseGrid
             Me.DataSource = dvWarehouse
             sbrNoFocusWhenEmpty(Me, dvWarehouse)
         Catch ex As Exception
-            ' On failure the message is shown and RowCount and DataSource keep their previous
-            ' values.
+            ' On failure the message is shown, the rows stay cleared and RowCount reads 0 to
+            ' match the empty grid.
             MsgBox(ex.Message)
+            iRowCount = 0
 
         End Try
 
