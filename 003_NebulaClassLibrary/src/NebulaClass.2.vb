@@ -18,7 +18,7 @@ Partial Public Class NebulaClass
         If sAdminUserID = "" Then
             sConnection = "Server=" & sServerInstanceName & "; integrated security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & sServerInstanceName & ";  User ID=" & sAdminUserID & "; Password=" & sAdminPassword & "; "
+            sConnection = "Server=" & sServerInstanceName & ";  User ID=" & 取連線字串值(sAdminUserID) & "; Password=" & 取連線字串值(sAdminPassword) & "; "
         End If
         Dim MyConnection As New SqlConnection(sConnection)
         Dim sSQL As String
@@ -57,7 +57,7 @@ Partial Public Class NebulaClass
         If sAdminUserID = "" Then
             sConnection = "Server=" & sServerInstanceName & "; integrated security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & sServerInstanceName & "; User ID=" & sAdminUserID & "; Password=" & sAdminPassword & "; "
+            sConnection = "Server=" & sServerInstanceName & "; User ID=" & 取連線字串值(sAdminUserID) & "; Password=" & 取連線字串值(sAdminPassword) & "; "
         End If
 
         Dim MyConnection As New SqlConnection(sConnection)
@@ -94,7 +94,7 @@ Partial Public Class NebulaClass
         If sAdminUserID = "" Then
             sConnection = "Server=" & sServerInstanceName & "; integrated security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & sServerInstanceName & "; User ID=" & sAdminUserID & "; Password=" & sAdminPassword & "; "
+            sConnection = "Server=" & sServerInstanceName & "; User ID=" & 取連線字串值(sAdminUserID) & "; Password=" & 取連線字串值(sAdminPassword) & "; "
         End If
 
         Dim MyConnection As New SqlConnection(sConnection)
@@ -134,7 +134,7 @@ Partial Public Class NebulaClass
             ' database.
             sConnection = "Server=" & sServerInstanceName & "; DataBase =" & sDatabaseName & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & sServerInstanceName & "; DataBase =" & sDatabaseName & "; User ID=" & sAdminUserID & "; Password=" & sAdminPassword & "; "
+            sConnection = "Server=" & sServerInstanceName & "; DataBase =" & sDatabaseName & "; User ID=" & 取連線字串值(sAdminUserID) & "; Password=" & 取連線字串值(sAdminPassword) & "; "
         End If
 
         Dim MyConnection As New SqlConnection(sConnection)
@@ -142,11 +142,11 @@ Partial Public Class NebulaClass
         Dim sUserName As String
 
         ' Both branches run the same procedure and differ only in the user name. A Windows login
-        ' takes its user name from 取指定資料 with index 1 and separator '|', while any other login
+        ' takes its user name from 取指定資料 with index 1 and separator '\', while any other login
         ' uses its own name.
         If sLoginName.IndexOf("\") >= 0 Then
             sSQL = "EXEC sp_grantdbaccess @LoginName, @UserName"
-            sUserName = Me.取指定資料(sLoginName, 1, New Char() {"|"c})
+            sUserName = Me.取指定資料(sLoginName, 1, New Char() {"\"c})
         Else
             sSQL = "EXEC sp_grantdbaccess @LoginName, @UserName"
             sUserName = sLoginName
@@ -179,7 +179,7 @@ Partial Public Class NebulaClass
         If sAdminUserID = "" Then
             sConnection = "Server=" & sServerInstanceName & "; DataBase =" & sDatabaseName & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & sServerInstanceName & "; DataBase =" & sDatabaseName & "; User ID=" & sAdminUserID & "; Password=" & sAdminPassword & "; "
+            sConnection = "Server=" & sServerInstanceName & "; DataBase =" & sDatabaseName & "; User ID=" & 取連線字串值(sAdminUserID) & "; Password=" & 取連線字串值(sAdminPassword) & "; "
         End If
 
         Dim MyConnection As New SqlConnection(sConnection)
@@ -216,7 +216,7 @@ Partial Public Class NebulaClass
         If sAdminUserID = "" Then
             sConnection = "Server=" & sServerInstanceName & "; DataBase =" & sDatabaseName & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & sServerInstanceName & "; DataBase =" & sDatabaseName & "; User ID=" & sAdminUserID & "; Password=" & sAdminPassword & "; "
+            sConnection = "Server=" & sServerInstanceName & "; DataBase =" & sDatabaseName & "; User ID=" & 取連線字串值(sAdminUserID) & "; Password=" & 取連線字串值(sAdminPassword) & "; "
         End If
 
         Dim MyConnection As New SqlConnection(sConnection)
@@ -262,7 +262,7 @@ Partial Public Class NebulaClass
         If sAdminUserID = "" Then
             sConnection = "Server=" & sServerInstanceName & "; DataBase =" & sDatabaseName & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & sServerInstanceName & "; DataBase =" & sDatabaseName & "; User ID=" & sAdminUserID & "; Password=" & sAdminPassword & "; "
+            sConnection = "Server=" & sServerInstanceName & "; DataBase =" & sDatabaseName & "; User ID=" & 取連線字串值(sAdminUserID) & "; Password=" & 取連線字串值(sAdminPassword) & "; "
         End If
 
         Dim MyConnection As New SqlConnection(sConnection)
@@ -307,7 +307,7 @@ Partial Public Class NebulaClass
         If sAdminUserID = "" Then
             sConnection = "Server=" & sServerInstanceName & "; integrated security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & sServerInstanceName & "; User ID=" & sAdminUserID & "; Password=" & sAdminPassword & "; "
+            sConnection = "Server=" & sServerInstanceName & "; User ID=" & 取連線字串值(sAdminUserID) & "; Password=" & 取連線字串值(sAdminPassword) & "; "
         End If
 
         Dim MyConnection As New SqlConnection(sConnection)
@@ -338,7 +338,7 @@ Partial Public Class NebulaClass
         If sAdminUserID = "" Then
             sConnection = "Server=" & sServerInstanceName & "; integrated security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & sServerInstanceName & "; User ID=" & sAdminUserID & "; Password=" & sAdminPassword & "; "
+            sConnection = "Server=" & sServerInstanceName & "; User ID=" & 取連線字串值(sAdminUserID) & "; Password=" & 取連線字串值(sAdminPassword) & "; "
         End If
 
         Dim MyConnection As New SqlConnection(sConnection)
@@ -368,7 +368,7 @@ Partial Public Class NebulaClass
         If sAdminUserID = "" Then
             sConnection = "Server=" & sServerInstanceName & "; integrated security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & sServerInstanceName & "; User ID=" & sAdminUserID & "; Password=" & sAdminPassword & "; "
+            sConnection = "Server=" & sServerInstanceName & "; User ID=" & 取連線字串值(sAdminUserID) & "; Password=" & 取連線字串值(sAdminPassword) & "; "
         End If
 
         Dim MyConnection As New SqlConnection(sConnection)
@@ -399,7 +399,7 @@ Partial Public Class NebulaClass
         If sAdminUserID = "" Then
             sConnection = "Server=" & sServerInstanceName & "; integrated security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & sServerInstanceName & "; User ID=" & sAdminUserID & "; Password=" & sAdminPassword & "; "
+            sConnection = "Server=" & sServerInstanceName & "; User ID=" & 取連線字串值(sAdminUserID) & "; Password=" & 取連線字串值(sAdminPassword) & "; "
         End If
 
         Dim MyConnection As New SqlConnection(sConnection)
@@ -428,7 +428,7 @@ Partial Public Class NebulaClass
         If sAdminUserID = "" Then
             sConnection = "Server=" & sServerInstanceName & "; integrated security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & sServerInstanceName & "; User ID=" & sAdminUserID & "; Password=" & sAdminPassword & "; "
+            sConnection = "Server=" & sServerInstanceName & "; User ID=" & 取連線字串值(sAdminUserID) & "; Password=" & 取連線字串值(sAdminPassword) & "; "
         End If
 
         Dim MyConnection As New SqlConnection(sConnection)
@@ -461,7 +461,7 @@ Partial Public Class NebulaClass
         If sAdminUserID = "" Then
             sConnection = "Server=" & sServerInstanceName & "; integrated security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & sServerInstanceName & "; User ID=" & sAdminUserID & "; Password=" & sAdminPassword & "; "
+            sConnection = "Server=" & sServerInstanceName & "; User ID=" & 取連線字串值(sAdminUserID) & "; Password=" & 取連線字串值(sAdminPassword) & "; "
         End If
 
         Dim MyConnection As New SqlConnection(sConnection)
@@ -492,7 +492,7 @@ Partial Public Class NebulaClass
         If sAdminUserID = "" Then
             sConnection = "Server=" & sServerInstanceName & "; integrated security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & sServerInstanceName & "; User ID=" & sAdminUserID & "; Password=" & sAdminPassword & "; "
+            sConnection = "Server=" & sServerInstanceName & "; User ID=" & 取連線字串值(sAdminUserID) & "; Password=" & 取連線字串值(sAdminPassword) & "; "
         End If
 
         Dim MyConnection As New SqlConnection(sConnection)
@@ -508,6 +508,9 @@ Partial Public Class NebulaClass
             MyConnection.Open()
             Dim MyDataReader As SqlDataReader
             MyDataReader = MyCommand.ExecuteReader
+            Do While MyDataReader.NextResult()
+            Loop
+            MyDataReader.Close()
             psMessage = "Database had successfully restored from " & pathBackupFile
             pbSuccess = True
         Catch ex As Exception
