@@ -184,7 +184,7 @@ Partial Public Class NebulaClass
             If iWidth > 0 And iHeight > 0 Then
                 Return gImage.GetThumbnailImage(iWidth, iHeight, Nothing, Nothing)
             ElseIf iWidth = 0 And iHeight = 0 Then
-                Return Nothing
+                Return gImage
             ElseIf iWidth > 0 Then
                 Return gImage.GetThumbnailImage(iWidth, iWidth / gImage.Width * gImage.Height, Nothing, Nothing)
             Else
@@ -261,6 +261,7 @@ Partial Public Class NebulaClass
             ' Draws one pixel past the new bitmap's width and height so the last row and column
             ' are covered; anything past the edge is clipped.
             g.DrawImage(gSourceImage, 0, 0, newImage.Width + 1, newImage.Height + 1)
+            g.Dispose()
 
             Return newImage
         End If
@@ -337,7 +338,7 @@ Partial Public Class NebulaClass
         If iurlURL = Nothing Then
             Return ""
         Else
-            Return iurlURL.Trim.Substring(0, iurlURL.LastIndexOf("/"c) + 1)
+            Return iurlURL.Trim.Substring(0, iurlURL.Trim.LastIndexOf("/"c) + 1)
         End If
     End Function
 
@@ -354,7 +355,7 @@ Partial Public Class NebulaClass
             Return ""
         Else
             If 查句子含字(Me.取最後資料(iurlURL, New Char() {"/"c}), New String() {".htm", ".asp", ".js", ".cgi", ".php", ".cfm", ".do", "?"}) Then
-                Return iurlURL.Trim.Substring(0, iurlURL.LastIndexOf("/"c) + 1)
+                Return iurlURL.Trim.Substring(0, iurlURL.Trim.LastIndexOf("/"c) + 1)
             Else
                 If iurlURL.Trim.LastIndexOf("/"c) = iurlURL.Trim.Length - 1 Then
                     Return iurlURL
@@ -426,9 +427,9 @@ Partial Public Class NebulaClass
 
     Public Function 查遠程文件存在(ByVal iurlURL As String) As eExist
         If iurlURL.Trim <> "" Then
-            ' Both sides are lowercased so that case differences do not count as a redirect; this
-            ' also ignores case in paths.
-            iurlURL = iurlURL.ToLower
+            ' Both sides are lowercased for comparison so that case differences do not count as a
+            ' redirect; the request itself keeps the address as given.
+            Dim sLowerURL As String = iurlURL.ToLower
             Try
                 Dim hwr As HttpWebRequest = WebRequest.Create(iurlURL)
                 ' HEAD asks only for headers, so the page body is not downloaded.
@@ -445,17 +446,18 @@ Partial Public Class NebulaClass
                         sText = hwr2.ResponseUri.ToString.ToLower
                     End If
                 End If
+                hwr2.Close()
 
                 ' Yes means the same address answered. No means it moved within the same domain.
                 ' Redirect means it moved to another domain, and psMessage then holds that domain.
-                If sText = iurlURL.Trim Then
+                If sText = sLowerURL.Trim Then
                     '--Old page
 
                     Return eExist.Yes
                 Else
                     '--New page
 
-                    If 取淨網域(sText) = 取淨網域(iurlURL.Trim) Then
+                    If 取淨網域(sText) = 取淨網域(sLowerURL.Trim) Then
 
                         Return eExist.No
                     Else
@@ -634,13 +636,13 @@ Partial Public Class NebulaClass
         If sHTML.Trim <> "" Then
             ' Cell and row markup is turned into spaces and line breaks here, before the catch-all
             ' tag removal below; otherwise cell texts would run together.
-            sHTML = Regex.Replace(sHTML, "&nbsp|</td>|<tr.+?>", "", RegexOptions.IgnoreCase)
-            sHTML = Regex.Replace(sHTML, "<td.+?>", " ", RegexOptions.IgnoreCase)
+            sHTML = Regex.Replace(sHTML, "&nbsp;?|</td>|<tr.+?>", "", RegexOptions.IgnoreCase)
+            sHTML = Regex.Replace(sHTML, "<td.*?>", " ", RegexOptions.IgnoreCase)
             sHTML = Regex.Replace(sHTML, "</tr>|</ul>|<ol>", vbNewLine, RegexOptions.IgnoreCase)
             sHTML = Regex.Replace(sHTML, "&amp;", "&", RegexOptions.IgnoreCase)
             sHTML = Regex.Replace(sHTML, "&#39;", "'", RegexOptions.IgnoreCase)
             sHTML = Regex.Replace(sHTML, "<[^>]*>", "", RegexOptions.IgnoreCase)
-            sHTML = Regex.Replace(sHTML, "&quot", Chr(34), RegexOptions.IgnoreCase)
+            sHTML = Regex.Replace(sHTML, "&quot;?", Chr(34), RegexOptions.IgnoreCase)
             Return sHTML
         Else
             Return ""
