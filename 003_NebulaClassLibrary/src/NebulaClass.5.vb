@@ -41,7 +41,7 @@ Partial Public Class NebulaClass
                             Case Is >= 90
                                 Result = "Microsoft Windows Me"
                             Case Is > 0
-                                Select Case OS.Version.Revision.ToString
+                                Select Case OS.Version.Build.ToString & OS.ServicePack.Trim
                                     Case "2222A"
                                         Result = "Microsoft Windows 98 Second Edition"
                                     Case Else
@@ -190,7 +190,8 @@ Partial Public Class NebulaClass
     ''' <summary>
     ''' Returns one Hashtable keyed by WMI property name, and a key is left out when its property is
     ''' null. Hashtable.Add throws on a repeated key, so a second instance of any class other than
-    ''' Win32_DesktopMonitor ends the read in the Catch. The table then keeps the keys added so far
+    ''' Win32_Processor (only its first instance is read) and Win32_DesktopMonitor ends the read in
+    ''' the Catch. The table then keeps the keys added so far
     ''' plus SystemRead = "False".
     ''' </summary>
     Public Function 讀系統資料(ByVal bPopMessage As Boolean) As System.Collections.Hashtable
@@ -260,6 +261,7 @@ Partial Public Class NebulaClass
                         If Not (PRO("MaxClockSpeed") Is Nothing) Then .Add("MaxClockSpeedMHz", PRO("MaxClockSpeed").ToString)
                         If Not (PRO("ExtClock") Is Nothing) Then .Add("ExtClock", PRO("ExtClock").ToString)
                         If Not (PRO("ExtClock") Is Nothing) Then .Add("ExtClockMHz", PRO("ExtClock").ToString)
+                        Exit For
                     Next
                     For Each MoBo In MoBoSearcher.Get()
                         If Not (MoBo("Manufacturer") Is Nothing) Then .Add("BaseBoardManufacturer", MoBo("Manufacturer").ToString)
@@ -484,7 +486,7 @@ Partial Public Class NebulaClass
         If pathFilePath = Nothing Then
             Return ""
         Else
-            Return (pathFilePath.Trim.Substring(0, pathFilePath.LastIndexOf("\"c) + 1))
+            Return (pathFilePath.Trim.Substring(0, pathFilePath.Trim.LastIndexOf("\"c) + 1))
         End If
     End Function
     ''' <summary>
@@ -572,9 +574,6 @@ Partial Public Class NebulaClass
                 Return FileSTR
 
             Catch exp
-                ' This box appears for every ePOP value, before the Select; NONE suppresses only
-                ' the second box.
-                MsgBox(exp.Message, MsgBoxStyle.OkOnly, "Reading file")
                 Select Case ePopMessage
                     Case ePOP.NONE
                     Case ePOP.THROW_EX
@@ -600,6 +599,9 @@ Partial Public Class NebulaClass
         End If
 
     End Function
+    Public Shared Function 取連線字串值(ByVal sValue As String) As String
+        Return """" & Replace(sValue, """", """""") & """"
+    End Function
     Public Function 取資料庫路徑(ByVal sServerInstanceName As String, ByVal sUserID As String, ByVal sPassword As String) As String
 
         ' An empty user ID selects Windows authentication; otherwise a SQL login is used. Connect
@@ -608,7 +610,7 @@ Partial Public Class NebulaClass
         If sUserID = "" Then
             sMasterString = "Server=" & sServerInstanceName & "; DataBase = Master; integrated security=SSPI; Trusted_Connection=yes; Connect Timeout=5; "
         Else
-            sMasterString = "Server=" & sServerInstanceName & "; DataBase = Master;  User ID=" & sUserID & "; Password=" & sPassword & "; Connect Timeout=5; "
+            sMasterString = "Server=" & sServerInstanceName & "; DataBase = Master;  User ID=" & 取連線字串值(sUserID) & "; Password=" & 取連線字串值(sPassword) & "; Connect Timeout=5; "
         End If
 
         Dim conn As SqlConnection = New SqlConnection(sMasterString)
@@ -640,7 +642,7 @@ Partial Public Class NebulaClass
         If sUserID = "" Then
             sMasterString = "Server=" & sServerInstanceName & "; DataBase = Master; integrated security=SSPI; Trusted_Connection=yes; Connect Timeout=5; "
         Else
-            sMasterString = "Server=" & sServerInstanceName & "; DataBase = Master;  User ID=" & sUserID & "; Password=" & sPassword & "; Connect Timeout=5; "
+            sMasterString = "Server=" & sServerInstanceName & "; DataBase = Master;  User ID=" & 取連線字串值(sUserID) & "; Password=" & 取連線字串值(sPassword) & "; Connect Timeout=5; "
         End If
 
         Dim conn As SqlConnection = New SqlConnection(sMasterString)
