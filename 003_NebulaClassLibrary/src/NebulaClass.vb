@@ -79,6 +79,7 @@ End Property
 
 Private _Sentence, _ServerName, _Database, _UserID, _Password As String
 Private _IsWinForm As Boolean = True
+Private _bLookupFailed As Boolean
 
 Private Function fxGetConnectionString() As String
     ' An unset UserID is Nothing, which VB compares equal to "", so integrated security is used
@@ -86,7 +87,7 @@ Private Function fxGetConnectionString() As String
     If _UserID = "" Then
         Return "Server=" & _ServerName & ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
     Else
-        Return "Server=" & _ServerName & "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+        Return "Server=" & _ServerName & "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
     End If
 End Function
 #End Region
@@ -176,12 +177,15 @@ Public Sub 刪場合登入(ByVal sLoginName As String)
         End Try
     Else
         ' An absent login counts as success, and psMessage keeps whatever text it held before.
-        pbSuccess = True
+        ' A lookup that failed counts as failure.
+        If _bLookupFailed Then psMessage = "'" & sLoginName & "' fail to dropped/revoked from " & _ServerName
+        pbSuccess = Not _bLookupFailed
     End If
 End Sub
 
 ''' <summary>
-''' Any error, including a failed connection, returns False, so callers read it as "login absent".
+''' Any error, including a failed connection, returns False and sets _bLookupFailed, so callers can
+''' tell it from "login absent".
 ''' </summary>
 Public Function 查有場合登入(ByVal sLoginName As String) As Boolean
     Dim sqlConn As New SqlClient.SqlConnection(fxGetConnectionString)
@@ -190,6 +194,7 @@ Public Function 查有場合登入(ByVal sLoginName As String) As Boolean
     Dim sqlDReader As SqlClient.SqlDataReader
     sqlComm = New SqlClient.SqlCommand(sSQL, sqlConn)
     sqlComm.Parameters.Add("@LoginName", SqlDbType.NVarChar, 128).Value = If(sLoginName, "")
+    _bLookupFailed = False
     Try
         sqlConn.Open()
         sqlDReader = sqlComm.ExecuteReader
@@ -199,6 +204,7 @@ Public Function 查有場合登入(ByVal sLoginName As String) As Boolean
             Return False
         End If
     Catch ex As Exception
+        _bLookupFailed = True
         Return False
     Finally
         sqlConn.Close()
@@ -258,12 +264,15 @@ Public Sub 刪資料庫用戶(ByVal sUserName As String)
         End Try
     Else
         ' An absent user counts as success, and psMessage keeps its earlier text.
-        pbSuccess = True
+        ' A lookup that failed counts as failure.
+        If _bLookupFailed Then psMessage = "'" & sUserName & "' fail to revoke access from " & _Database
+        pbSuccess = Not _bLookupFailed
     End If
 End Sub
 
 ''' <summary>
-''' Any error, including a failed connection, returns False, so callers read it as "user absent".
+''' Any error, including a failed connection, returns False and sets _bLookupFailed, so callers can
+''' tell it from "user absent".
 ''' </summary>
 Public Function 查有資料庫用戶(ByVal sUserName As String) As Boolean
     Dim sqlConn As New SqlClient.SqlConnection(fxGetConnectionString)
@@ -272,6 +281,7 @@ Public Function 查有資料庫用戶(ByVal sUserName As String) As Boolean
     Dim sqlDReader As SqlClient.SqlDataReader
     sqlComm = New SqlClient.SqlCommand(sSQL, sqlConn)
     sqlComm.Parameters.Add("@UserName", SqlDbType.NVarChar, 128).Value = If(sUserName, "")
+    _bLookupFailed = False
     Try
         sqlConn.Open()
         sqlDReader = sqlComm.ExecuteReader
@@ -281,6 +291,7 @@ Public Function 查有資料庫用戶(ByVal sUserName As String) As Boolean
             Return False
         End If
     Catch ex As Exception
+        _bLookupFailed = True
         Return False
     Finally
         sqlConn.Close()
@@ -360,9 +371,9 @@ End Sub
 Public Sub 增視窗用戶戶口組(ByVal sComputerName As String, ByVal sGroupName As String, _
                       ByVal sUserName As String, ByVal sUserPassword As String, _
                       ByVal tDescription As String)
-    Dim dirEtryComputer As DirectoryEntry
-    Dim dirEtryGroup As DirectoryEntry
-    Dim dirEtryUser As DirectoryEntry
+    Dim dirEtryComputer As DirectoryEntry = Nothing
+    Dim dirEtryGroup As DirectoryEntry = Nothing
+    Dim dirEtryUser As DirectoryEntry = Nothing
     Try
         dirEtryComputer = New DirectoryEntry("WinNT://" & sComputerName & ",computer")
 
@@ -384,6 +395,10 @@ Public Sub 增視窗用戶戶口組(ByVal sComputerName As String, ByVal sGroupN
     Catch ex As Exception
         psMessage = "'" & sUserName & "' fail to Created as '" & sGroupName & "'"
         Throw ex
+    Finally
+        If dirEtryGroup IsNot Nothing Then dirEtryGroup.Dispose()
+        If dirEtryUser IsNot Nothing Then dirEtryUser.Dispose()
+        If dirEtryComputer IsNot Nothing Then dirEtryComputer.Dispose()
     End Try
 End Sub
 #End Region
@@ -411,6 +426,11 @@ Public Sub 字句分行(ByVal sWholeSentence As String, ByVal iMaxLength As Shor
         Exit Sub
     End If
     '句子太長，需分行
+    If sWholeSentence.IndexOf(" "c) < 0 Then
+        psFit = sWholeSentence.Substring(0, CInt(Math.Floor(iMaxLength / iCharacterLength)))
+        psExcess = sWholeSentence.Substring(CInt(Math.Floor(iMaxLength / iCharacterLength)))
+        Exit Sub
+    End If
     Do Until iSpacePos >= Math.Floor(iMaxLength / iCharacterLength) '英文字夠容納的個數
         iSpacePos = sWholeSentence.IndexOf(" "c, iSpaceJump) '第n個空隔的位置
         iSpaceJump = iSpacePos + 1 '第n個空隔後的第一個英文字位置
@@ -450,6 +470,8 @@ Public Sub 存散列表至二元檔(ByVal pathBinFilePath As String, ByVal htHas
         Else
             Throw ex
         End If
+    Finally
+        If fs IsNot Nothing Then fs.Close()
     End Try
 End Sub
 
@@ -530,10 +552,13 @@ Public Sub 檢移和取代文件(ByVal pathFromFilePath As String, ByVal pathToF
     '檢查資料夾之黃文件是否存在，是則刪掉，移入檔案
     pbSuccess = False
     Try
-        ' File.Move here has no overwrite option and fails when the target exists, so the target
-        ' is deleted first.
+        ' File.Move here has no overwrite option and fails when the target exists. The source is
+        ' first moved to a temporary file, and only then is an existing target deleted.
+        Dim pathTempFile As String = Path.GetTempFileName()
+        File.Delete(pathTempFile)
+        File.Move(pathFromFilePath, pathTempFile)
         If File.Exists(pathToFilePath) Then File.Delete(pathToFilePath)
-        File.Move(pathFromFilePath, pathToFilePath)
+        File.Move(pathTempFile, pathToFilePath)
         pbSuccess = True
     Catch ex As Exception
         If bPopMessage Then
@@ -549,11 +574,13 @@ Public Sub 檢抄和取代文件(ByVal pathFromFilePath As String, ByVal pathToF
     '檢查資料夾之黃文件是否存在，是則刪掉，抄入檔案
     pbSuccess = False
     Try
-        ' File.Copy is called without overwrite and fails on an existing target, so the target is
-        ' deleted first. The target folder is created if it is missing.
+        ' The source is first copied to a temporary file, and only then is an existing target
+        ' deleted and replaced by it. The target folder is created if it is missing.
+        Dim pathTempFile As String = Path.GetTempFileName()
+        File.Copy(pathFromFilePath, pathTempFile, True)
         If File.Exists(pathToFilePath) Then File.Delete(pathToFilePath)
         If Not Directory.Exists(取文件夾路徑(pathToFilePath)) Then Directory.CreateDirectory(取文件夾路徑(pathToFilePath))
-        File.Copy(pathFromFilePath, pathToFilePath)
+        File.Move(pathTempFile, pathToFilePath)
         pbSuccess = True
     Catch ex As Exception
         If bPopMessage Then
@@ -602,8 +629,8 @@ Public Sub 增場合登入(ByVal sServerInstanceName As String, ByVal sAdminUser
     If sAdminUserID = "" Then '使用窗模式登入
         sConnection = "Server=" & sServerInstanceName & "; integrated security=SSPI; Trusted_Connection=yes; "
     Else '使用轉換資料庫用戶ID登入
-        sConnection = "Server=" & sServerInstanceName & ";  User ID=" & sAdminUserID & _
-        "; Password=" & sAdminPassword & "; "
+        sConnection = "Server=" & sServerInstanceName & ";  User ID=" & 取連線字串值(sAdminUserID) & _
+        "; Password=" & 取連線字串值(sAdminPassword) & "; "
     End If
     Dim sqlConn As New SqlClient.SqlConnection(sConnection)
     Dim sqlComm As SqlClient.SqlCommand
@@ -637,8 +664,8 @@ Public Sub 改檢默認場合系統行政官_行政權(ByVal sServerInstanceName
     If sAdminUserID = "" Then '使用窗模式登入
         sConnection = "Server=" & sServerInstanceName & "; integrated security=SSPI; Trusted_Connection=yes; "
     Else '使用轉換資料庫用戶ID登入
-        sConnection = "Server=" & sServerInstanceName & ";  User ID=" & sAdminUserID & _
-        "; Password=" & sAdminPassword & "; "
+        sConnection = "Server=" & sServerInstanceName & ";  User ID=" & 取連線字串值(sAdminUserID) & _
+        "; Password=" & 取連線字串值(sAdminPassword) & "; "
     End If
     Dim sqlConn As New SqlClient.SqlConnection(sConnection)
     Dim sqlComm As SqlClient.SqlCommand
@@ -663,8 +690,8 @@ Public Sub 改場合登入密碼(ByVal sServerInstanceName As String, ByVal sAdm
                           ByVal sLoginName As String, ByVal sOldPassword As String, ByVal sNewPassword As String)
     pbSuccess = False
     ' This method always uses SQL Server authentication; it has no integrated-security branch.
-    sConnection = "Server=" & sServerInstanceName & ";  User ID=" & sAdminUserID & _
-    "; Password=" & sAdminPassword & "; "
+    sConnection = "Server=" & sServerInstanceName & ";  User ID=" & 取連線字串值(sAdminUserID) & _
+    "; Password=" & 取連線字串值(sAdminPassword) & "; "
     Dim sqlConn As New SqlClient.SqlConnection(sConnection)
     Dim sqlComm As SqlClient.SqlCommand
     Dim sqlParams As SqlClient.SqlParameterCollection
@@ -704,8 +731,8 @@ Public Sub 替場合登入行政密碼(ByVal sServerInstanceName As String, _
     If sAdminUserID = "" Then '使用窗模式登入
         sConnection = "Server=" & sServerInstanceName & "; integrated security=SSPI; Trusted_Connection=yes; "
     Else '使用轉換資料庫用戶ID登入
-        sConnection = "Server=" & sServerInstanceName & ";  User ID=" & sAdminUserID & _
-        "; Password=" & sAdminPassword & "; "
+        sConnection = "Server=" & sServerInstanceName & ";  User ID=" & 取連線字串值(sAdminUserID) & _
+        "; Password=" & 取連線字串值(sAdminPassword) & "; "
     End If
     Dim sqlConn As New SqlClient.SqlConnection(sConnection)
     Dim sqlComm As New SqlClient.SqlCommand
