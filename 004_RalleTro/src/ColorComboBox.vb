@@ -32,8 +32,9 @@ Public Class ColorComboBox : Inherits ComboBox
 	End Sub
 
 	Private Sub sbrFillColor()
-		' Items are KnownColor values shown by name; there is no Clear, so a second load adds
-		' every colour again.
+		' Items are KnownColor values shown by name; the list is cleared first, so a second load
+		' does not add every colour again.
+		Items.Clear()
 		For Each objColor In System.ComponentModel.TypeDescriptor.GetConverter(GetType(Color)).GetStandardValues
 			Items.Add(objColor.ToKnownColor)
 		Next
