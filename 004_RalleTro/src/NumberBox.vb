@@ -216,6 +216,10 @@ Public Class NumberBox
             Else
                 _IsNumber = False
                 _NotNumber = True
+                _IsOverflow = False
+                _NotOverflow = True
+                _IsZero = False
+                _NotZero = True
                 _IsError = True
                 _NotError = False
 
@@ -283,6 +287,10 @@ Public Class NumberBox
         Else
             _IsNumber = False
             _NotNumber = True
+            _IsOverflow = False
+            _NotOverflow = True
+            _IsZero = False
+            _NotZero = True
             _IsError = True
             _NotError = False
         End If
