@@ -46,8 +46,8 @@ Public Class ReportViewer
     Dim iLineStyleCode As Short
     Dim iFontStyleCode As Byte
     ''' <summary>
-    ''' Filled by sbrScanReportObject and given to the viewer in sbrCrystalReportSetting. Nothing in
-    ''' this class clears it, so each scan adds to the entries already present.
+    ''' Filled by sbrScanReportObject and given to the viewer in sbrCrystalReportSetting. Each
+    ''' sbrCrystalReportSetting call starts it afresh before the scan.
     ''' </summary>
     Dim ParameterFields As New ParameterFields
     Dim ParameterField As New ParameterField
@@ -415,9 +415,10 @@ Public Class ReportViewer
         ' The group tree is hidden for every report shown.
         DisplayGroupTree = False
 
-        rptCrystalReport.Dispose()
+        If rptCrystalReport IsNot _ReportName Then rptCrystalReport.Dispose()
         rptCrystalReport = _ReportName
         rptCrystalReport.SetDatabaseLogon(_UserID, _Password, _ServerName, _Database)
+        ParameterFields = New CrystalDecisions.Shared.ParameterFields
         sbrScanReportObject(rptCrystalReport)
         ParameterFieldInfo = ParameterFields
         ' Writes the same credentials into each table of the report as well as the document-wide
