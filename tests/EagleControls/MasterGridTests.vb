@@ -339,4 +339,20 @@ Public Class MasterGridTests
         End With
     End Sub
 
+    <Fact>
+    Public Sub CategoryGrid_and_DepartmentGrid_hand_over_a_row_that_has_no_icon()
+        NewDatabase("INSERT INTO Category (CategoryName) VALUES (N'Steel')",
+                    "INSERT INTO Department (DepartmentName) VALUES (N'Sales')")
+        Dim grdCategory As CategoryGrid = Connect(New CategoryGrid)
+        grdCategory.LoadCategory()
+        grdCategory.TransferToVariable()
+        Assert.Equal("Steel", grdCategory.psCategoryName)
+        Assert.Null(grdCategory.pgCategoryIcon)
+        Dim grdDepartment As DepartmentGrid = Connect(New DepartmentGrid)
+        grdDepartment.LoadDepartment()
+        grdDepartment.TransferToVariable()
+        Assert.Equal("Sales", grdDepartment.psDepartmentName)
+        Assert.Null(grdDepartment.pgDepartmentIcon)
+    End Sub
+
 End Class
