@@ -355,4 +355,18 @@ Public Class MasterGridTests
         Assert.Null(grdDepartment.pgDepartmentIcon)
     End Sub
 
+    <Fact>
+    Public Sub MaterialCostGrid_views_by_a_part_number_that_holds_an_asterisk()
+        NewDatabase("INSERT INTO Item (ItemName, ItemNo) VALUES (N'Bolt', N'M6*20')",
+                    "INSERT INTO Item (ItemName, ItemNo) VALUES (N'Nut', N'M6')",
+                    "INSERT INTO Material (ItemID, OrganizationID) VALUES (1, 1)",
+                    "INSERT INTO Material (ItemID, OrganizationID) VALUES (2, 1)",
+                    "INSERT INTO UnitCost (MaterialID, OrganizationID, Cost) VALUES (1, 1, 2)",
+                    "INSERT INTO UnitCost (MaterialID, OrganizationID, Cost) VALUES (2, 1, 1)")
+        Dim grd As MaterialCostGrid = Connect(New MaterialCostGrid)
+        grd.LoadMaterialCost()
+        grd.ViewByMaterialNameNo = "M6*20"
+        Assert.Equal(New String() {"Bolt (M6*20)"}, Column(grd, "MaterialNameNo"))
+    End Sub
+
 End Class
