@@ -115,6 +115,17 @@ Namespace RalleTro
             End Using
         End Sub
 
+        <Fact>
+        Public Sub NumberBox_ClearedAfterZero_IsNoLongerZero()
+            Using nbx As New NumberBox
+                nbx.Text = "0"
+                Assert.True(nbx.IsZero)
+                nbx.Text = ""
+                Assert.True(nbx.IsError)
+                Assert.False(nbx.IsZero)
+            End Using
+        End Sub
+
     End Class
 
 End Namespace
