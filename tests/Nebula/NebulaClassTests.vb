@@ -152,6 +152,14 @@ Namespace Nebula
             End With
         End Sub
 
+        <Fact>
+        Public Sub SentenceSplit_WithoutASpace_CutsAtTheLimit()
+            ' The cheque printer wraps the amount in words; 100 with 10 allows 10 characters.
+            clsNebula.字句分行("ABCDEFGHIJKLMNOP", 100, 10)
+            Assert.Equal("ABCDEFGHIJ", clsNebula.psFit)
+            Assert.Equal("KLMNOP", clsNebula.psExcess)
+        End Sub
+
     End Class
 
 End Namespace
