@@ -185,4 +185,22 @@ Public Class SqlServerTests
         Assert.Equal(GetType(Boolean), t.Columns("CommonHelp").DataType)
         Assert.Equal("frmUser", t.Rows(0)("FormName"))
     End Sub
+
+    <Fact>
+    Public Sub A_password_with_a_semicolon_and_an_equals_sign_logs_in()
+        Dim n As NebulaClass = Nebula("master")
+        n.增場合登入_維行政權("clerk_semi", "Semi;Pw=1", "master", False)
+        Assert.True(n.pbSuccess)
+        Assert.NotEqual("", n.取資料庫路徑(StandIn.ServerName, "clerk_semi", "Semi;Pw=1"))
+    End Sub
+
+    <Fact>
+    Public Sub 刪場合登入_with_a_wrong_password_reports_no_success()
+        Dim n As NebulaClass = Nebula("master")
+        n.增場合登入_維行政權("clerk_kept", "Kept#1", "master", False)
+        n.Password = "not-the-password"
+        n.刪場合登入("clerk_kept")
+        Assert.False(n.pbSuccess)
+        Assert.True(Nebula("master").查有場合登入("clerk_kept"))
+    End Sub
 End Class
