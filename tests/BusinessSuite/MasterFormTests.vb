@@ -316,4 +316,19 @@ Public Class MasterFormTests
         Assert.Equal(iSupplierCoID, iShownID)
     End Sub
 
+    <Fact>
+    Public Sub Customer_AddedOnTheEmptyList_TakesTheOrganizationsCurrency()
+        Dim oOrg As AdministrationTests.FormData = AdministrationTests.FormData.NewOrganization("customercurrency")
+        AdministrationTests.FormData.sbrSignInAs("sa", StandIn.SaPassword)
+
+        Dim frm As New frmCustomer
+        Dim alOpened As List(Of String) = fcnRun(frm, Sub()
+                                                          frm.dcbCustomerName.Text = "Zen Buyers"
+                                                          frm.txtPlace.Text = "3 Jalan Zen"
+                                                          frm.btnAdd.PerformClick()
+                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Equal(oOrg.CurrencyID, CShort(fcnScalar("SELECT CurrencyID FROM Customer")))
+    End Sub
+
 End Class
