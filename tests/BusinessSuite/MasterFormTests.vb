@@ -331,4 +331,22 @@ Public Class MasterFormTests
         Assert.Equal(oOrg.CurrencyID, CShort(fcnScalar("SELECT CurrencyID FROM Customer")))
     End Sub
 
+    <Fact>
+    Public Sub BasicItem_AMaterialPicked_ThenItsNameRetyped_IsDeleted()
+        With fcnNewDatabase("basicitem")
+            .增單位("pc", "piece", NONE)
+            .增項目_基本(.piUnitID, "", "Bolt", "B-1", False, NONE)
+            .增材料(.piItemID, ORG, 0, "", False, NONE)
+        End With
+
+        Dim frm As New frmBasicItem With {.reItemType = frmBasicItem.eItemType.Material}
+        AdministrationTests.fcnRun(Sub() fcnRun(frm, Sub()
+                                                         frm.dcbItemName.SelectedIndex = frm.dcbItemName.FindStringExact("Bolt")
+                                                         frm.dcbItemNo.SelectedIndex = frm.dcbItemNo.FindStringExact("B-1")
+                                                         frm.dcbItemName.Text = "Bolt M6"
+                                                         frm.btnDelete.PerformClick()
+                                                     End Sub), "OK")
+        Assert.Equal(0, CInt(fcnScalar("SELECT COUNT(*) FROM Material")))
+    End Sub
+
 End Class
