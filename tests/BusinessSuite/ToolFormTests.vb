@@ -79,4 +79,16 @@ Public Class ToolFormTests
         Assert.True(bCustom)
     End Sub
 
+    <Fact>
+    Public Sub ChangeLabel_OnAFormWithALabelMadeAtRunTime_ListsTheLabelsText()
+        MasterFormTests.fcnNewDatabase("changelabel")
+        Dim frmScanned As New Form With {.Name = "frmScanned", .Text = "Scanned"}
+        frmScanned.Controls.Add(New Label With {.Text = "Total"})
+
+        Dim frm As New frmChangeLabel With {.rfrmScannedForm = frmScanned}
+        Dim alTexts As New List(Of String)
+        MasterFormTests.fcnRun(frm, Sub() alTexts.AddRange(frm.lvwTranslate.Items.Cast(Of ListViewItem).Select(Function(itm) itm.Text)))
+        Assert.Contains("Total", alTexts)
+    End Sub
+
 End Class
