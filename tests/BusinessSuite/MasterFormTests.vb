@@ -349,4 +349,23 @@ Public Class MasterFormTests
         Assert.Equal(0, CInt(fcnScalar("SELECT COUNT(*) FROM Material")))
     End Sub
 
+    <Fact>
+    Public Sub Company_AllCheckedAfterTheSupplierGroup_ShowsEveryCompanyAgain()
+        Dim clsEagle As EagleClass = fcnNewDatabase("companyall")
+        clsEagle.增供應商(fcnCompany(clsEagle, "Supplier Co"), 0, ORG, 0, "", False, NONE)
+        fcnCompany(clsEagle, "Other Co")
+
+        Dim frm As New frmCompany
+        Dim alRows As New List(Of Integer)
+        Dim alOpened As List(Of String) = fcnRun(frm, Sub()
+                                                          alRows.Add(frm.grdCompany.RowCount)
+                                                          frm.radSupplierNameBranch.Checked = True
+                                                          alRows.Add(frm.grdCompany.RowCount)
+                                                          frm.radAll.Checked = True
+                                                          alRows.Add(frm.grdCompany.RowCount)
+                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Equal(New Integer() {2, 1, 2}, alRows.ToArray)
+    End Sub
+
 End Class
