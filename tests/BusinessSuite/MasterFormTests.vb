@@ -368,4 +368,23 @@ Public Class MasterFormTests
         Assert.Equal(New Integer() {2, 1, 2}, alRows.ToArray)
     End Sub
 
+    <Fact>
+    Public Sub CurrencyForex_DeletingTheCurrentRate_ShowsTheRateBeforeItAsCurrent()
+        Dim oOrg As AdministrationTests.FormData = AdministrationTests.FormData.NewOrganization("forexdelete")
+        oOrg.fcnEagle().換兌換(oOrg.CurrencyID, 4.5D, Today.AddDays(-1), NONE)
+        AdministrationTests.FormData.sbrSignInAs("sa", StandIn.SaPassword)
+
+        Dim frm As New frmCurrencyForex
+        Dim mShown As Decimal
+        AdministrationTests.fcnRun(Sub() fcnRun(frm, Sub()
+                                                         ' The user picks the current rate, the history's first row.
+                                                         frm.grdForex.CurrentRowIndex = 0
+                                                         frm.btnDelete.PerformClick()
+                                                         frm.grdCurrency.TransferToVariable()
+                                                         mShown = frm.grdCurrency.pmExchangeRate
+                                                     End Sub), "OK")
+        Assert.Equal(1, CInt(fcnScalar("SELECT COUNT(*) FROM Forex")))
+        Assert.Equal(1D, mShown)
+    End Sub
+
 End Class
