@@ -89,4 +89,40 @@ Public Class SaleFormTests
         Assert.Equal(Today.ToShortDateString, sSaleDate)
     End Sub
 
+    <Fact>
+    Public Sub ProductSale_AProductWithACharge_PickedAgain_IsFoundInTheSale()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("salecharge")
+        Dim iCustomerID As Integer
+        With clsEagle
+            .增客戶(MasterFormTests.fcnCompany(clsEagle, "Acme"), 0, ORG, 0, "", False, NONE)
+            iCustomerID = .piCustomerID
+            .增單位("pc", "piece", NONE)
+            For Each sName As String In New String() {"Gadget", "Widget"}
+                .增項目(.piUnitID, 0, "", sName, "", False, NONE)
+                .增產品(.piItemID, ORG, 0, "", False, NONE)
+                ' A charge of 5 percent, stored as 0.05.
+                .增產品價格(0, .piProductID, 0, ORG, 0, 5D, 0D, 0.05D, 1D, 0D, 7, Today.AddDays(-30), #12/31/2078#, "", NONE)
+                .增產品貨倉(.piProductID, 1, ORG, Today.AddDays(-1), 10D, 0D, "", "", False, NONE)
+            Next
+        End With
+
+        Dim frm As New frmProductSale
+        Dim bCorrect As Boolean
+        Dim sQuantity As String = Nothing
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          frm.fcbCustomer.SelectedValue = iCustomerID
+                                                                          frm.btnNew.PerformClick()
+                                                                          frm.grdProductPrice.CurrentRowIndex = 0
+                                                                          frm.numSaleQuantity.Text = "4"
+                                                                          frm.btnAdd.PerformClick()
+                                                                          frm.grdProductPrice.CurrentRowIndex = 1
+                                                                          frm.grdProductPrice.CurrentRowIndex = 0
+                                                                          bCorrect = frm.btnCorrect.Enabled
+                                                                          sQuantity = frm.numSaleQuantity.Text
+                                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.True(bCorrect, "the line already in the sale is not found")
+        Assert.Equal(4D, CDec(sQuantity))
+    End Sub
+
 End Class
