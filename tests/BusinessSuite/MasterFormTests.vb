@@ -387,4 +387,25 @@ Public Class MasterFormTests
         Assert.Equal(1D, mShown)
     End Sub
 
+    <Fact>
+    Public Sub ProductContent_OpenedOnAProductWithNoContent_AddsAMaterialToIt()
+        Dim clsEagle As EagleClass = fcnNewDatabase("productcontent")
+        With clsEagle
+            .增單位("pc", "piece", NONE)
+            .增項目(.piUnitID, 0, "", "Steel plate", "SP-1", False, NONE)
+            .增材料(.piItemID, ORG, 0, "", False, NONE)
+            .增項目(.piUnitID, 0, "", "Gift box", "GB", False, NONE)
+            .增產品(.piItemID, ORG, 0, "", False, NONE)
+        End With
+        Dim iProductID As Integer = clsEagle.piProductID
+
+        Dim frm As New frmProductContent
+        Dim alOpened As List(Of String) = fcnRun(frm, Sub()
+                                                          frm.numMaterialVolume.Text = "2"
+                                                          frm.btnAdd.PerformClick()
+                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Equal(1, CInt(fcnScalar("SELECT COUNT(*) FROM ProductContent WHERE ProductID = @ID", "@ID", iProductID)))
+    End Sub
+
 End Class
