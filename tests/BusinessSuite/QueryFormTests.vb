@@ -129,4 +129,34 @@ Public Class QueryFormTests
         Assert.Equal(iWidgetID, frm.grdProductPrice.piProductID)
     End Sub
 
+    <Fact>
+    Public Sub ProductPriceQuery_TheHistoryCaption_NamesTheProductPicked()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("pricehistory")
+        With clsEagle
+            .增單位("pc", "piece", NONE)
+            For Each sName As String In New String() {"Widget", "Gadget"}
+                .增項目(.piUnitID, 0, "", sName, sName.Substring(0, 1) & "-1", False, NONE)
+                .增產品(.piItemID, ORG, 0, "", False, NONE)
+                .增產品價格(0, .piProductID, 0, ORG, 0, 5D, 0D, 0D, 1D, 0D, 7, Today.AddDays(-30), #12/31/2078#, "", NONE)
+            Next
+        End With
+
+        Dim frm As New frmProductPriceQuery
+        Dim alCaption As New List(Of String)
+        Dim alProduct As New List(Of String)
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          For i As Integer = 0 To 1
+                                                                              frm.grdProductPrice.CurrentRowIndex = i
+                                                                              frm.grdProductPrice.TransferToVariable()
+                                                                              alProduct.Add(frm.grdProductPrice.psProductNameNo)
+                                                                              alCaption.Add(frm.grdPriceHistory.CaptionText)
+                                                                          Next
+                                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.NotEqual(alProduct(0), alProduct(1))
+        For i As Integer = 0 To 1
+            Assert.EndsWith(alProduct(i), alCaption(i))
+        Next
+    End Sub
+
 End Class
