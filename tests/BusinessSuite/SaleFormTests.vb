@@ -125,4 +125,41 @@ Public Class SaleFormTests
         Assert.Equal(4D, CDec(sQuantity))
     End Sub
 
+    <Fact>
+    Public Sub ProductOffer_AnOfferDatedLater_PicksAProductPricedBeforeIt()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("offerdate")
+        Dim iCustomerID As Integer
+        Dim alOfferID As New List(Of Integer)
+        With clsEagle
+            .增客戶(MasterFormTests.fcnCompany(clsEagle, "Acme"), 0, ORG, 0, "", False, NONE)
+            iCustomerID = .piCustomerID
+            .增單位("pc", "piece", NONE)
+            .增項目(.piUnitID, 0, "", "Gadget", "", False, NONE)
+            .增產品(.piItemID, ORG, 0, "", False, NONE)
+            .增項目(.piUnitID, 0, "", "Widget", "", False, NONE)
+            .增產品(.piItemID, ORG, 0, "", False, NONE)
+            For Each sOfferNo As String In New String() {"O1", "O2"}
+                .新產品出價(iCustomerID, 0, 0, 0, 1, ORG, sOfferNo, Today.AddDays(-30), 0, "", 0D, 0D, "", NONE)
+                alOfferID.Add(.piOfferID)
+                For iProductID As Integer = .piProductID - 1 To .piProductID
+                    .增產品價格(.piOfferID, iProductID, iCustomerID, ORG, 0, 5D, 0D, 0D, 1D, 0D, 7, Today.AddDays(-30), #12/31/2078#, "", NONE)
+                Next
+            Next
+        End With
+
+        Dim frm As New frmProductOffer
+        Dim yPriceWEFrom As Date
+        MasterFormTests.fcnRun(frm, Sub()
+                                        frm.fcbCustomer.SelectedValue = iCustomerID
+                                        frm.fcbOfferNo.SelectedValue = alOfferID(1)
+                                        frm.fcbOfferNo.SelectedValue = alOfferID(0)
+                                        ' The offer date is corrected to today, after its prices began.
+                                        frm.dteOfferDate.Value = Today
+                                        frm.grdProduct.CurrentRowIndex = 1
+                                        frm.grdProduct.CurrentRowIndex = 0
+                                        yPriceWEFrom = frm.dtePriceWEFrom.Value
+                                    End Sub)
+        Assert.Equal(Today, yPriceWEFrom.Date)
+    End Sub
+
 End Class
