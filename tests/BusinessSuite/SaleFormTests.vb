@@ -162,4 +162,39 @@ Public Class SaleFormTests
         Assert.Equal(Today, yPriceWEFrom.Date)
     End Sub
 
+    <Fact>
+    Public Sub ProductSaleQuery_AfterThePeriodIsWidened_AnOlderSaleIsPicked()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("salequery")
+        Dim alSaleInstID As New List(Of Integer)
+        Dim iCustomerID As Integer
+        With clsEagle
+            .增客戶(MasterFormTests.fcnCompany(clsEagle, "Acme"), 0, ORG, 0, "", False, NONE)
+            iCustomerID = .piCustomerID
+            .增單位("pc", "piece", NONE)
+            .增項目(.piUnitID, 0, "", "Widget", "", False, NONE)
+            .增產品(.piItemID, ORG, 0, "", False, NONE)
+            For Each ySaleDate As Date In New Date() {Today.AddYears(-2), Today}
+                .新產品銷售指示(iCustomerID, 0, 0, 0, 1, ORG, "S" & alSaleInstID.Count + 1, ySaleDate, 0D, 0D, 0D, 0D, 0, "", "", "", 0, 0, "", "", "", "", "", False, NONE)
+                alSaleInstID.Add(.piSaleInstID)
+                .增產品銷售(.piSaleInstID, .piProductID, 4D, 5D, 0D, 0D, "", False, NONE)
+            Next
+        End With
+        ' The form opens on this month, which leaves the older sale out until the period is widened.
+        mdiBusinessSuite.DATA_PERIOD = "This Month"
+
+        Dim frm As New frmProductSaleQuery
+        Dim oPicked As Object = Nothing
+        Dim iLines As Integer
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          frm.fcbCustomerWithSale.SelectedValue = iCustomerID
+                                                                          frm.pcbPeriod.SelectedItem = "<All>"
+                                                                          frm.fcbSaleNo.SelectedValue = alSaleInstID(0)
+                                                                          oPicked = frm.fcbSaleNo.SelectedValue
+                                                                          iLines = frm.grdProductSale.VisibleRowCount
+                                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Equal(alSaleInstID(0), CInt(oPicked))
+        Assert.Equal(1, iLines)
+    End Sub
+
 End Class
