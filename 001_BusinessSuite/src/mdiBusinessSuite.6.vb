@@ -623,6 +623,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -636,6 +637,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -649,6 +651,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -662,6 +665,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -675,6 +679,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -688,6 +693,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -703,6 +709,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -716,6 +723,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -729,6 +737,7 @@ Partial Public Class mdiBusinessSuite
                 .Show()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
@@ -745,6 +754,7 @@ Partial Public Class mdiBusinessSuite
                     .Show()
                 Else
                     sbrFormAlreadyOpen(.Text)
+                    .Dispose()
                 End If
             End With
         Else
@@ -765,6 +775,7 @@ Partial Public Class mdiBusinessSuite
                 .ShowDialog()
             Else
                 sbrFormAlreadyOpen(.Text)
+                .Dispose()
             End If
         End With
     End Sub
