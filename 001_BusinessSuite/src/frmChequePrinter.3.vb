@@ -213,7 +213,7 @@ Partial Public Class frmChequePrinter
                 ' Every key includes the from-account ID, so each bank account keeps its own
                 ' offsets, printer and layout options. Nothing is stored while no report is
                 ' declared or after a preview click.
-                .維散列表(PARAMETER_HASHTABLE, clsEagle.編散列表匙(ORGANIZATION_ID, Me.Name, .取指定資料(rptTargetReport.ToString, 1, "."), CStr(fcbFromAccountNo.SelectedValue)), clsEagle.編最後列印設定值碼(.變長度為點(nudLeftOffset.Value, sMeasurement), .變長度為點(nudTopOffset.Value, sMeasurement), True, False, cbxPrinter.Text))
+                .維散列表(PARAMETER_HASHTABLE, clsEagle.編散列表匙(ORGANIZATION_ID, Me.Name, .取最後資料(rptTargetReport.ToString, "."), CStr(fcbFromAccountNo.SelectedValue)), clsEagle.編最後列印設定值碼(.變長度為點(nudLeftOffset.Value, sMeasurement), .變長度為點(nudTopOffset.Value, sMeasurement), True, False, cbxPrinter.Text))
                 .維散列表(PARAMETER_HASHTABLE, clsEagle.編散列表匙(ORGANIZATION_ID, Me.Name, chkAddAfterPrint.Name, CStr(fcbFromAccountNo.SelectedValue)), CStr(chkAddAfterPrint.Checked))
                 .維散列表(PARAMETER_HASHTABLE, clsEagle.編散列表匙(ORGANIZATION_ID, Me.Name, chkNameOnly.Name, CStr(fcbFromAccountNo.SelectedValue)), CStr(chkNameOnly.Checked))
                 .維散列表(PARAMETER_HASHTABLE, clsEagle.編散列表匙(ORGANIZATION_ID, Me.Name, chkCrossOrBearer.Name, CStr(fcbFromAccountNo.SelectedValue)), CStr(chkCrossOrBearer.Checked))
