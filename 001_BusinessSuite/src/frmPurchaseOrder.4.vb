@@ -410,7 +410,7 @@ Partial Public Class frmPurchaseOrder
 
             sbrCalculateExtendedDiscountSum()
 
-            If sender.ToString = "nudPurchaseDiscount" Then
+            If sender Is nudPurchaseDiscount Then
                 bInstructionChanged = True
             Else
                 If CInt(fcbPurchaseNo.SelectedValue) > 0 Then bItemChanged = True
