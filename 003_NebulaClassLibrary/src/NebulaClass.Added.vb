@@ -565,7 +565,7 @@ Partial Public Class NebulaClass
         If sUserID = "" Then
             Return fcnCanConnect("Server=" & sServerName & "; DataBase = " & sDatabase & "; integrated security=SSPI; Trusted_Connection=yes; Connect Timeout=5; ")
         Else
-            Return fcnCanConnect("Server=" & sServerName & "; DataBase = " & sDatabase & "; User ID=" & sUserID & "; Password=" & sPassword & "; Connect Timeout=5; ")
+            Return fcnCanConnect("Server=" & sServerName & "; DataBase = " & sDatabase & "; User ID=" & 取連線字串值(sUserID) & "; Password=" & 取連線字串值(sPassword) & "; Connect Timeout=5; ")
         End If
     End Function
 
