@@ -155,7 +155,7 @@ Partial Public Class frmLogin
 
     ''' <summary>True when the server counts the login in its sysadmin role.</summary>
     Private Function fcnIsSQLSysAdmin(ByVal sUserName As String, ByVal sPassword As String) As Boolean
-        Dim cnConnection As New SqlConnection("Server=" & mdiBusinessSuite.SERVER_NAME & "; DataBase = Master; User ID=" & sUserName & "; Password=" & sPassword & "; Connect Timeout=5; ")
+        Dim cnConnection As New SqlConnection("Server=" & mdiBusinessSuite.SERVER_NAME & "; DataBase = Master; User ID=" & NebulaClassLibrary.NebulaClass.取連線字串值(sUserName) & "; Password=" & NebulaClassLibrary.NebulaClass.取連線字串值(sPassword) & "; Connect Timeout=5; ")
         Dim cmCommand As New SqlCommand("SELECT IS_SRVROLEMEMBER('sysadmin')", cnConnection)
         Try
             cnConnection.Open()
