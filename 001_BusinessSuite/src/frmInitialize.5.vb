@@ -87,8 +87,8 @@ Partial Public Class frmInitialize
         If mdiBusinessSuite.USER_ID = "" Then
             sConnection = "Server=" & mdiBusinessSuite.SERVER_NAME & ";DataBase =" & mdiBusinessSuite.DATABASE & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & mdiBusinessSuite.SERVER_NAME & "; DataBase =" & mdiBusinessSuite.DATABASE & "; User ID=" & mdiBusinessSuite.USER_ID & _
-                "; Password=" & mdiBusinessSuite.PASSWORD & "; "
+            sConnection = "Server=" & mdiBusinessSuite.SERVER_NAME & "; DataBase =" & mdiBusinessSuite.DATABASE & "; User ID=" & NebulaClassLibrary.NebulaClass.取連線字串值(mdiBusinessSuite.USER_ID) & _
+                "; Password=" & NebulaClassLibrary.NebulaClass.取連線字串值(mdiBusinessSuite.PASSWORD) & "; "
         End If
         Dim dt As New DataTable
         Using scn As New SqlConnection(sConnection)
