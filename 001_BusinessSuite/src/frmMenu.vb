@@ -221,7 +221,7 @@ Public Class frmMenu
         If mdiBusinessSuite.USER_ID = "" Then
             sConnection = "Server=" & mdiBusinessSuite.SERVER_NAME & ";DataBase =" & mdiBusinessSuite.DATABASE & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
-            sConnection = "Server=" & mdiBusinessSuite.SERVER_NAME & ";DataBase =" & mdiBusinessSuite.DATABASE & ";User ID=" & mdiBusinessSuite.USER_ID & ";Password=" & mdiBusinessSuite.PASSWORD & "; "
+            sConnection = "Server=" & mdiBusinessSuite.SERVER_NAME & ";DataBase =" & mdiBusinessSuite.DATABASE & ";User ID=" & NebulaClassLibrary.NebulaClass.取連線字串值(mdiBusinessSuite.USER_ID) & ";Password=" & NebulaClassLibrary.NebulaClass.取連線字串值(mdiBusinessSuite.PASSWORD) & "; "
         End If
 
         dtForm = New DataTable("dtForm")
