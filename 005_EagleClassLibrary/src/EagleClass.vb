@@ -94,8 +94,11 @@ Public Class EagleClass
         If _UserID = "" Then
             Return "Server=" & _ServerName & ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
-            Return "Server=" & _ServerName & ";DataBase =" & _Database & ";User ID=" & _UserID & ";Password=" & _Password & "; "
+            Return "Server=" & _ServerName & ";DataBase =" & _Database & ";User ID=" & 取連線字串值(_UserID) & ";Password=" & 取連線字串值(_Password) & "; "
         End If
+    End Function
+    Private Function 取連線字串值(ByVal sValue As String) As String
+        Return """" & Replace(sValue, """", """""") & """"
     End Function
 
     ''' <summary>Builds a command; aParameter holds name / value pairs ("@Name", value, ...).</summary>
