@@ -142,7 +142,7 @@ Public Class AccountGrid
                 ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
             sEagleControlString = "Server=" & _ServerName & _
-                "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+                "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
 
         Dim scn As New SqlConnection(sEagleControlString)
@@ -171,6 +171,7 @@ Public Class AccountGrid
             ' Fill adds to the rows already there, so the previous load's rows go first.
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsAccount.Clear()
+            iRowCount = 0
             ' The table name must match the MappingName set in ShowColumn.
             da.Fill(dsAccount, "dtAccount_Company")
             iRowCount = dsAccount.Tables("dtAccount_Company").Rows.Count
@@ -182,7 +183,7 @@ Public Class AccountGrid
             sbrNoFocusWhenEmpty(Me, dvAccount)
 
         Catch ex As Exception
-            ' Shown, not thrown; the grid keeps its previous rows when the fill fails.
+            ' Shown, not thrown; a failed fill leaves the grid empty and RowCount 0.
             MsgBox(ex.Message)
         Finally
             scn.Close()
@@ -345,7 +346,7 @@ Public Class AccountGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Quotes are doubled so the typed text stays one literal; % matches it anywhere.
-                vsFilterAccountName = "AccountName LIKE '%" & Value.Replace("'", "''") & "%'"
+                vsFilterAccountName = "AccountName LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%'"
             Else
                 vsFilterAccountName = ""
             End If
