@@ -273,7 +273,7 @@ Public Class CustomerOrderGrid
         If _UserID = "" Then
             sEagleControlString = "Server=" & _ServerName & ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
-            sEagleControlString = "Server=" & _ServerName & "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+            sEagleControlString = "Server=" & _ServerName & "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
         cnConnectionString = New SqlClient.SqlConnection(sEagleControlString)
         cmCustomerOrder = New SqlClient.SqlCommand
@@ -296,6 +296,7 @@ Public Class CustomerOrderGrid
         ' new rows.
         Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
         dsCustomerOrder.Clear()
+        iRowCount = 0
         Try
             daCustomerOrder.Fill(dsCustomerOrder, "dtCustomerOrder_Price")
             ' RowCount is the number of rows fetched, not the number still visible after a ViewBy
@@ -662,10 +663,9 @@ Public Class CustomerOrderGrid
         Set(ByVal Value As Date)
             _FindByOrderDate = Value
             If Value <> Nothing Then
-                ' The literal is month/day/year, e.g. 3/5/2024 for 5 March. The slash becomes the
-                ' current culture's date separator, and SQL Server reads the string by the
-                ' session's date format.
-                fsFindOrderPeriod = " AND OrderDate = '" & Value.Date.ToString("M/d/yyy") & "'"
+                ' The literal is ISO 8601 (format "s", always invariant), e.g. 2024-03-05T00:00:00
+                ' for 5 March, which SQL Server reads alike under any date format.
+                fsFindOrderPeriod = " AND OrderDate = '" & Value.Date.ToString("s") & "'"
             Else
                 fsFindOrderPeriod = ""
             End If
@@ -690,7 +690,7 @@ Public Class CustomerOrderGrid
                         _FindTillOrderDate = _FindFromOrderDate
                     End If
                 End If
-                fsFindOrderPeriod = " AND OrderDate BETWEEN '" & _FindFromOrderDate.Date.ToString("M/d/yyy") & "' AND '" & _FindTillOrderDate.Date.ToString("M/d/yyy") & "'"
+                fsFindOrderPeriod = " AND OrderDate BETWEEN '" & _FindFromOrderDate.Date.ToString("s") & "' AND '" & _FindTillOrderDate.Date.ToString("s") & "'"
             Else
                 fsFindOrderPeriod = ""
             End If
@@ -706,14 +706,14 @@ Public Class CustomerOrderGrid
         Set(ByVal Value As Date)
             _FindTillOrderDate = Value
             If Value <> Nothing Then
-                If _FindFromOrderDate > _FindTillOrderDate Then
+                If _FindFromOrderDate = Nothing OrElse _FindFromOrderDate > _FindTillOrderDate Then
                     If _FindFromOrderDate = Nothing Then
                         _FindFromOrderDate = #1/1/1920#
                     Else
                         _FindFromOrderDate = _FindTillOrderDate
                     End If
                 End If
-                fsFindOrderPeriod = " AND OrderDate BETWEEN '" & _FindFromOrderDate.Date.ToString("M/d/yyy") & "' AND '" & _FindTillOrderDate.Date.ToString("M/d/yyy") & "'"
+                fsFindOrderPeriod = " AND OrderDate BETWEEN '" & _FindFromOrderDate.Date.ToString("s") & "' AND '" & _FindTillOrderDate.Date.ToString("s") & "'"
             Else
                 fsFindOrderPeriod = ""
             End If
@@ -728,7 +728,7 @@ Public Class CustomerOrderGrid
         Set(ByVal Value As Date)
             _FindByETA = Value
             If Value <> Nothing Then
-                fsFindETAPeriod = " AND OrderETA = '" & Value.Date.ToString("M/d/yyy") & "'"
+                fsFindETAPeriod = " AND OrderETA = '" & Value.Date.ToString("s") & "'"
             Else
                 fsFindETAPeriod = ""
             End If
@@ -747,7 +747,7 @@ Public Class CustomerOrderGrid
                         _FindTillETA = _FindFromETA
                     End If
                 End If
-                fsFindETAPeriod = " AND OrderETA BETWEEN '" & _FindFromETA.Date.ToString("M/d/yyy") & "' AND '" & _FindTillETA.Date.ToString("M/d/yyy") & "'"
+                fsFindETAPeriod = " AND OrderETA BETWEEN '" & _FindFromETA.Date.ToString("s") & "' AND '" & _FindTillETA.Date.ToString("s") & "'"
             Else
                 fsFindETAPeriod = ""
             End If
@@ -758,14 +758,14 @@ Public Class CustomerOrderGrid
         Set(ByVal Value As Date)
             _FindTillETA = Value
             If Value <> Nothing Then
-                If _FindFromETA > _FindTillETA Then
+                If _FindFromETA = Nothing OrElse _FindFromETA > _FindTillETA Then
                     If _FindFromETA = Nothing Then
                         _FindFromETA = #1/1/1920#
                     Else
                         _FindFromETA = _FindTillETA
                     End If
                 End If
-                fsFindETAPeriod = " AND OrderETA BETWEEN '" & _FindFromETA.Date.ToString("M/d/yyy") & "' AND '" & _FindTillETA.Date.ToString("M/d/yyy") & "'"
+                fsFindETAPeriod = " AND OrderETA BETWEEN '" & _FindFromETA.Date.ToString("s") & "' AND '" & _FindTillETA.Date.ToString("s") & "'"
             Else
                 fsFindETAPeriod = ""
             End If
@@ -800,9 +800,9 @@ Public Class CustomerOrderGrid
     Public WriteOnly Property ViewByProductNameNo() As String
         Set(ByVal Value As String)
             If Value <> "" Then
-                ' Only single quotes are escaped. *, % and square brackets in the text keep their
-                ' pattern meaning in the DataView LIKE.
-                vsFilterProductNameNo = " AND ProductNameNo LIKE '%" & Value.Replace("'", "''") & "%' "
+                ' Single quotes are doubled, and *, % and square brackets are bracketed so they
+                ' match as typed in the DataView LIKE.
+                vsFilterProductNameNo = " AND ProductNameNo LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
             Else
                 vsFilterProductNameNo = ""
             End If
