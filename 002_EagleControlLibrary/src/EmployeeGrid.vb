@@ -159,7 +159,7 @@ Public Class EmployeeGrid
                 ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
             sEagleControlString = "Server=" & _ServerName & _
-                "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+                "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
 
         Dim scn As New SqlConnection(sEagleControlString)
@@ -191,6 +191,7 @@ Public Class EmployeeGrid
             ' Fill adds to the rows already there, so the previous load's rows go first.
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsEmployee.Clear()
+            iRowCount = 0
             ' The table name must match the MappingName set in ShowColumn.
             da.Fill(dsEmployee, "dtEmployee_Person_Communication")
             iRowCount = dsEmployee.Tables("dtEmployee_Person_Communication").Rows.Count
@@ -202,7 +203,7 @@ Public Class EmployeeGrid
             sbrNoFocusWhenEmpty(Me, dvEmployee)
 
         Catch ex As Exception
-            ' Shown, not thrown; the grid keeps its previous rows when the fill fails.
+            ' Shown, not thrown; a failed fill leaves the grid empty and RowCount 0.
             MsgBox(ex.Message)
         Finally
             scn.Close()
@@ -406,7 +407,7 @@ Public Class EmployeeGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Quotes are doubled so the typed text stays one literal; % matches it anywhere.
-                vsFilterFullName = "FullName LIKE '%" & Value.Replace("'", "''") & "%'"
+                vsFilterFullName = "FullName LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%'"
             Else
                 vsFilterFullName = ""
             End If
