@@ -170,7 +170,7 @@ Public Class HelpTipGrid
         If _UserID = "" Then
             sEagleControlString = "Server=" & _ServerName & ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
-            sEagleControlString = "Server=" & _ServerName & "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+            sEagleControlString = "Server=" & _ServerName & "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
         vConn = New SqlConnection(sEagleControlString)
         vComm = New SqlCommand
@@ -182,6 +182,7 @@ Public Class HelpTipGrid
             ' Clears the old rows so a reload replaces them instead of appending to them.
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsHelpTip.Clear()
+            iRowCount = 0
             vAdapter.Fill(dsHelpTip, "dtHelpTip")
             iRowCount = dsHelpTip.Tables("dtHelpTip").Rows.Count
             ' The new view has no row filter. The stored ViewBy filters apply again only when one
@@ -191,8 +192,8 @@ Public Class HelpTipGrid
             DataSource = dvHelpTip
             sbrNoFocusWhenEmpty(Me, dvHelpTip)
         Catch vException
-            ' Errors are shown to the user and not rethrown. RowCount changes only after a
-            ' successful fill.
+            ' Errors are shown to the user and not rethrown. A failed fill leaves no rows and
+            ' RowCount 0.
             MsgBox(vException.Message)
         Finally
             vConn.Close()
@@ -298,7 +299,7 @@ Public Class HelpTipGrid
             If Value <> "" Then
                 ' A match anywhere in the name. Doubling single quotes keeps the value inside the
                 ' filter literal.
-                vsFilterControlName = " AND ControlName LIKE '%" & Value.Replace("'", "''") & "%' "
+                vsFilterControlName = " AND ControlName LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
             Else
                 vsFilterControlName = ""
             End If
