@@ -175,7 +175,7 @@ Public Class MaterialBuyGrid
                 ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
             sEagleControlString = "Server=" & _ServerName & _
-                "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+                "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
 
         Dim scn As New SqlConnection(sEagleControlString)
@@ -198,6 +198,7 @@ Public Class MaterialBuyGrid
 
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsMaterialBuy.Clear()
+            iRowCount = 0
             ' The table name must match the MappingName set in ShowColumn; forms read it by name too.
             da.Fill(dsMaterialBuy, "dtMaterialBuy")
             iRowCount = dsMaterialBuy.Tables("dtMaterialBuy").Rows.Count
@@ -209,7 +210,7 @@ Public Class MaterialBuyGrid
             sbrNoFocusWhenEmpty(Me, dvMaterialBuy)
 
         Catch ex As Exception
-            ' Shown, not thrown; the grid keeps its previous rows when the fill fails.
+            ' Shown, not thrown; a failed fill leaves the grid empty and RowCount 0.
             MsgBox(ex.Message)
         Finally
             scn.Close()
