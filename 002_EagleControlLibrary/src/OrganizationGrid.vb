@@ -146,7 +146,7 @@ Public Class OrganizationGrid
                 ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
             sEagleControlString = "Server=" & _ServerName & _
-                "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+                "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
 
         Dim scn As New SqlConnection(sEagleControlString)
@@ -180,6 +180,7 @@ Public Class OrganizationGrid
             ' Fill adds to the rows already there, so the previous load's rows go first.
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsOrganization.Clear()
+            iRowCount = 0
             ' The table name must match the MappingName set in ShowColumn.
             da.Fill(dsOrganization, "dtOrganization_Company_Communication")
             iRowCount = dsOrganization.Tables("dtOrganization_Company_Communication").Rows.Count
@@ -190,7 +191,7 @@ Public Class OrganizationGrid
             sbrNoFocusWhenEmpty(Me, dvOrganization)
 
         Catch ex As Exception
-            ' Shown, not thrown; the grid keeps its previous rows when the fill fails.
+            ' Shown, not thrown; a failed fill leaves the grid empty and RowCount 0.
             MsgBox(ex.Message)
         Finally
             scn.Close()
