@@ -180,8 +180,8 @@ Partial Public Class PersonGrid
         Else
             sEagleControlString = "Server=" + _ServerName + _
                 "; DataBase =" + _Database + _
-                "; User ID=" + _UserID + _
-                "; Password=" + _Password + _
+                "; User ID=" + 取連線字串值(_UserID) + _
+                "; Password=" + 取連線字串值(_Password) + _
                 "; "
         End If
 
@@ -213,6 +213,7 @@ Partial Public Class PersonGrid
             ' first.
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsPerson.Clear()
+            iRowCount = 0
             dsadapterPerson.Fill(dsPerson, "dtPerson_Communication")
             ' This counts rows as loaded from the server; the ViewBy filters do not change this
             ' value.
@@ -226,8 +227,8 @@ Partial Public Class PersonGrid
             sbrNoFocusWhenEmpty(Me, dvPerson)
 
         Catch e As Exception
-            ' Errors are shown to the user and not rethrown. When the fill fails, the grid keeps
-            ' its previous data source.
+            ' Errors are shown to the user and not rethrown. A failed fill leaves the grid empty
+            ' and RowCount 0.
             MsgBox(e.Message)
 
         Finally
@@ -464,7 +465,7 @@ Partial Public Class PersonGrid
                 ' Single quotes are doubled so the typed text stays inside one string literal in
                 ' the filter expression. The % on both sides matches the text anywhere in
                 ' FullName.
-                vsFilterFullName = " AND FullName LIKE '%" & Value.Replace("'", "''") & "%' "
+                vsFilterFullName = " AND FullName LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
             Else
                 vsFilterFullName = ""
             End If
