@@ -118,8 +118,8 @@ Public Class PersonNameComboBox
         Else
             sEagleControlString = "Server=" & _ServerName & "; " & _
                             "DataBase =" & _Database & "; " & _
-                            "User ID=" & _UserID & "; " & _
-                            "Password=" & _Password & "; "
+                            "User ID=" & 取連線字串值(_UserID) & "; " & _
+                            "Password=" & 取連線字串值(_Password) & "; "
         End If
 
         scn = New SqlConnection(sEagleControlString)
