@@ -135,7 +135,7 @@ Public Class ProductGrid
                 ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
             sEagleControlString = "Server=" & _ServerName & _
-                "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+                "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
 
         Dim scn As New SqlConnection(sEagleControlString)
@@ -164,6 +164,7 @@ Public Class ProductGrid
             ' Fill adds to the rows already there, so the previous load's rows go first.
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsProduct.Clear()
+            iRowCount = 0
             ' The table name must match the MappingName set in ShowColumn.
             da.Fill(dsProduct, "dtProduct_Item")
             iRowCount = dsProduct.Tables("dtProduct_Item").Rows.Count
@@ -175,7 +176,7 @@ Public Class ProductGrid
             sbrNoFocusWhenEmpty(Me, dvProduct)
 
         Catch ex As Exception
-            ' Shown, not thrown; the grid keeps its previous rows when the fill fails.
+            ' Shown, not thrown; a failed fill leaves the grid empty and RowCount 0.
             MsgBox(ex.Message)
         Finally
             scn.Close()
@@ -320,7 +321,7 @@ Public Class ProductGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Quotes are doubled so the typed text stays one literal; % matches it anywhere.
-                vsFilterItemNameNo = "ItemNameNo LIKE '%" & Value.Replace("'", "''") & "%'"
+                vsFilterItemNameNo = "ItemNameNo LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%'"
             Else
                 vsFilterItemNameNo = ""
             End If
@@ -332,7 +333,7 @@ Public Class ProductGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Quotes are doubled so the typed text stays one literal; % matches it anywhere.
-                vsFilterItemName = "ItemName LIKE '%" & Value.Replace("'", "''") & "%'"
+                vsFilterItemName = "ItemName LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%'"
             Else
                 vsFilterItemName = ""
             End If
