@@ -258,7 +258,7 @@ Public Class PurchaseOrderGrid
             sEagleControlString = "Server=" & _ServerName & ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
             sEagleControlString = "Server=" & _ServerName & "; DataBase =" & _Database & "; " & _
-                        "User ID=" & _UserID & "; Password=" & _Password & "; "
+                        "User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
         Dim cn As New SqlConnection(sEagleControlString)
         Dim cmPurchaseOrder As New SqlCommand
@@ -277,6 +277,7 @@ Public Class PurchaseOrderGrid
         ' Clearing removes the rows from the previous load so that Fill does not add to them.
         Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
         dsPurchaseOrder.Clear()
+        iRowCount = 0
 
         Try
             dtaPurchaseOrder.Fill(dsPurchaseOrder, "dtPurchaseOrder_Cost")
@@ -698,10 +699,9 @@ Public Class PurchaseOrderGrid
         Set(ByVal Value As Date)
             _FindByPurchaseDate = Value
             If Not Value = Nothing Then
-                ' The literal is month first, e.g. 30 Aug 2005 gives '8/30/2005'. The '/' becomes
-                ' the current culture's date separator, and the server must read the string as
-                ' month/day/year.
-                fsFindPurchasePeriod = " AND PurchaseDate = '" & Value.Date.ToString("M/d/yyy") & "'"
+                ' The literal is ISO 8601 (format "s", always invariant), e.g. 30 Aug 2005 gives
+                ' '2005-08-30T00:00:00', which the server reads alike under any date order.
+                fsFindPurchasePeriod = " AND PurchaseDate = '" & Value.Date.ToString("s") & "'"
             Else : fsFindPurchasePeriod = Nothing
             End If
             ' Clearing From and Till lets a later range start fresh.
@@ -720,7 +720,7 @@ Public Class PurchaseOrderGrid
                     If _FindTillPurchaseDate = Nothing Then _FindTillPurchaseDate = #12/31/2078# _
                     Else _FindTillPurchaseDate = _FindFromPurchaseDate
                 End If
-                fsFindPurchasePeriod = " AND PurchaseDate BETWEEN '" & _FindFromPurchaseDate.Date.ToString("M/d/yyy") & "' AND '" & _FindTillPurchaseDate.Date.ToString("M/d/yyy") & "'"
+                fsFindPurchasePeriod = " AND PurchaseDate BETWEEN '" & _FindFromPurchaseDate.Date.ToString("s") & "' AND '" & _FindTillPurchaseDate.Date.ToString("s") & "'"
             Else : fsFindPurchasePeriod = Nothing
             End If
             _FindByPurchaseDate = Nothing
@@ -733,11 +733,11 @@ Public Class PurchaseOrderGrid
             If Not Value = Nothing Then
                 ' A From later than the new Till is pulled back to it, e.g. From 10 Mar with Till
                 ' 5 Mar becomes 5 Mar to 5 Mar.
-                If _FindFromPurchaseDate > _FindTillPurchaseDate Then
+                If _FindFromPurchaseDate = Nothing OrElse _FindFromPurchaseDate > _FindTillPurchaseDate Then
                     If _FindFromPurchaseDate = Nothing Then _FindFromPurchaseDate = #1/1/1920# _
                     Else _FindFromPurchaseDate = _FindTillPurchaseDate
                 End If
-                fsFindPurchasePeriod = " AND PurchaseDate BETWEEN '" & _FindFromPurchaseDate.Date.ToString("M/d/yyy") & "' AND '" & _FindTillPurchaseDate.Date.ToString("M/d/yyy") & "'"
+                fsFindPurchasePeriod = " AND PurchaseDate BETWEEN '" & _FindFromPurchaseDate.Date.ToString("s") & "' AND '" & _FindTillPurchaseDate.Date.ToString("s") & "'"
             Else : fsFindPurchasePeriod = Nothing
             End If
             _FindByPurchaseDate = Nothing
@@ -757,7 +757,7 @@ Public Class PurchaseOrderGrid
         Set(ByVal Value As Date)
             _FindByETA = Value
             If Not Value = Nothing Then
-                fsFindETAPeriod = " AND PurchaseETA = '" & Value.Date.ToString("M/d/yyy") & "'"
+                fsFindETAPeriod = " AND PurchaseETA = '" & Value.Date.ToString("s") & "'"
             Else : fsFindETAPeriod = ""
             End If
             _FindFromETA = Nothing : _FindTillETA = Nothing
@@ -774,7 +774,7 @@ Public Class PurchaseOrderGrid
                     If _FindTillETA = Nothing Then _FindTillETA = #12/31/2078# _
                     Else _FindTillETA = _FindFromETA
                 End If
-                fsFindETAPeriod = " AND PurchaseETA BETWEEN '" & _FindFromETA.Date.ToString("M/d/yyy") & "' AND '" & _FindTillETA.Date.ToString("M/d/yyy") & "'"
+                fsFindETAPeriod = " AND PurchaseETA BETWEEN '" & _FindFromETA.Date.ToString("s") & "' AND '" & _FindTillETA.Date.ToString("s") & "'"
             Else : fsFindETAPeriod = ""
             End If
             _FindByETA = Nothing
@@ -786,11 +786,11 @@ Public Class PurchaseOrderGrid
             _FindTillETA = Value
             If Not Value = Nothing Then
                 ' A From ETA later than the new Till is pulled back to it.
-                If _FindFromETA > _FindTillETA Then
+                If _FindFromETA = Nothing OrElse _FindFromETA > _FindTillETA Then
                     If _FindFromETA = Nothing Then _FindFromETA = #1/1/1920# _
                     Else _FindFromETA = _FindTillETA
                 End If
-                fsFindETAPeriod = " AND PurchaseETA BETWEEN '" & _FindFromETA.Date.ToString("M/d/yyy") & "' AND '" & _FindTillETA.Date.ToString("M/d/yyy") & "'"
+                fsFindETAPeriod = " AND PurchaseETA BETWEEN '" & _FindFromETA.Date.ToString("s") & "' AND '" & _FindTillETA.Date.ToString("s") & "'"
             Else : fsFindETAPeriod = ""
             End If
             _FindByETA = Nothing
@@ -840,9 +840,9 @@ Public Class PurchaseOrderGrid
     WriteOnly Property ViewByMaterialNameNo() As String
         Set(ByVal Value As String)
             If Not Value = "" Then
-                ' Only quotes are escaped. DataView LIKE allows wildcards only at the ends, so a
-                ' '*' or '%' inside Value makes the filter expression invalid.
-                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & Replace(Value, "'", "''") & "%' "
+                ' Quotes are doubled. DataView LIKE allows wildcards only at the ends, so a '*',
+                ' '%' or square bracket inside Value is bracketed to match as typed.
+                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Replace(Value, "'", "''"), "[*%\[\]]", "[$0]") & "%' "
             Else
                 vsFilterMaterialNameNo = ""
             End If
