@@ -130,7 +130,7 @@ Public Class ReportSettingGrid
                 ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
             sEagleControlString = "Server=" & _ServerName & _
-                "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+                "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
 
         Dim scn As New SqlConnection(sEagleControlString)
@@ -153,6 +153,7 @@ Public Class ReportSettingGrid
 
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsReportSetting.Clear()
+            iRowCount = 0
             ' The table name must match the MappingName set in ShowColumn; forms read it by name too.
             da.Fill(dsReportSetting, "dtReport_PrintSetting")
             iRowCount = dsReportSetting.Tables("dtReport_PrintSetting").Rows.Count
@@ -164,7 +165,7 @@ Public Class ReportSettingGrid
             sbrNoFocusWhenEmpty(Me, dvReportSetting)
 
         Catch ex As Exception
-            ' Shown, not thrown; the grid keeps its previous rows when the fill fails.
+            ' Shown, not thrown; a failed fill leaves the grid empty and RowCount 0.
             MsgBox(ex.Message)
         Finally
             scn.Close()
