@@ -165,7 +165,7 @@ Public Class ShipGrid
                 ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
             sEagleControlString = "Server=" & _ServerName & _
-                "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+                "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
 
         Dim scn As New SqlConnection(sEagleControlString)
@@ -192,6 +192,7 @@ Public Class ShipGrid
             ' Fill adds to the rows already there, so the previous load's rows go first.
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsShip.Clear()
+            iRowCount = 0
             ' The table name must match the MappingName set in ShowColumn.
             da.Fill(dsShip, "dtShip")
             iRowCount = dsShip.Tables("dtShip").Rows.Count
@@ -202,7 +203,7 @@ Public Class ShipGrid
             sbrNoFocusWhenEmpty(Me, dvShip)
 
         Catch ex As Exception
-            ' Shown, not thrown; the grid keeps its previous rows when the fill fails.
+            ' Shown, not thrown; a failed fill leaves the grid empty and RowCount 0.
             MsgBox(ex.Message)
         Finally
             scn.Close()
