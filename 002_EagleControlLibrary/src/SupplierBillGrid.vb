@@ -167,7 +167,7 @@ Public Class SupplierBillGrid
                 ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
             sEagleControlString = "Server=" & _ServerName & _
-                "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+                "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
 
         Dim scn As New SqlConnection(sEagleControlString)
@@ -190,6 +190,7 @@ Public Class SupplierBillGrid
 
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsSupplierBill.Clear()
+            iRowCount = 0
             ' The table name must match the MappingName set in ShowColumn; forms read it by name too.
             da.Fill(dsSupplierBill, "dtSupplierBill_MaterialReceive")
             iRowCount = dsSupplierBill.Tables("dtSupplierBill_MaterialReceive").Rows.Count
@@ -201,7 +202,7 @@ Public Class SupplierBillGrid
             sbrNoFocusWhenEmpty(Me, dvSupplierBill)
 
         Catch ex As Exception
-            ' Shown, not thrown; the grid keeps its previous rows when the fill fails.
+            ' Shown, not thrown; a failed fill leaves the grid empty and RowCount 0.
             MsgBox(ex.Message)
         Finally
             scn.Close()
