@@ -144,7 +144,7 @@ Public Class SupplierGrid
                 ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
             sEagleControlString = "Server=" & _ServerName & _
-                "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+                "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
 
         Dim scn As New SqlConnection(sEagleControlString)
@@ -175,6 +175,7 @@ Public Class SupplierGrid
             ' Fill adds to the rows already there, so the previous load's rows go first.
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsSupplier.Clear()
+            iRowCount = 0
             ' The table name must match the MappingName set in ShowColumn.
             da.Fill(dsSupplier, "dtSupplier_Company_Communication")
             iRowCount = dsSupplier.Tables("dtSupplier_Company_Communication").Rows.Count
@@ -186,7 +187,7 @@ Public Class SupplierGrid
             sbrNoFocusWhenEmpty(Me, dvSupplier)
 
         Catch ex As Exception
-            ' Shown, not thrown; the grid keeps its previous rows when the fill fails.
+            ' Shown, not thrown; a failed fill leaves the grid empty and RowCount 0.
             MsgBox(ex.Message)
         Finally
             scn.Close()
@@ -370,7 +371,7 @@ Public Class SupplierGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Quotes are doubled so the typed text stays one literal; % matches it anywhere.
-                vsFilterCompanyNameBranch = "CompanyNameBranch LIKE '%" & Value.Replace("'", "''") & "%'"
+                vsFilterCompanyNameBranch = "CompanyNameBranch LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%'"
             Else
                 vsFilterCompanyNameBranch = ""
             End If
