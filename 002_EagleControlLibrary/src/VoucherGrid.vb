@@ -165,7 +165,7 @@ Public Class VoucherGrid
                 ";DataBase =" & _Database & ";Integrated Security=SSPI; Trusted_Connection=yes; "
         Else
             sEagleControlString = "Server=" & _ServerName & _
-                "; DataBase =" & _Database & "; User ID=" & _UserID & "; Password=" & _Password & "; "
+                "; DataBase =" & _Database & "; User ID=" & 取連線字串值(_UserID) & "; Password=" & 取連線字串值(_Password) & "; "
         End If
 
         Dim scn As New SqlConnection(sEagleControlString)
@@ -188,6 +188,7 @@ Public Class VoucherGrid
 
             Me.DataSource = Nothing    ' unbound while refilled: Mono's DataGrid, left on the old view, stops taking moves
             dsVoucher.Clear()
+            iRowCount = 0
             ' The table name must match the MappingName set in ShowColumn; forms read it by name too.
             da.Fill(dsVoucher, "dtVoucher_Transact")
             iRowCount = dsVoucher.Tables("dtVoucher_Transact").Rows.Count
@@ -199,7 +200,7 @@ Public Class VoucherGrid
             sbrNoFocusWhenEmpty(Me, dvVoucher)
 
         Catch ex As Exception
-            ' Shown, not thrown; the grid keeps its previous rows when the fill fails.
+            ' Shown, not thrown; a failed fill leaves the grid empty and RowCount 0.
             MsgBox(ex.Message)
         Finally
             scn.Close()
