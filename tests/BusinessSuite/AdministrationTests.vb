@@ -374,4 +374,21 @@ Public Class AdministrationTests
 
 #End Region
 
+    <Fact>
+    Public Sub Login_WithASemicolonAndAnEqualsSignInThePassword_FindsThePerson_AndLoadsAGrid()
+        Const SEMI_PASSWORD As String = "Semi;Pw=1"
+        Dim oOrg As FormData = FormData.NewOrganization("semipw")
+        Dim sUser As String = "eve" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        oOrg.sbrAddLogin(sUser, SEMI_PASSWORD)
+        FormData.sbrSignInAs("", "")
+
+        Dim frm As frmLogin = fcnLogin(sUser, SEMI_PASSWORD)
+        Assert.True(frm.rbAuthenticated)
+        Assert.Equal(oOrg.PersonID, mdiBusinessSuite.LOGIN_PERSON_ID)
+
+        Dim grd As New EagleControlLibrary.CurrencyForexGrid With {.BindingContext = New BindingContext, .ServerName = StandIn.ServerName, .Database = oOrg.Database, .UserID = sUser, .Password = SEMI_PASSWORD}
+        grd.LoadCurrencyForex()
+        Assert.Equal(1, grd.RowCount)
+    End Sub
+
 End Class
