@@ -369,4 +369,16 @@ Public Class MasterGridTests
         Assert.Equal(New String() {"Bolt (M6*20)"}, Column(grd, "MaterialNameNo"))
     End Sub
 
+    <Fact>
+    Public Sub MaterialGrid_views_by_a_part_number_that_holds_an_asterisk()
+        NewDatabase("INSERT INTO Item (ItemName, ItemNo) VALUES (N'Bolt', N'M6*20')",
+                    "INSERT INTO Item (ItemName, ItemNo) VALUES (N'Nut', N'M6')",
+                    "INSERT INTO Material (ItemID, OrganizationID) VALUES (1, 1)",
+                    "INSERT INTO Material (ItemID, OrganizationID) VALUES (2, 1)")
+        Dim grd As MaterialGrid = Connect(New MaterialGrid)
+        grd.LoadMaterial()
+        grd.ViewByItemNameNo = "M6*20"
+        Assert.Equal(New String() {"Bolt (M6*20)"}, Column(grd, "ItemNameNo"))
+    End Sub
+
 End Class
