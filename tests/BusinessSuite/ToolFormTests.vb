@@ -91,4 +91,17 @@ Public Class ToolFormTests
         Assert.Contains("Total", alTexts)
     End Sub
 
+    <Fact>
+    Public Sub Translation_OfAFormWithALabelMadeAtRunTime_TranslatesItsNamedLabel()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("translate")
+        clsEagle.維翻譯(MasterFormTests.ORG, "Name", "Name", "Nom", "", EagleClass.ePOP.THROW_EX)
+        Dim frmScanned As New Form With {.Name = "frmScanned", .Text = "Scanned"}
+        frmScanned.Controls.Add(New Label With {.Text = "Total"})
+        Dim lblName As New Label With {.Name = "lblName", .Text = "Name", .Width = 200}
+        frmScanned.Controls.Add(lblName)
+
+        Call New clsMDIClass().翻譯表格所有物件(frmScanned, clsEagle.選翻譯(MasterFormTests.ORG))
+        Assert.Equal("Nom", lblName.Text)
+    End Sub
+
 End Class
