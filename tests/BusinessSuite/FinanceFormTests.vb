@@ -142,4 +142,27 @@ Public Class FinanceFormTests
         frm.Close()
     End Sub
 
+    <Fact>
+    Public Sub Instalment_ThePayAmountCleared_ThenANewTransactionDate_LeavesTheAmountsAlone()
+        Dim oOrg As AdministrationTests.FormData = AdministrationTests.FormData.NewOrganization("instaldate")
+        Dim iAccountID As Short = fcnNewAccount(oOrg, "Cash")
+        Dim iSaleInstID As Integer = CInt(oOrg.fcnSql("INSERT INTO ProductSaleInstruction (CurrencyID, OrganizationID, SaleNo, SaleDate, SaleInstAmount) VALUES (1, 0, 's0001', @Date, 250); SELECT SCOPE_IDENTITY()", "@Date", Today))
+        AdministrationTests.FormData.sbrSignInAs("sa", StandIn.SaPassword)
+
+        Dim frm As New frmInstalment With {.riSaleInstID = iSaleInstID, .riInstCurrencyID = 1, .rmInstAmount = 250D}
+        Dim bAddEnabled As Boolean = True
+        Dim alOpened As List(Of String) = AdministrationTests.fcnRun(Sub()
+                                                                         frm.Show()
+                                                                         frm.fcbToAccountNo.SelectedValue = iAccountID
+                                                                         frm.numPayCollect.Text = ""
+                                                                         frm.dteToTransactDate.Value = Today.AddDays(1)
+                                                                         bAddEnabled = frm.btnAdd.Enabled
+                                                                         frm.Close()
+                                                                     End Sub, "Yes")
+
+        ' Only the question on leaving the unsaved change.
+        Assert.Equal(1, alOpened.Count)
+        Assert.False(bAddEnabled)
+    End Sub
+
 End Class
