@@ -165,4 +165,22 @@ Public Class FinanceFormTests
         Assert.False(bAddEnabled)
     End Sub
 
+    <Fact>
+    Public Sub MaterialBuy_AnotherReceptionOrganization_IsAnUnsavedChange_AskedOnExit()
+        Dim oOrg As AdministrationTests.FormData = AdministrationTests.FormData.NewOrganization("buyreception")
+        Dim iCompanyID As Integer = CInt(oOrg.fcnSql("INSERT INTO Company (CompanyName) VALUES ('Branch'); SELECT SCOPE_IDENTITY()"))
+        oOrg.fcnSql("INSERT INTO Organization (OrganizationID, CompanyID, CurrencyID) VALUES (1, @CompanyID, 1)", "@CompanyID", iCompanyID)
+        AdministrationTests.FormData.sbrSignInAs("sa", StandIn.SaPassword)
+
+        Dim frm As New frmMaterialBuy
+        Dim alOpened As List(Of String) = AdministrationTests.fcnRun(Sub()
+                                                                         frm.Show()
+                                                                         frm.fcbReceptionOrganization.SelectedValue = CShort(1)
+                                                                         frm.Close()
+                                                                     End Sub, "Yes")
+
+        Assert.Equal(1, alOpened.Count)
+        Assert.True(frm.IsDisposed)
+    End Sub
+
 End Class
