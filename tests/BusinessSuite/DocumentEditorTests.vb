@@ -28,4 +28,25 @@ Public Class DocumentEditorTests
         Assert.Equal("Cheque A", CStr(MasterFormTests.fcnScalar("SELECT MAX(DocumentName) FROM Document")))
     End Sub
 
+    <Fact>
+    Public Sub Add_OfANewName_StoresTheImageBytesOnly()
+        MasterFormTests.fcnNewDatabase("documentadd")
+
+        Dim frm As New frmDocument
+        Dim gSaved() As Byte = Nothing
+        MasterFormTests.fcnRun(frm, Sub()
+            Dim txtEdit As TextBox = CType(GetType(ComboBox).GetField("textbox_ctrl", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(frm.fcbDocumentName), TextBox)
+            frm.fcbReportName.SelectedValue = CShort(1)
+            frm.fcbDocumentName.Focus()
+            txtEdit.Text = "Cheque C"
+            frm.btnAdd.Focus()
+            frm.btnAdd.PerformClick()
+            Dim ms As New MemoryStream
+            frm.picImageFront.Image.Save(ms, frm.picImageFront.Image.RawFormat)
+            gSaved = ms.ToArray()
+        End Sub)
+
+        Assert.Equal(gSaved, CType(MasterFormTests.fcnScalar("SELECT DocumentImageFront FROM Document WHERE DocumentName = 'Cheque C'"), Byte()))
+    End Sub
+
 End Class
