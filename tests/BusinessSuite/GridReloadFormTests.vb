@@ -178,4 +178,19 @@ Public Class GridReloadFormTests
         Return False
     End Function
 
+    <Fact>
+    Public Sub EmployeeEditor_NextAfterANameSearch_LeavesTheNewEmployeeBlank()
+        AdministrationTests.fcnQuickSetupAndLogin()
+
+        Dim frm As New frmEmployee
+        Dim sFullName As String = Nothing
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          frm.txtSearchFullName.Text = "Alice"
+                                                                          frm.btnNext.PerformClick()
+                                                                          sFullName = frm.txtFullName.Text
+                                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Equal("", sFullName)
+    End Sub
+
 End Class
