@@ -333,6 +333,7 @@ Partial Public Class frmRemittanceQuery
                 End If
             End If
         End With
+        frmChangeLabel.Dispose()
 
     End Sub
 
@@ -348,6 +349,7 @@ Partial Public Class frmRemittanceQuery
             End With
             .ShowDialog()
         End With
+        frmHelp.Dispose()
 
     End Sub
 
