@@ -115,4 +115,32 @@ Public Class PurchasingFormTests
         Assert.Matches("B-101.*101\.00", sPage)
     End Sub
 
+    <Fact>
+    Public Sub StockTransfer_ToAMaterialWhoseLastWarehouseDateIsLater_KeepsTheProductStock()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("transferback")
+        Dim iMaterialID, iProductID As Integer
+        With clsEagle
+            .增單位("pc", "piece", NONE)
+            .增項目(.piUnitID, 0, "", "Gear", "", False, NONE)
+            .增材料(.piItemID, ORG, 0, "", False, NONE)
+            iMaterialID = .piMaterialID
+            .增產品(.piItemID, ORG, 0, "", False, NONE)
+            iProductID = .piProductID
+            ' Product Store: 10 in today. Material Warehouse: 5 in tomorrow. Stock dates must run in order.
+            .增產品貨倉(iProductID, 1, ORG, Today, 10D, 0D, "", "", False, NONE)
+            .增材料倉庫(iMaterialID, 1, ORG, Today.AddDays(1), 5D, 0D, "", "", False, NONE)
+            .維選擇(ORG, "chkInventoryDateMustSequent", True, NONE)
+        End With
+
+        Dim frm As New frmStockTransfer
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          frm.dteTransferDate.Value = Today
+                                                                          frm.numProductToTransfer.Text = "4"
+                                                                          frm.btnTransferToMaterial.PerformClick()
+                                                                      End Sub)
+        Assert.NotEmpty(alOpened)
+        Assert.Equal(5D, clsEagle.取材料庫存(iMaterialID, ORG))
+        Assert.Equal(10D, CDec(MasterFormTests.fcnScalar("SELECT ProductBalance FROM ProductStore WHERE ProductID = @ID AND OldRecord = 0", "@ID", iProductID)))
+    End Sub
+
 End Class
