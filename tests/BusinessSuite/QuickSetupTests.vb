@@ -135,4 +135,33 @@ Public Class QuickSetupTests
         Assert.Equal(New String() {"North Branch", "South Branch"}, asBranch.ToArray())
     End Sub
 
+    <Fact>
+    Public Sub Supplier_AnExistingCompanysNameWithAnotherBranch_LeavesThatCompanysAddressAlone()
+        AdministrationTests.fcnQuickSetupAndLogin()
+        Dim clsEagle As EagleClass = fcnEagle()
+        clsEagle.增通訊("1 Old Road", "", 0, 0, 0, "", "", "", "", "", "", 0, EagleClass.ePOP.NONE)
+        Dim iOldCommunicationID As Integer = clsEagle.piCommunicationID
+        ' Suppliers of another organization, so their names and branches are on the lists.
+        clsEagle.增公司(iOldCommunicationID, 0, "", "Old Co", "", "", "", False, EagleClass.ePOP.NONE)
+        clsEagle.增供應商(clsEagle.piCompanyID, 0, 1, 0, "", False, EagleClass.ePOP.NONE)
+        clsEagle.增公司(0, 0, "", "Other Co", "North", "", "", False, EagleClass.ePOP.NONE)
+        clsEagle.增供應商(clsEagle.piCompanyID, 0, 1, 0, "", False, EagleClass.ePOP.NONE)
+
+        Dim frm As New frmSupplier
+        Dim sLoaded As String = Nothing
+        MasterFormTests.fcnRun(frm, Sub()
+                                        frm.dcbSupplierName.Text = "Old Co"
+                                        sLoaded = frm.txtPlace.Text
+                                        frm.dcbSupplierBranch.Text = "North"
+                                        frm.txtPlace.Text = "2 North Road"
+                                        frm.btnAdd.PerformClick()
+                                    End Sub)
+
+        Assert.Equal("1 Old Road", sLoaded)
+        clsEagle.讀通訊(iOldCommunicationID)
+        Assert.Equal("1 Old Road", clsEagle.ptPlace)
+        Assert.Equal("2 North Road", CStr(MasterFormTests.fcnScalar("SELECT m.Place FROM Company c INNER JOIN Communication m ON c.CommunicationID = m.CommunicationID " & _
+                                                                    "WHERE c.CompanyName = 'Old Co' AND c.CompanyBranch = 'North'")))
+    End Sub
+
 End Class
