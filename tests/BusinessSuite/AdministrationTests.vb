@@ -391,4 +391,27 @@ Public Class AdministrationTests
         Assert.Equal(1, grd.RowCount)
     End Sub
 
+    <Fact>
+    Public Sub UserEditor_ARenameCancelledAtItsWarning_KeepsTheUserName()
+        fcnQuickSetupAndLogin()
+        Dim clsEagle As New EagleClassLibrary.EagleClass With {.ServerName = StandIn.ServerName, .Database = mdiBusinessSuite.DATABASE, .UserID = "sa", .Password = StandIn.SaPassword}
+        clsEagle.增通訊("", "", 0, 0, 0, "", "", "", "", "", "", 0, EagleClassLibrary.EagleClass.ePOP.THROW_EX)
+        clsEagle.增人物(clsEagle.piCommunicationID, 0, 0, "Bob Buyer", "", "", "", "", False, EagleClassLibrary.EagleClass.ePOP.THROW_EX)
+        clsEagle.增員工(clsEagle.piPersonID, 0, "E000002", #1/1/1980#, Today, #12/31/2078#, "", "", "", False, Nothing, Nothing, EagleClassLibrary.EagleClass.ePOP.THROW_EX)
+        Dim sUser As String = "bob" & Guid.NewGuid().ToString("N").Substring(0, 6)
+
+        ' Each message is closed as it opens, which answers the rename warning with Cancel.
+        Dim frm As New frmUser
+        MasterFormTests.fcnRun(frm, Sub()
+                                        frm.grdUser.CurrentRowIndex = 1
+                                        frm.txtLoginUserName.Text = sUser
+                                        frm.ualPurchasing.SelectedValue = CByte(3)
+                                        frm.btnUpdate.PerformClick()
+                                        frm.txtLoginUserName.Text = sUser & "x"
+                                        frm.btnUpdate.PerformClick()
+                                    End Sub)
+
+        Assert.Equal(sUser, CStr(MasterFormTests.fcnScalar("SELECT UserName FROM Person WHERE PersonID = @ID", "@ID", clsEagle.piPersonID)))
+    End Sub
+
 End Class
