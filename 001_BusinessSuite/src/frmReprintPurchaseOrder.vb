@@ -102,7 +102,7 @@ Public Class frmReprintPurchaseOrder
     Private Sub sbrApplyInitialize()
         With clsEagle
             .讀自動號碼("Purchase No", mdiBusinessSuite.ORGANIZATION_ID)
-            If .pbDataRead = True Then
+            If .pbDataRead = False Then
                 sFirstPurchaseNo = "P" & mdiBusinessSuite.ORGANIZATION_ID.ToString.PadLeft(2, "0"c) & "000001"
             Else
                 sFirstPurchaseNo = .psFirstNo
@@ -227,7 +227,11 @@ Public Class frmReprintPurchaseOrder
                 .DisplayField = FieldComboBox.eField.PurchaseInst.PurchaseNo
                 .LoadDataSet()
                 ' Reapplies the supplier filter after the reload.
-                .ViewBySupplierID = CInt(fcbSupplierWithPurchase.SelectedValue)
+                If CInt(fcbSupplierWithPurchase.SelectedValue) = 0 Then
+                    .ViewBySupplierID = -1
+                Else
+                    .ViewBySupplierID = CInt(fcbSupplierWithPurchase.SelectedValue)
+                End If
             End With
             sbrDataGuard()
             sbrVariable()
