@@ -1758,7 +1758,7 @@ Partial Public Class EagleClass
         Dim sDiscon As String = ""
         If Not bShowDiscon Then sDiscon = " AND DisconPerson = 0"
         Return fcnMasDataSet(ePopMessage, "選人物電郵", "dtPersonEmail", "SELECT DISTINCT PersonID, FullName AS Name, Email FROM vPerson_Communication " & _
-                             "WHERE (BankOrgID = @OrganizationID OR SupplierOrgID = @OrganizationID OR CustomerOrgID = @OrganizationID OR EmployeeOrgID = @OrganizationID " & _
+                             "WHERE (@OrganizationID = -1 OR BankOrgID = @OrganizationID OR SupplierOrgID = @OrganizationID OR CustomerOrgID = @OrganizationID OR EmployeeOrgID = @OrganizationID " & _
                              "OR (BankOrgID IS NULL AND SupplierOrgID IS NULL AND CustomerOrgID IS NULL AND EmployeeOrgID IS NULL)) " & _
                              "AND (@CountryID = 0 OR CountryID = @CountryID) AND FullName LIKE '%' + @Name + '%'" & sDiscon & sCompanyGroupFilter & " ORDER BY PersonID", _
                              "@OrganizationID", iOrganizationID, "@CountryID", iCountryID, "@Name", fcnText(sFullName))
