@@ -366,9 +366,9 @@ Public Class AdministrationTests
             End Using
         End Function
 
-        ''' <summary>001_BusinessSuite/src/Database/Eagle1.sql, from this file's path at build time.</summary>
+        ''' <summary>BusinessSuite/src/Database/Eagle1.sql, from this file's path at build time.</summary>
         Friend Shared Function SchemaScript(<Runtime.CompilerServices.CallerFilePath> Optional ByVal sThisFile As String = "") As String
-            Return Path.Combine(Path.GetDirectoryName(Path.GetDirectoryName(Path.GetDirectoryName(sThisFile))), "001_BusinessSuite", "src", "Database", "Eagle1.sql")
+            Return Path.Combine(Path.GetDirectoryName(Path.GetDirectoryName(Path.GetDirectoryName(sThisFile))), "BusinessSuite", "src", "Database", "Eagle1.sql")
         End Function
     End Class
 

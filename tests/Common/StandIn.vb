@@ -67,7 +67,7 @@ Public Module StandIn
         End SyncLock
     End Sub
 
-    ''' <summary>Creates a fresh database named prefix_N and loads 001_BusinessSuite/src/Database/Eagle1.sql into it; returns its name.</summary>
+    ''' <summary>Creates a fresh database named prefix_N and loads BusinessSuite/src/Database/Eagle1.sql into it; returns its name.</summary>
     Public Function NewDatabase(ByVal prefix As String) As String
         Start()
         Dim name As String
@@ -81,7 +81,7 @@ Public Module StandIn
                 cmd.ExecuteNonQuery()
             End Using
         End Using
-        Dim script As String = File.ReadAllText(RepoFile("001_BusinessSuite", "src", "Database", "Eagle1.sql"))
+        Dim script As String = File.ReadAllText(RepoFile("BusinessSuite", "src", "Database", "Eagle1.sql"))
         Using c As New SqlConnection(SaConnectionString(name) & "Pooling=false; ")
             c.Open()
             For Each batch As String In Batches(script)

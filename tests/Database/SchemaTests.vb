@@ -1,4 +1,4 @@
-' Tests of the database script 001_BusinessSuite/src/Database/Eagle1.sql on the SQL Server stand-in: it loads
+' Tests of the database script BusinessSuite/src/Database/Eagle1.sql on the SQL Server stand-in: it loads
 ' whole into a fresh database, and the grids of EagleControlLibrary find in its tables and views every
 ' column they show, with rows written as the program's editors write them (through EagleClass).
 
@@ -34,7 +34,7 @@ Public Class SchemaTests
         ' mdiBusinessSuite starts only when PRODUCT_VERSION (143) equals the database's version.
         Assert.Equal(143, NewEagle(sDatabase).取資料庫版本值())
 
-        Dim sScript As String = File.ReadAllText(Path.Combine(Path.GetDirectoryName(ThisFile()), "..", "..", "001_BusinessSuite", "src", "Database", "Eagle1.sql"))
+        Dim sScript As String = File.ReadAllText(Path.Combine(Path.GetDirectoryName(ThisFile()), "..", "..", "BusinessSuite", "src", "Database", "Eagle1.sql"))
         Dim mcCreate As MatchCollection = Regex.Matches(sScript, "^CREATE (TABLE|VIEW) \[(\w+)\]", RegexOptions.Multiline)
         Assert.NotEqual(0, mcCreate.Count)
         Dim lsMissing As New List(Of String)

@@ -186,9 +186,9 @@ Public Class CoreTests
         Assert.Equal("Acme", clsEagle.psCompanyName)
     End Sub
 
-    ''' <summary>001_BusinessSuite/src/Database, found from this file's path at build time.</summary>
+    ''' <summary>BusinessSuite/src/Database, found from this file's path at build time.</summary>
     Private Function fcnDataFolder(<Runtime.CompilerServices.CallerFilePath> Optional ByVal sThisFile As String = "") As String
-        Return Path.Combine(Path.GetDirectoryName(Path.GetDirectoryName(Path.GetDirectoryName(sThisFile))), "001_BusinessSuite", "src", "Database")
+        Return Path.Combine(Path.GetDirectoryName(Path.GetDirectoryName(Path.GetDirectoryName(sThisFile))), "BusinessSuite", "src", "Database")
     End Function
 
     <Fact>
