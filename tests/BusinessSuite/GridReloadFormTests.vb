@@ -2,7 +2,7 @@ Imports Business_Suite
 Imports EagleClassLibrary
 
 ''' <summary>
-''' Forms whose grids are filtered or loaded again while the user works (issue 23), driven as a user drives
+''' Forms whose grids are filtered or loaded again while the user works, driven as a user drives
 ''' them on a fresh Eagle1 database of the SQL Server stand-in.
 ''' </summary>
 <Collection("Business Suite forms")>

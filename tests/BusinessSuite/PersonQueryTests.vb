@@ -1,7 +1,7 @@
 Imports Business_Suite
 
 ''' <summary>
-''' Person Query lists the persons the Person Editor makes (issue 19 item 4), on a fresh Eagle1 database of the
+''' Person Query lists the persons the Person Editor makes, on a fresh Eagle1 database of the
 ''' SQL Server stand-in.
 ''' </summary>
 <Collection("Business Suite forms")>
