@@ -1,4 +1,0 @@
-Partial Public Class frmMaterialQuote
-    Inherits System.Windows.Forms.Form
-
-End Class
