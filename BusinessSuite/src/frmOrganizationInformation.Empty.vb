@@ -1,4 +1,0 @@
-Partial Public Class frmOrganizationInformation
-    Inherits System.Windows.Forms.Form
-
-End Class

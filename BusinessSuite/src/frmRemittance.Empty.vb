@@ -1,4 +1,0 @@
-Partial Public Class frmRemittance
-    Inherits System.Windows.Forms.Form
-
-End Class
