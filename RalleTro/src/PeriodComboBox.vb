@@ -76,9 +76,9 @@ Public Class PeriodComboBox : Inherits ComboBox
 				Case "Last Month"
 					Return New Date(yToday.Year, yToday.Month, 1).AddMonths(-1)
 				Case "This Quarter"
-					Return New Date(yToday.Year, (yToday.Month - 1) \ 3 * 3 + 1, 1)
+					Return New Date(yToday.Year, ((yToday.Month - 1) \ 3) * 3 + 1, 1)
 				Case "Last Quarter"
-					Return New Date(yToday.Year, (yToday.Month - 1) \ 3 * 3 + 1, 1).AddMonths(-3)
+					Return New Date(yToday.Year, ((yToday.Month - 1) \ 3) * 3 + 1, 1).AddMonths(-3)
 				Case "This Year"
 					Return New Date(yToday.Year, 1, 1)
 				Case "Last Year"

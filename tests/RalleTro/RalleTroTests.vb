@@ -61,9 +61,13 @@ Namespace RalleTro
                 Assert.Equal(New Date(Today.Year, Today.Month, 1), pcb.pyDateFrom)
                 Assert.Equal(New Date(Today.Year, Today.Month, Date.DaysInMonth(Today.Year, Today.Month)), pcb.pyDateTill)
 
+                pcb.Text = "This Quarter"
+                Dim yQuarter As Date = pcb.pyDateFrom
+                Assert.InRange(Today, yQuarter, pcb.pyDateTill)
+
                 pcb.Text = "Last Quarter"
                 Assert.Equal(3, DateDiff(DateInterval.Month, pcb.pyDateFrom, pcb.pyDateTill.AddDays(1)))
-                Assert.True(pcb.pyDateTill < New Date(Today.Year, (Today.Month - 1) \ 3 * 3 + 1, 1))
+                Assert.Equal(yQuarter, pcb.pyDateTill.AddDays(1))
             End Using
         End Sub
 
