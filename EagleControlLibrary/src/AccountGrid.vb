@@ -346,7 +346,7 @@ Public Class AccountGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Quotes are doubled so the typed text stays one literal; % matches it anywhere.
-                vsFilterAccountName = "AccountName LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%'"
+                vsFilterAccountName = "AccountName LIKE '%" & fcnLikeText(Value) & "%'"
             Else
                 vsFilterAccountName = ""
             End If

@@ -802,7 +802,7 @@ Public Class CustomerOrderGrid
             If Value <> "" Then
                 ' Single quotes are doubled, and *, % and square brackets are bracketed so they
                 ' match as typed in the DataView LIKE.
-                vsFilterProductNameNo = " AND ProductNameNo LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
+                vsFilterProductNameNo = " AND ProductNameNo LIKE '%" & fcnLikeText(Value) & "%' "
             Else
                 vsFilterProductNameNo = ""
             End If

@@ -452,21 +452,6 @@ Public Class DeliveryOrderGrid
     End Function
 
     ''' <summary>
-    ''' Wraps LIKE wildcard and bracket characters in brackets so they match literally.
-    ''' </summary>
-    Private Function fsEscapeLike(ByVal sValue As String) As String
-        Dim sb As New System.Text.StringBuilder
-        For Each c As Char In sValue
-            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
-                sb.Append("[").Append(c).Append("]")
-            Else
-                sb.Append(c)
-            End If
-        Next
-        Return sb.ToString
-    End Function
-
-    ''' <summary>
     ''' Applies the ViewBy filters to the loaded rows without querying the database. The
     ''' DeliveryInstID filter is never empty and leads the expression, so the other pieces can each
     ''' start with " AND ".
@@ -855,7 +840,7 @@ Public Class DeliveryOrderGrid
             If Value <> "" Then
                 ' Single quotes are doubled so the value stays inside the filter's string literal.
                 ' The % on both sides makes it a contains match.
-                vsFilterProductNameNo = " AND ProductNameNo LIKE '%" & fsEscapeLike(Replace(Value, "'", "''")) & "%' "
+                vsFilterProductNameNo = " AND ProductNameNo LIKE '%" & fcnLikeText(Value) & "%' "
             Else
                 vsFilterProductNameNo = ""
             End If

@@ -407,7 +407,7 @@ Public Class EmployeeGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Quotes are doubled so the typed text stays one literal; % matches it anywhere.
-                vsFilterFullName = "FullName LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%'"
+                vsFilterFullName = "FullName LIKE '%" & fcnLikeText(Value) & "%'"
             Else
                 vsFilterFullName = ""
             End If

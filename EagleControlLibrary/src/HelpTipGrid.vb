@@ -299,7 +299,7 @@ Public Class HelpTipGrid
             If Value <> "" Then
                 ' A match anywhere in the name. Doubling single quotes keeps the value inside the
                 ' filter literal.
-                vsFilterControlName = " AND ControlName LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
+                vsFilterControlName = " AND ControlName LIKE '%" & fcnLikeText(Value) & "%' "
             Else
                 vsFilterControlName = ""
             End If

@@ -265,7 +265,7 @@ Public Class LanguageGrid
             If Value <> "" Then
                 ' A prefix match, unlike the contains-matches on control name and English text.
                 ' Empty restores the base term.
-                vsFilterClassName = " ClassName LIKE '" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
+                vsFilterClassName = " ClassName LIKE '" & fcnLikeText(Value) & "%' "
             Else
                 vsFilterClassName = " ClassName <> '' "
             End If
@@ -286,7 +286,7 @@ Public Class LanguageGrid
     Public WriteOnly Property ViewByControlName() As String
         Set(ByVal Value As String)
             If Value <> "" Then
-                vsFilterControlName = " AND ControlName LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
+                vsFilterControlName = " AND ControlName LIKE '%" & fcnLikeText(Value) & "%' "
             Else
                 vsFilterControlName = ""
             End If
@@ -297,7 +297,7 @@ Public Class LanguageGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Matches the text anywhere in the English column.
-                vsFilterEnglish = " AND English LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
+                vsFilterEnglish = " AND English LIKE '%" & fcnLikeText(Value) & "%' "
             Else
                 vsFilterEnglish = ""
             End If

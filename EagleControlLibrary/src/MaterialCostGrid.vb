@@ -235,12 +235,11 @@ Public Class MaterialCostGrid
                    & "Trusted_Connection=yes; "
         Else
             'Use SQL Server authentication
-            Dim csbEagle As New SqlConnectionStringBuilder()
-            csbEagle.DataSource = If(_ServerName, "")
-            csbEagle.InitialCatalog = If(_Database, "")
-            csbEagle.UserID = _UserID
-            csbEagle.Password = If(_Password, "")
-            sEagleControlString = csbEagle.ConnectionString
+            sEagleControlString = "Server=" & _ServerName _
+                & "; DataBase =" & _Database _
+                & "; User ID=" & 取連線字串值(_UserID) _
+                & "; Password=" & 取連線字串值(_Password) _
+                & "; "
         End If
 
         Dim objConnection As New SqlConnection(sEagleControlString)
@@ -692,26 +691,13 @@ Public Class MaterialCostGrid
             If Value <> "" Then
                 ' Doubling single quotes keeps the value inside the LIKE literal. Example: O'Neil
                 ' becomes '%O''Neil%'.
-                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & EscapeLikeText(Value.Replace("'", "''")) & "%' "
+                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & fcnLikeText(Value) & "%' "
             Else
                 vsFilterMaterialNameNo = ""
             End If
             sbrViewMaterialCost()
         End Set
     End Property
-
-    Private Function EscapeLikeText(ByVal sText As String) As String
-        ' Wildcard and bracket characters are enclosed in brackets so RowFilter reads them literally.
-        Dim sb As New System.Text.StringBuilder()
-        For Each c As Char In sText
-            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
-                sb.Append("["c).Append(c).Append("]"c)
-            Else
-                sb.Append(c)
-            End If
-        Next
-        Return sb.ToString()
-    End Function
 
     Public Property SortBy() As eSortOrder
         Get

@@ -340,7 +340,7 @@ Public Class MaterialGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Quotes are doubled so the typed text stays one literal; % matches it anywhere.
-                vsFilterItemNameNo = "ItemNameNo LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%'"
+                vsFilterItemNameNo = "ItemNameNo LIKE '%" & fcnLikeText(Value) & "%'"
             Else
                 vsFilterItemNameNo = ""
             End If
@@ -352,7 +352,7 @@ Public Class MaterialGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Quotes are doubled so the typed text stays one literal; % matches it anywhere.
-                vsFilterItemName = "ItemName LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%'"
+                vsFilterItemName = "ItemName LIKE '%" & fcnLikeText(Value) & "%'"
             Else
                 vsFilterItemName = ""
             End If

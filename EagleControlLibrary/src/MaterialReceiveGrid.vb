@@ -883,7 +883,7 @@ Partial Public Class MaterialReceiveGrid
             If Not Value = "" Then
                 ' Single quotes are doubled so the value stays inside the LIKE literal; ab'c
                 ' becomes '%ab''c%'.
-                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
+                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & fcnLikeText(Value) & "%' "
             Else
                 vsFilterMaterialNameNo = ""
             End If

@@ -465,7 +465,7 @@ Partial Public Class PersonGrid
                 ' Single quotes are doubled so the typed text stays inside one string literal in
                 ' the filter expression. The % on both sides matches the text anywhere in
                 ' FullName.
-                vsFilterFullName = " AND FullName LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
+                vsFilterFullName = " AND FullName LIKE '%" & fcnLikeText(Value) & "%' "
             Else
                 vsFilterFullName = ""
             End If

@@ -482,21 +482,6 @@ Public Class ProductPriceGrid
         End Set
     End Property
 
-    ''' <summary>
-    ''' Quotes doubled and the DataView wildcards * % [ ] bracketed, so the text is matched as typed.
-    ''' </summary>
-    Private Function fcnLikeText(ByVal sValue As String) As String
-        Dim sb As New System.Text.StringBuilder
-        For Each c As Char In sValue
-            Select Case c
-                Case "'"c : sb.Append("''")
-                Case "*"c, "%"c, "["c, "]"c : sb.Append("[").Append(c).Append("]")
-                Case Else : sb.Append(c)
-            End Select
-        Next
-        Return sb.ToString
-    End Function
-
 #End Region
 
     '-----------------------------------------------------------------------------------------------------

@@ -502,7 +502,7 @@ Public Class ProductStoreGrid
             If Value <> "" Then
                 ' Single quotes are doubled so the value stays inside the RowFilter string
                 ' literal. The % on both sides matches the text anywhere in ProductNameNo.
-                vsFilterProductNameNo = " AND ProductNameNo LIKE '%" & System.Text.RegularExpressions.Regex.Replace(CStr(Value).Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
+                vsFilterProductNameNo = " AND ProductNameNo LIKE '%" & fcnLikeText(CStr(Value)) & "%' "
             Else
                 vsFilterProductNameNo = ""
             End If
@@ -514,7 +514,7 @@ Public Class ProductStoreGrid
     WriteOnly Property ViewByProductStoreReference() As String
         Set(ByVal Value As String)
             If Value <> "" Then
-                vsFilterProductStoreReference = " AND ProductStoreReference LIKE '%" & System.Text.RegularExpressions.Regex.Replace(CStr(Value).Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
+                vsFilterProductStoreReference = " AND ProductStoreReference LIKE '%" & fcnLikeText(CStr(Value)) & "%' "
             Else
                 vsFilterProductStoreReference = ""
             End If

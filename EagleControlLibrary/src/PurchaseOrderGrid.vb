@@ -842,7 +842,7 @@ Public Class PurchaseOrderGrid
             If Not Value = "" Then
                 ' Quotes are doubled. DataView LIKE allows wildcards only at the ends, so a '*',
                 ' '%' or square bracket inside Value is bracketed to match as typed.
-                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Replace(Value, "'", "''"), "[*%\[\]]", "[$0]") & "%' "
+                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & fcnLikeText(Value) & "%' "
             Else
                 vsFilterMaterialNameNo = ""
             End If

@@ -371,7 +371,7 @@ Public Class SupplierGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Quotes are doubled so the typed text stays one literal; % matches it anywhere.
-                vsFilterCompanyNameBranch = "CompanyNameBranch LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%'"
+                vsFilterCompanyNameBranch = "CompanyNameBranch LIKE '%" & fcnLikeText(Value) & "%'"
             Else
                 vsFilterCompanyNameBranch = ""
             End If

@@ -369,7 +369,7 @@ Public Class UserGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Quotes are doubled so a name such as O'Neil keeps the filter expression valid.
-                vsFilterFullName = " AND FullName LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
+                vsFilterFullName = " AND FullName LIKE '%" & fcnLikeText(Value) & "%' "
             Else
                 vsFilterFullName = ""
             End If

@@ -368,7 +368,7 @@ Public Class WarehouseGrid
         Set(ByVal Value As String)
             If Value <> "" Then
                 ' Doubling single quotes keeps the typed text inside the LIKE literal.
-                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
+                vsFilterMaterialNameNo = " AND MaterialNameNo LIKE '%" & fcnLikeText(Value) & "%' "
             Else
                 vsFilterMaterialNameNo = ""
             End If
@@ -380,7 +380,7 @@ Public Class WarehouseGrid
     WriteOnly Property ViewByWarehouseReference() As String
         Set(ByVal Value As String)
             If Value <> "" Then
-                vsFilterWarehouseReference = " AND WarehouseReference LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[*%\[\]]", "[$0]") & "%' "
+                vsFilterWarehouseReference = " AND WarehouseReference LIKE '%" & fcnLikeText(Value) & "%' "
             Else
                 vsFilterWarehouseReference = ""
             End If
