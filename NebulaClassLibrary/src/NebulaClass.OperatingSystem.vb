@@ -103,18 +103,18 @@ Partial Public Class NebulaClass
             If WP.IsInRole(Security.Principal.WindowsBuiltInRole.Administrator) Then '內建角色枚舉提供給管理員群組的系統管理員角色
                 Return (True)
             Else
-                ' On Vista or later a user outside Replicator, Power Users and Guests counts as
-                ' administrator, and a failing role check also yields True.
+                ' On Vista or later a non-elevated administrator holds the Administrators group
+                ' (S-1-5-32-544) only for denying; anyone else, or a failing check, is no administrator.
                 If Me.查作業系統大或等於(eOS.VISTA) Then
                     Try
                         'Vista
-                        If WP.IsInRole(System.Security.Principal.WindowsBuiltInRole.Replicator) = False And WP.IsInRole(System.Security.Principal.WindowsBuiltInRole.PowerUser) = False And WP.IsInRole(System.Security.Principal.WindowsBuiltInRole.Guest) = False Then
+                        If WI.HasClaim(System.Security.Claims.ClaimTypes.DenyOnlySid, "S-1-5-32-544") Then
                             Return (True)
                         Else
                             Return (False)
                         End If
                     Catch ex As Exception
-                        Return (True)
+                        Return (False)
                     End Try
                 Else
                     Return (False)
