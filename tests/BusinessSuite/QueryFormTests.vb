@@ -159,4 +159,25 @@ Public Class QueryFormTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub AccountQuery_ResetAfterPickingAName_ListsEveryAccountAgain()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("acctquery")
+        For Each sName As String In New String() {"Bank", "Cash"}
+            clsEagle.增戶口(1, 0, 0, 0, 0, ORG, "", sName, sName & "-1", "", "", "", False, NONE)
+        Next
+
+        Dim frm As New frmAccountQuery
+        Dim iPicked, iReset As Integer
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          frm.fcbAccountTypeWithAccount.SelectedValue = 1
+                                                                          frm.dcbAccountName.SelectedIndex = frm.dcbAccountName.FindStringExact("Cash")
+                                                                          iPicked = CType(frm.grdAccount.DataSource, DataView).Count
+                                                                          frm.btnReset.PerformClick()
+                                                                          iReset = CType(frm.grdAccount.DataSource, DataView).Count
+                                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Equal(1, iPicked)
+        Assert.Equal(2, iReset)
+    End Sub
+
 End Class
