@@ -850,7 +850,7 @@ Public Class CustomerOrderGrid
                 Case eSortOrder.ItemNameNo
                     osSortCustomerOrder = " ItemName, ItemNo "
                 Case eSortOrder.ItemNameNo_Desc
-                    osSortCustomerOrder = " ItemName, ItemNo DESC "
+                    osSortCustomerOrder = " ItemName DESC, ItemNo DESC "
             End Select
         End Set
     End Property

@@ -880,8 +880,7 @@ Public Class DeliveryOrderGrid
                 Case eSortOrder.ItemNameNo
                     osSortDeliveryOrder = " ItemName, ItemNo "
                 Case eSortOrder.ItemNameNo_Desc
-                    ' DESC applies only to ItemNo; ItemName stays ascending.
-                    osSortDeliveryOrder = " ItemName, ItemNo DESC "
+                    osSortDeliveryOrder = " ItemName DESC, ItemNo DESC "
             End Select
         End Set
     End Property

@@ -184,6 +184,21 @@ Public Class TradeGridTests
     End Sub
 
     <Fact>
+    Public Sub OrderAndDeliveryGrids_SortedByItemDescending_ListTheItemsFromZToA()
+        NewDatabase(Rows(INVOICES))
+        Dim grdOrder As CustomerOrderGrid = Connect(New CustomerOrderGrid)
+        grdOrder.ShowColumn = CustomerOrderGrid.eGridStyle.CustomerOrder_Auto
+        grdOrder.SortBy = CustomerOrderGrid.eSortOrder.ItemNameNo_Desc
+        grdOrder.LoadCustomerOrder()
+        Assert.Equal(New String() {"Nut", "Bolt (B-1)"}, Column(grdOrder, "ProductNameNo"))
+        Dim grdDelivery As DeliveryOrderGrid = Connect(New DeliveryOrderGrid)
+        grdDelivery.ShowColumn = DeliveryOrderGrid.eGridStyle.DeliveryOrder_Auto
+        grdDelivery.SortBy = DeliveryOrderGrid.eSortOrder.ItemNameNo_Desc
+        grdDelivery.LoadDeliveryOrder()
+        Assert.Equal(New String() {"Nut", "Bolt (B-1)"}, Column(grdDelivery, "ProductNameNo"))
+    End Sub
+
+    <Fact>
     Public Sub InvoiceCollectionGrid_OpenInvoicesDueBy_ListsTheBalanceToCollect()
         NewDatabase(Rows(INVOICES))
         Dim grd As InvoiceCollectionGrid = Connect(New InvoiceCollectionGrid)
