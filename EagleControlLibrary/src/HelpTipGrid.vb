@@ -206,14 +206,14 @@ Public Class HelpTipGrid
     Private Sub sbrTransferToVariable()
         iRowIndex = CurrentRowIndex
         If iRowIndex >= 0 Then
-            ' Only the first column is checked for DBNull. The later casts need the other columns
-            ' to hold values.
+            ' Only the first column and the form name are checked for DBNull; common help (FormID 0)
+            ' has no form, so its form name is NULL. The other casts need their columns to hold values.
             If Not IsDBNull(Item(iRowIndex, 0)) Then
                 With _ShowColumn
                     ' Item indexes follow the order in which ShowColumn adds the column styles,
                     ' not the view's columns. ShowColumn must be set first.
                     piFormID = CType(Item(iRowIndex, 0), Short)
-                    psFormName = CType(Item(iRowIndex, 1), String)
+                    psFormName = CType(IIf(IsDBNull(Item(iRowIndex, 1)), "", Item(iRowIndex, 1)), String)
                     pbCommonHelp = CType(Item(iRowIndex, 2), Boolean)
                     psControlName = CType(Item(iRowIndex, 3), String)
                     psHelpTitle = CType(Item(iRowIndex, 4), String)

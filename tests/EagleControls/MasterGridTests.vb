@@ -356,6 +356,22 @@ Public Class MasterGridTests
     End Sub
 
     <Fact>
+    Public Sub HelpTipGrid_hands_over_a_common_help_row_that_has_no_form()
+        NewDatabase()
+        Dim grd As HelpTipGrid = Connect(New HelpTipGrid)
+        With grd
+            .ShowColumn = HelpTipGrid.eGridStyle.FullList_Auto
+            .FindByFormID = -2
+            .SortBy = HelpTipGrid.eSortOrder.ControlName
+            .LoadHelpTip()
+            .TransferToVariable()
+            Assert.True(.pbCommonHelp)
+            Assert.Equal("", .psFormName)
+            Assert.Equal("Add", .psHelpTitle)
+        End With
+    End Sub
+
+    <Fact>
     Public Sub MaterialCostGrid_views_by_a_part_number_that_holds_an_asterisk()
         NewDatabase("INSERT INTO Item (ItemName, ItemNo) VALUES (N'Bolt', N'M6*20')",
                     "INSERT INTO Item (ItemName, ItemNo) VALUES (N'Nut', N'M6')",
