@@ -25,12 +25,14 @@ Public Class frmDeliveryOrder
     Private sTEMP As String
     ''' <summary>
     ''' Difference between the typed quantity and the stored delivery quantity. Positive means more
-    ''' goes out of stock.
+    ''' goes out of stock. Correct sets it to the stock the change moves, by the new and the stored
+    ''' ship-from-stock flag.
     ''' </summary>
     Private dQuantityOut As Decimal
     Private dProductBalance As Decimal
     Private cProductTolerance As Decimal
     Private dDeliveryQuantity As Decimal
+    Private bDeliveryShipFromStock As Boolean
     Private bDeliveryInstPrint As Boolean
     Private bInstStartClear As Boolean
     Private bInstInvoiceDone As Boolean
@@ -1164,8 +1166,10 @@ Public Class frmDeliveryOrder
     Private Sub btnCorrect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCorrect.Click
         With clsEagle
             dProductBalance = .取產品存貨(iProductID, MDI.ORGANIZATION_ID)
-            ' Only the increase over the stored quantity must be covered by stock, so a lowered
+            ' The new quantity goes out of stock when shipped from stock, and the stored quantity
+            ' comes back when it was. Only the increase must be covered by stock, so a lowered
             ' quantity passes at any stock level.
+            dQuantityOut = If(chkShipFromStock.Checked And Not bIntangibleItem, CType(numDeliveryQuantity.Text, Decimal), 0D) - If(bDeliveryShipFromStock, dDeliveryQuantity, 0D)
             If chkShipFromStock.Checked And Not bIntangibleItem And dQuantityOut > dProductBalance Then
                 MsgBox(.譯句子("Insufficient Stock for Increase Delivery Quantity."), MsgBoxStyle.OKOnly, .譯句子("Correct Delivery Item"))
             Else
@@ -1187,10 +1191,10 @@ Public Class frmDeliveryOrder
                                 chkShipFromStock.Checked, EagleClass.ePOP.ALL)
                 End If
                 If .pbSuccess Then
-                    ' dQuantityOut is the change from the stored quantity. Stored 10 and new 14
+                    ' dQuantityOut is the change in stock. Stored 10 and new 14, both from stock,
                     ' gives 4, sent out through the sixth argument. New 7 gives -3, taken back as
                     ' 3 through the fifth argument. A zero change touches no stock.
-                    If chkShipFromStock.Checked And dQuantityOut <> 0 And Not bIntangibleItem Then
+                    If dQuantityOut <> 0 Then
                         If dQuantityOut > 0 Then
                             .增產品貨倉(iProductID, _
                                         MDI.EMPLOYEE_ID, _
@@ -1426,6 +1430,7 @@ Public Class frmDeliveryOrder
             If .VisibleRowCount > 0 Then
                 If bWarehousingLic Then chkShipFromStock.Checked = .pbShipFromStock
                 dDeliveryQuantity = .pdDeliveryQuantity
+                bDeliveryShipFromStock = .pbShipFromStock
                 cProductTolerance = .pcProductTolerance
                 dProductBalance = clsEagle.取產品存貨(iProductID, MDI.ORGANIZATION_ID)
 
@@ -1474,6 +1479,7 @@ Public Class frmDeliveryOrder
             bOrderInDelivery = False
             iDeliveryID = 0
             dDeliveryQuantity = 0
+            bDeliveryShipFromStock = False
             bDeliveryClear = False
             bInvoiceDone = False
             If grdDeliveryOrder.RowCount > 0 Then
@@ -1483,6 +1489,7 @@ Public Class frmDeliveryOrder
                         bOrderInDelivery = True
                         iDeliveryID = rwDeliveryOrder.Item("DeliveryID")
                         dDeliveryQuantity = rwDeliveryOrder.Item("DeliveryQuantity")
+                        bDeliveryShipFromStock = rwDeliveryOrder.Item("ShipFromStock")
                         chkShipFromStock.Checked = rwDeliveryOrder.Item("ShipFromStock")
                         bDeliveryClear = rwDeliveryOrder.Item("DeliveryClear")
                         bInvoiceDone = rwDeliveryOrder.Item("InvoiceDone")

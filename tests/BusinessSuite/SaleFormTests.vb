@@ -197,4 +197,64 @@ Public Class SaleFormTests
         Assert.Equal(1, iLines)
     End Sub
 
+    ''' <summary>
+    ''' A customer "Acme HQ" with an order delivered to sDeliveryTo of 10 of each product named, each product with 20
+    ''' in stock; returns the customer's ID and fills alProductID. Delivery orders ship from stock only under the
+    ''' warehousing licence.
+    ''' </summary>
+    Private Shared Function fcnOrderInStock(ByVal clsEagle As EagleClass, ByVal sDeliveryTo As String, ByVal alProductID As List(Of Integer), ByVal ParamArray aName() As String) As Integer
+        mdiBusinessSuite.CONFIG_HASHTABLE("WarehousingLic") = CByte(1)
+        With clsEagle
+            .增客戶(MasterFormTests.fcnCompany(clsEagle, "Acme"), 0, ORG, 0, "", False, NONE)
+            Dim iCustomerID As Integer = .piCustomerID
+            .增單位("pc", "piece", NONE)
+            .新客戶訂單指示(iCustomerID, 0, 0, 0, 1, ORG, "c0001", Today, 0D, 0D, "", iCustomerID, 0, "", sDeliveryTo, "", iCustomerID, 0, "", "", "", "", False, NONE)
+            Dim iOrderInstID As Integer = .piOrderInstID
+            For Each sName As String In aName
+                .增項目(.piUnitID, 0, "", sName, "", False, NONE)
+                .增產品(.piItemID, ORG, 0, "", False, NONE)
+                alProductID.Add(.piProductID)
+                .增產品價格(0, .piProductID, 0, ORG, 0, 5D, 0D, 0D, 1D, 0D, 7, Today.AddDays(-30), #12/31/2078#, "", NONE)
+                .增產品貨倉(.piProductID, 1, ORG, Today.AddDays(-1), 20D, 0D, "", "", False, NONE)
+                .增客戶訂單(iOrderInstID, CInt(MasterFormTests.fcnScalar("SELECT MAX(PriceID) FROM UnitPrice")), 10D, 5D, 0D, 0D, Today.AddDays(7), "", False, NONE)
+            Next
+            Return iCustomerID
+        End With
+    End Function
+
+    ''' <summary>Opens a delivery order for the customer and adds 4 of each order line, shipped from stock or not.</summary>
+    Private Shared Sub sbrDeliverFour(ByVal frm As frmDeliveryOrder, ByVal iCustomerID As Integer, ByVal bShipFromStock As Boolean)
+        frm.fcbCustomerWithOrderUnPrint.SelectedValue = iCustomerID
+        frm.btnNew.PerformClick()
+        For i As Integer = 0 To frm.grdCustomerOrder.RowCount - 1
+            frm.grdCustomerOrder.CurrentRowIndex = i
+            frm.chkShipFromStock.Checked = bShipFromStock
+            frm.numDeliveryQuantity.Text = "4"
+            frm.btnAdd.PerformClick()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DeliveryOrder_ShipFromStockTurnedOnThenOffByCorrect_MovesTheWholeQuantity()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("deliverycorrect")
+        Dim alProductID As New List(Of Integer)
+        Dim iCustomerID As Integer = fcnOrderInStock(clsEagle, "Acme HQ", alProductID, "Widget")
+
+        Dim frm As New frmDeliveryOrder
+        Dim alStock As New List(Of Decimal)
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          sbrDeliverFour(frm, iCustomerID, False)
+                                                                          alStock.Add(clsEagle.取產品存貨(alProductID(0), ORG))
+                                                                          For Each bShipFromStock As Boolean In New Boolean() {True, False}
+                                                                              frm.grdDeliveryOrder.CurrentRowIndex = 0
+                                                                              frm.chkShipFromStock.Checked = bShipFromStock
+                                                                              frm.numDeliveryQuantity.Text = "4"
+                                                                              frm.btnCorrect.PerformClick()
+                                                                              alStock.Add(clsEagle.取產品存貨(alProductID(0), ORG))
+                                                                          Next
+                                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Equal(New Decimal() {20D, 16D, 20D}, alStock.ToArray)
+    End Sub
+
 End Class
