@@ -1244,14 +1244,14 @@ Public Class frmDeliveryOrder
             If mbrOkCancel = vbOK Then
                 .刪產品交貨(iDeliveryID, EagleClass.ePOP.ALL)
                 If .pbSuccess Then
-                    ' The quantity returned is the stored pdDeliveryQuantity from the grid, not
-                    ' whatever is typed in the quantity box.
-                    If chkShipFromStock.Checked And Not bIntangibleItem Then
+                    ' The line's stored flag and quantity decide what is returned, not the checkbox
+                    ' or whatever is typed in the quantity box.
+                    If bDeliveryShipFromStock And Not bIntangibleItem Then
                         .增產品貨倉(iProductID, _
                                     MDI.EMPLOYEE_ID, _
                                     MDI.ORGANIZATION_ID, _
                                     dteProductStoreDate.Value, _
-                                    grdDeliveryOrder.pdDeliveryQuantity, _
+                                    dDeliveryQuantity, _
                                     0, _
                                     fcbDeliveryNo.Text, _
                                     "D/O Cancel", _

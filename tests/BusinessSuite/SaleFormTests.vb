@@ -257,4 +257,43 @@ Public Class SaleFormTests
         Assert.Equal(New Decimal() {20D, 16D, 20D}, alStock.ToArray)
     End Sub
 
+    <Fact>
+    Public Sub DeliveryOrder_ALineShippedFromStock_DeletedWithTheBoxUnticked_ReturnsItsQuantity()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("deliverydelete")
+        Dim alProductID As New List(Of Integer)
+        Dim iCustomerID As Integer = fcnOrderInStock(clsEagle, "Acme HQ", alProductID, "Widget")
+
+        Dim frm As New frmDeliveryOrder
+        Dim dStock As Decimal
+        AdministrationTests.fcnRun(Sub() MasterFormTests.fcnRun(frm, Sub()
+                                                                         sbrDeliverFour(frm, iCustomerID, True)
+                                                                         dStock = clsEagle.取產品存貨(alProductID(0), ORG)
+                                                                         frm.grdDeliveryOrder.CurrentRowIndex = 0
+                                                                         frm.chkShipFromStock.Checked = False
+                                                                         frm.btnDelete.PerformClick()
+                                                                     End Sub), "OK")
+        Assert.Equal(16D, dStock)
+        Assert.Equal(0, CInt(MasterFormTests.fcnScalar("SELECT COUNT(*) FROM DeliveryOrder")))
+        Assert.Equal(20D, clsEagle.取產品存貨(alProductID(0), ORG))
+    End Sub
+
+    <Fact>
+    Public Sub DeliveryOrder_AnOrderLinePickedWhileTheDeliveryGridIsOnAnother_IsDeletedWithItsOwnQuantity()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("deliveryline")
+        Dim alProductID As New List(Of Integer)
+        Dim iCustomerID As Integer = fcnOrderInStock(clsEagle, "Acme HQ", alProductID, "Gadget", "Widget")
+
+        Dim frm As New frmDeliveryOrder
+        AdministrationTests.fcnRun(Sub() MasterFormTests.fcnRun(frm, Sub()
+                                                                         sbrDeliverFour(frm, iCustomerID, True)
+                                                                         frm.grdDeliveryOrder.CurrentRowIndex = 1
+                                                                         frm.numDeliveryQuantity.Text = "3"
+                                                                         frm.btnCorrect.PerformClick()
+                                                                         frm.grdCustomerOrder.CurrentRowIndex = 0
+                                                                         frm.btnDelete.PerformClick()
+                                                                     End Sub), "OK")
+        Assert.Equal(1, CInt(MasterFormTests.fcnScalar("SELECT COUNT(*) FROM DeliveryOrder")))
+        Assert.Equal(New Decimal() {20D, 17D}, alProductID.Select(Function(i) clsEagle.取產品存貨(i, ORG)).ToArray)
+    End Sub
+
 End Class
