@@ -1239,7 +1239,7 @@ Public Class frmDeliveryOrder
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         With clsEagle
             mbrOkCancel = MsgBox(.譯句子("DO No: ") & grdDeliveryOrder.psDeliveryNo & _
-                           vbCr & .譯句子("Product: ") & grdDeliveryOrder.psProductNameNo & _
+                           vbCr & pnlProductNameNo.Text & _
                            vbCr & .譯句子("will be Deleted permanently!"), MsgBoxStyle.OKCancel, .譯句子("Delete Delivery Item"))
             If mbrOkCancel = vbOK Then
                 .刪產品交貨(iDeliveryID, EagleClass.ePOP.ALL)

@@ -296,4 +296,22 @@ Public Class SaleFormTests
         Assert.Equal(New Decimal() {20D, 17D}, alProductID.Select(Function(i) clsEagle.取產品存貨(i, ORG)).ToArray)
     End Sub
 
+    <Fact>
+    Public Sub DeliveryOrder_AnOrderLinePickedWhileTheDeliveryGridIsOnAnother_IsTheOneNamedForDelete()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("deliveryname")
+        Dim iCustomerID As Integer = fcnOrderInStock(clsEagle, "Acme HQ", New List(Of Integer), "Gadget", "Widget")
+
+        Dim frm As New frmDeliveryOrder
+        ' The message box is closed unanswered, which deletes nothing.
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          sbrDeliverFour(frm, iCustomerID, True)
+                                                                          frm.grdDeliveryOrder.CurrentRowIndex = 1
+                                                                          frm.grdCustomerOrder.CurrentRowIndex = 0
+                                                                          frm.btnDelete.PerformClick()
+                                                                      End Sub)
+        Assert.Equal(1, alOpened.Count)
+        Assert.Contains("Gadget", alOpened(0))
+        Assert.DoesNotContain("Widget", alOpened(0))
+    End Sub
+
 End Class
