@@ -499,7 +499,7 @@ Public Class frmDeliveryOrder
                 ' The ship method is taken from the order only while the delivery order has no
                 ' items.
                 If grdDeliveryOrder.VisibleRowCount = 0 Then fcbShipMethod.SelectedValue = clsEagle.piShipID
-                If fcbDeliveryNo.SelectedValue > 0 Then fcbCustomerWithOrderUnPrint.Text = clsEagle.psDeliveryTo
+                If fcbDeliveryNo.SelectedValue > 0 Then txtDeliveryTo.Text = clsEagle.psDeliveryTo
                 With fcbDeliveryAttention
                     .SelectedValue = clsEagle.piDeliveryPerID
                     .Text = clsEagle.psDeliveryAttention
@@ -529,6 +529,7 @@ Public Class frmDeliveryOrder
                 End If
                 dteDeliveryDate.Value = clsEagle.pyDeliveryDate
                 fcbCustomerWithOrderUnPrint.Word = clsEagle.psDeliveryTo
+                txtDeliveryTo.Text = clsEagle.psDeliveryTo
                 With fcbDeliveryAttention
                     ' A PersonID of 0 means the attention is stored as free text. The box is then
                     ' reset and the text set, instead of selecting a person.
@@ -924,7 +925,7 @@ Public Class frmDeliveryOrder
                                 dteDeliveryDate.Value, _
                                 fcbDeliveryAttention.SelectedValue, _
                                 sDeliveryAttention, _
-                                fcbCustomerWithOrderUnPrint.Text, _
+                                txtDeliveryTo.Text, _
                                 txtDeliveryAddress.Text, _
                                 txtDeliveryRemark.Text, EagleClass.ePOP.NONE)
             Loop Until Not .pbExist Or iCountAdd = 300
@@ -957,7 +958,7 @@ Public Class frmDeliveryOrder
                             dteDeliveryDate.Value, _
                             fcbDeliveryAttention.SelectedValue, _
                             sDeliveryAttention, _
-                            fcbCustomerWithOrderUnPrint.Text, _
+                            txtDeliveryTo.Text, _
                             txtDeliveryAddress.Text, _
                             txtDeliveryRemark.Text, EagleClass.ePOP.ALL)
             If .pbSuccess Then
@@ -1346,7 +1347,7 @@ Public Class frmDeliveryOrder
                 fcbDeliveryAttention.SelectedValue = .piDeliveryPerID
                 sDeliveryAttention = .psDeliveryAttention
                 fcbDeliveryAttention.Text = sDeliveryAttention
-                fcbCustomerWithOrderUnPrint.Text = .psDeliveryTo
+                txtDeliveryTo.Text = .psDeliveryTo
                 txtDeliveryAddress.Text = .ptDeliveryAddress
             End If
             ' With sequential dates, the store date can't be earlier than the product's last stock

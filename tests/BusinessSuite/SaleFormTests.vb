@@ -314,4 +314,39 @@ Public Class SaleFormTests
         Assert.DoesNotContain("Widget", alOpened(0))
     End Sub
 
+    <Fact>
+    Public Sub DeliveryOrder_TheDeliveryToOfTheOrder_EditedThenSavedByNewAndUpdate_IsStoredAndShownAgain()
+        Dim clsEagle As EagleClass = MasterFormTests.fcnNewDatabase("deliveryto")
+        Dim iCustomerID As Integer = fcnOrderInStock(clsEagle, "Acme Store 1", New List(Of Integer), "Widget")
+
+        Dim frm As New frmDeliveryOrder
+        Dim alShown As New List(Of String)
+        Dim alStored As New List(Of String)
+        Dim alOpened As List(Of String) = MasterFormTests.fcnRun(frm, Sub()
+                                                                          frm.fcbCustomerWithOrderUnPrint.SelectedValue = iCustomerID
+                                                                          alShown.Add(CStr(frm.fcbCustomerWithOrderUnPrint.SelectedValue) & " " & frm.txtDeliveryTo.Text)
+                                                                          frm.txtDeliveryTo.Text = "Acme Store 2"
+                                                                          frm.btnNew.PerformClick()
+                                                                          alStored.Add(CStr(MasterFormTests.fcnScalar("SELECT DeliveryTo FROM DeliveryOrderInstruction")))
+                                                                          frm.txtDeliveryTo.Text = "Acme Store 3"
+                                                                          frm.btnUpdate.PerformClick()
+                                                                          alStored.Add(CStr(MasterFormTests.fcnScalar("SELECT DeliveryTo FROM DeliveryOrderInstruction")))
+                                                                          frm.grdCustomerOrder.CurrentRowIndex = 0
+                                                                          frm.numDeliveryQuantity.Text = "4"
+                                                                          frm.btnAdd.PerformClick()
+                                                                          ' The user goes on to the next delivery order and comes back to this one.
+                                                                          Dim iDeliveryInstID As Integer = CInt(frm.fcbDeliveryNo.SelectedValue)
+                                                                          frm.btnNext.PerformClick()
+                                                                          frm.fcbCustomerWithOrderUnPrint.SelectedValue = iCustomerID
+                                                                          frm.fcbDeliveryNo.SelectedValue = iDeliveryInstID
+                                                                          alShown.Add(CStr(frm.fcbDeliveryNo.SelectedValue) & " " & frm.txtDeliveryTo.Text)
+                                                                          ' Picking the order number takes the order's delivery details.
+                                                                          frm.fcbOrderNo.SelectedValue = 1
+                                                                          alShown.Add(CStr(frm.fcbCustomerWithOrderUnPrint.SelectedValue) & " " & frm.txtDeliveryTo.Text)
+                                                                      End Sub)
+        Assert.True(alOpened.Count = 0, String.Join(vbLf, alOpened))
+        Assert.Equal(New String() {"Acme Store 2", "Acme Store 3"}, alStored.ToArray)
+        Assert.Equal(New String() {iCustomerID & " Acme Store 1", "1 Acme Store 3", iCustomerID & " Acme Store 1"}, alShown.ToArray)
+    End Sub
+
 End Class
