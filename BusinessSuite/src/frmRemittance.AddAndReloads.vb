@@ -100,9 +100,14 @@ Partial Public Class frmRemittance
                         End If
                     End If
                 End If
-                ' If the To side or the link fails, the From transaction already added stays
-                ' posted, and iFromTransactID keeps its ID.
-                If Not clsEagle.pbSuccess Then MsgBox(clsEagle.譯句子("Remittance failed to Add"))
+                ' If the To side or the link fails, the transactions already added are deleted
+                ' again, so nothing of the remittance stays posted.
+                If Not clsEagle.pbSuccess Then
+                    MsgBox(clsEagle.譯句子("Remittance failed to Add"))
+                    If iToTransactID > 0 Then clsEagle.刪交易(iToTransactID, EagleClass.ePOP.ALL)
+                    If iFromTransactID > 0 Then clsEagle.刪交易(iFromTransactID, EagleClass.ePOP.ALL)
+                    iFromTransactID = 0 : iToTransactID = 0 : clsEagle.pbSuccess = False
+                End If
             End If
 
             If clsEagle.pbSuccess Then

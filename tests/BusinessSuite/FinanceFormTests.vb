@@ -115,6 +115,32 @@ Public Class FinanceFormTests
     End Sub
 
     <Fact>
+    Public Sub Remittance_AToNumberUsedOnTheToAccount_LeavesNoTransferOutPosted()
+        Dim oOrg As AdministrationTests.FormData = AdministrationTests.FormData.NewOrganization("remitused")
+        Dim iFromID As Short = fcnNewAccount(oOrg, "Bank")
+        Dim iToID As Short = fcnNewAccount(oOrg, "Cash")
+        oOrg.fcnEagle().增交易(iToID, 0, 0, 0, Today, "R-1", "Cash sale", 0D, 50D, 0D, 50D, "", False, EagleClassLibrary.EagleClass.ePOP.NONE)
+        AdministrationTests.FormData.sbrSignInAs("sa", StandIn.SaPassword)
+
+        Dim frm As New frmRemittance
+        AdministrationTests.fcnRun(Sub()
+                                       frm.Show()
+                                       frm.fcbFromAccountNo.SelectedValue = iFromID
+                                       frm.fcbToAccountNo.SelectedValue = iToID
+                                       frm.txtToTransactNo.Text = "R-1"
+                                       frm.dcbFromTransactionDescription.Text = "To cash"
+                                       frm.dcbToTransactionDescription.Text = "From bank"
+                                       frm.numFromDebit.Text = "120"
+                                       frm.btnAdd.PerformClick()
+                                       frm.Close()
+                                   End Sub, "Yes")
+
+        ' The Cash account refuses the number it holds already, so the Bank keeps no transfer out either.
+        Assert.Equal(0, CInt(oOrg.fcnSql("SELECT COUNT(*) FROM Transact WHERE AccountID = @FromID", "@FromID", iFromID)))
+        Assert.Equal(1, CInt(oOrg.fcnSql("SELECT COUNT(*) FROM Transact WHERE AccountID = @ToID", "@ToID", iToID)))
+    End Sub
+
+    <Fact>
     Public Sub MaterialBuy_AddOnABuy_AddsTheLine_AndItsAmount()
         Dim oOrg As AdministrationTests.FormData = AdministrationTests.FormData.NewOrganization("buy")
         Dim iUnitID As Short = CShort(oOrg.fcnSql("INSERT INTO Unit (UnitSign, UnitName) VALUES ('pc', 'Piece'); SELECT SCOPE_IDENTITY()"))
