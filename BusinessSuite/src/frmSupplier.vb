@@ -307,7 +307,8 @@ Public Class frmSupplier
                 ' Lookup by name and branch happens only while entering a new record. If the
                 ' company exists, its details and address are pulled in. When it already has a
                 ' supplier in this organization, a positive iSupplierID makes sbrDataGuard offer
-                ' Correct instead of Add.
+                ' Correct instead of Add, and its used and quoted flags, currency and payment mode
+                ' are loaded as a pick from the grid loads them.
                 If iSupplierID = 0 Then
                     If iCompanyID > 0 Then
                         iCommunicationID = 0
@@ -316,6 +317,9 @@ Public Class frmSupplier
                     iCompanyID = .取公司證(dcbSupplierName.Text, dcbSupplierBranch.Text)
                     If iCompanyID > 0 Then
                         iSupplierID = .取公司供應商證(iCompanyID, mdiBusinessSuite.ORGANIZATION_ID)
+                        bSupplierUsed = .查供應商已使用(iSupplierID)
+                        bSupplierQuoteDone = .查供應商已報價(iSupplierID)
+                        If iSupplierID > 0 Then .讀供應商(iSupplierID) : fcbCurrencyName.SelectedValue = .piCurrencyID : fcbPaymentMode.SelectedValue = .piPaymentID
 
                         .讀公司(iCompanyID)
 

@@ -164,4 +164,30 @@ Public Class QuickSetupTests
                                                                     "WHERE c.CompanyName = 'Old Co' AND c.CompanyBranch = 'North'")))
     End Sub
 
+    <Fact>
+    Public Sub Supplier_TheNameOfASupplierQuotedTyped_KeepsDeleteOff_AndCorrectKeepsItsCurrencyAndPaymentMode()
+        AdministrationTests.fcnQuickSetupAndLogin()
+        Dim clsEagle As EagleClass = fcnEagle()
+        MasterFormTests.fcnScalar("INSERT INTO Currency (CurrencyID, Symbol, CurrencyName) VALUES (99, 'E', 'Euro')")
+        clsEagle.增付款(0, "Cheque", 30, 0D, 0D, "", EagleClass.ePOP.NONE)
+        clsEagle.增通訊("1 Old Road", "", 0, 0, 0, "", "", "", "", "", "", 0, EagleClass.ePOP.NONE)
+        clsEagle.增公司(clsEagle.piCommunicationID, 0, "", "Old Co", "", "", "", False, EagleClass.ePOP.NONE)
+        clsEagle.增供應商(clsEagle.piCompanyID, 99, 0, clsEagle.piPaymentID, "", False, EagleClass.ePOP.NONE)
+        MasterFormTests.fcnScalar("INSERT INTO Quotation (SupplierID) VALUES (@ID)", "@ID", clsEagle.piSupplierID)
+
+        Dim frm As New frmSupplier
+        Dim bDelete As Boolean = True
+        MasterFormTests.fcnRun(frm, Sub()
+                                        frm.btnNext.PerformClick()
+                                        frm.dcbSupplierName.Text = "Old Co"
+                                        bDelete = frm.btnDelete.Enabled
+                                        frm.btnCorrect.PerformClick()
+                                    End Sub)
+
+        Assert.False(bDelete)
+        clsEagle.讀供應商(clsEagle.piSupplierID)
+        Assert.Equal(99S, clsEagle.piCurrencyID)
+        Assert.Equal(CShort(MasterFormTests.fcnScalar("SELECT PaymentID FROM Payment WHERE PaymentMode = 'Cheque'")), clsEagle.piPaymentID)
+    End Sub
+
 End Class
