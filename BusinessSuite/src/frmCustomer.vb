@@ -354,7 +354,8 @@ Public Class frmCustomer
     ''' Handles both the name and the branch box. The lookup runs only in add mode (iCustomerID =
     ''' 0). When a company with this name and branch exists, its company and address fields are
     ''' filled in. If that company already has a customer in this organization, iCustomerID becomes
-    ''' positive and sbrDataGuard switches the form to correct mode.
+    ''' positive and sbrDataGuard switches the form to correct mode; its used and offered flags,
+    ''' currency and payment mode are loaded as a pick from the grid loads them.
     ''' </summary>
     Private Sub dcbCustomerName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dcbCustomerName.SelectedIndexChanged, dcbCustomerBranch.SelectedIndexChanged
         ' NotSystemChange must be True on both boxes, so values set by code never start a lookup.
@@ -368,6 +369,9 @@ Public Class frmCustomer
                     If iCompanyID > 0 Then
                         ' Smart find the Ordinary Company yet been find by Customer
                         iCustomerID = .取公司客戶證(iCompanyID, ORGANIZATION_ID)
+                        bCustomerUsed = .查客戶已使用(iCustomerID)
+                        bCustomerOfferDone = .查客戶已出價(iCustomerID)
+                        If iCustomerID > 0 Then .讀客戶(iCustomerID) : fcbCurrencyName.SelectedValue = .piCurrencyID : fcbPaymentMode.SelectedValue = .piPaymentID
                         .讀公司(iCompanyID)
 
                         ' Company Section

@@ -190,4 +190,30 @@ Public Class QuickSetupTests
         Assert.Equal(CShort(MasterFormTests.fcnScalar("SELECT PaymentID FROM Payment WHERE PaymentMode = 'Cheque'")), clsEagle.piPaymentID)
     End Sub
 
+    <Fact>
+    Public Sub Customer_TheNameOfACustomerOfferedTyped_KeepsDeleteOff_AndCorrectKeepsItsCurrencyAndPaymentMode()
+        AdministrationTests.fcnQuickSetupAndLogin()
+        Dim clsEagle As EagleClass = fcnEagle()
+        MasterFormTests.fcnScalar("INSERT INTO Currency (CurrencyID, Symbol, CurrencyName) VALUES (99, 'E', 'Euro')")
+        clsEagle.增付款(0, "Cheque", 30, 0D, 0D, "", EagleClass.ePOP.NONE)
+        clsEagle.增通訊("1 Old Road", "", 0, 0, 0, "", "", "", "", "", "", 0, EagleClass.ePOP.NONE)
+        clsEagle.增公司(clsEagle.piCommunicationID, 0, "", "Old Buyer", "", "", "", False, EagleClass.ePOP.NONE)
+        clsEagle.增客戶(clsEagle.piCompanyID, 99, 0, clsEagle.piPaymentID, "", False, EagleClass.ePOP.NONE)
+        MasterFormTests.fcnScalar("INSERT INTO Offer (CustomerID) VALUES (@ID)", "@ID", clsEagle.piCustomerID)
+
+        Dim frm As New frmCustomer
+        Dim bDelete As Boolean = True
+        MasterFormTests.fcnRun(frm, Sub()
+                                        frm.btnNext.PerformClick()
+                                        frm.dcbCustomerName.Text = "Old Buyer"
+                                        bDelete = frm.btnDelete.Enabled
+                                        frm.btnCorrect.PerformClick()
+                                    End Sub)
+
+        Assert.False(bDelete)
+        clsEagle.讀客戶(clsEagle.piCustomerID)
+        Assert.Equal(99S, clsEagle.piCurrencyID)
+        Assert.Equal(CShort(MasterFormTests.fcnScalar("SELECT PaymentID FROM Payment WHERE PaymentMode = 'Cheque'")), clsEagle.piPaymentID)
+    End Sub
+
 End Class
