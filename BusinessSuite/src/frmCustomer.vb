@@ -371,7 +371,11 @@ Public Class frmCustomer
                         iCustomerID = .取公司客戶證(iCompanyID, ORGANIZATION_ID)
                         bCustomerUsed = .查客戶已使用(iCustomerID)
                         bCustomerOfferDone = .查客戶已出價(iCustomerID)
-                        If iCustomerID > 0 Then .讀客戶(iCustomerID) : fcbCurrencyName.SelectedValue = .piCurrencyID : fcbPaymentMode.SelectedValue = .piPaymentID
+                        If iCustomerID > 0 Then
+                            .讀客戶(iCustomerID)
+                            fcbCurrencyName.SelectedValue = .piCurrencyID
+                            fcbPaymentMode.SelectedValue = .piPaymentID
+                        End If
                         .讀公司(iCompanyID)
 
                         ' Company Section

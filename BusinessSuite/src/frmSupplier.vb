@@ -319,7 +319,11 @@ Public Class frmSupplier
                         iSupplierID = .取公司供應商證(iCompanyID, mdiBusinessSuite.ORGANIZATION_ID)
                         bSupplierUsed = .查供應商已使用(iSupplierID)
                         bSupplierQuoteDone = .查供應商已報價(iSupplierID)
-                        If iSupplierID > 0 Then .讀供應商(iSupplierID) : fcbCurrencyName.SelectedValue = .piCurrencyID : fcbPaymentMode.SelectedValue = .piPaymentID
+                        If iSupplierID > 0 Then
+                            .讀供應商(iSupplierID)
+                            fcbCurrencyName.SelectedValue = .piCurrencyID
+                            fcbPaymentMode.SelectedValue = .piPaymentID
+                        End If
 
                         .讀公司(iCompanyID)
 
